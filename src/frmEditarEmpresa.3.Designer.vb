@@ -1,0 +1,4 @@
+Partial Class frmEditarEmpresa
+    Inherits System.Windows.Forms.Form
+
+End Class

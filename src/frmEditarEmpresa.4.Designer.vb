@@ -1,0 +1,4 @@
+Partial Public Class frmEditarEmpresa
+    Inherits System.Windows.Forms.Form
+
+End Class

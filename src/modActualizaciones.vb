@@ -1,0 +1,69 @@
+Imports System.IO
+Imports Renci.SshNet
+Imports System.ComponentModel
+
+Module modActualizaciones
+
+    Dim servidor As String = "203.0.113.10"
+    Dim puerto As Integer = 22
+    Dim usuario As String = "update_user"
+    Dim contraseña As String = "<PASSWORD>"
+    Dim directorio As String = "httpdocs/actualizaciones"
+
+    Function BuscarNuevaActualizacion(versionActual As String, fichero As String) As String
+        Dim archivoActualiza As String = ""
+        Dim cliente As New SftpClient(servidor, puerto, usuario, contraseña)
+        Try
+            cliente.Connect()
+            For Each nombreFichero As Renci.SshNet.Sftp.SftpFile In
+                cliente.ListDirectory(directorio)
+                Dim camposFichero() As String = nombreFichero.Name.Split("_"c)
+                Dim nombreFicheroExacto As String = nombreFichero.Name.Replace("_" & camposFichero(camposFichero.Length - 1), "")
+
+                If nombreFicheroExacto.Trim = fichero.Trim Then
+                    If CDbl(versionActual.Replace("Version: ", "")) < CDbl(camposFichero(camposFichero.Length - 1)) Then
+                        archivoActualiza = nombreFichero.Name
+                        Exit For
+                    End If
+                End If
+            Next
+            cliente.Disconnect()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+        Return archivoActualiza
+    End Function
+
+    Sub descargarActualizacion(archivoActualizacion As String)
+        Dim rutaFichero As String = My.Computer.FileSystem.SpecialDirectories.Temp + "\actualizacion_MilaLia.msi"
+        If My.Computer.FileSystem.FileExists(rutaFichero) Then
+            My.Computer.FileSystem.DeleteFile(rutaFichero)
+        End If
+
+        Dim cliente As New SftpClient(servidor, puerto, usuario, contraseña)
+        Try
+            cliente.Connect()
+
+            ' Open a file to save the downloaded data
+            Using fs As FileStream = New FileStream(My.Computer.FileSystem.SpecialDirectories.Temp +
+                                                  "\actualizacion_MilaLia.msi", FileMode.Create)
+                cliente.DownloadFile(directorio & "/" & archivoActualizacion, fs)
+            End Using
+            cliente.Disconnect()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Sub FileDownloadComplete(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs)
+        frmPrincipal.lbNotificaDescargaActualizacion.Text = "La descargar ha finalizado, ya puede ejecutar la actualización"
+    End Sub
+
+    Sub ejecutarActualizacion()
+        System.Diagnostics.Process.Start(My.Computer.FileSystem.SpecialDirectories.Temp + "\actualizacion_MilaLia.msi")
+        End
+    End Sub
+
+End Module

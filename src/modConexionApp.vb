@@ -1,0 +1,56 @@
+Imports System.Data.OleDb
+
+Module modConexionApp
+    ''' <summary>
+    ''' One connection is shared by every call in this module; conexionBdApp must open it before
+    ''' consultar or execSql run.
+    ''' </summary>
+    Private conexion As New OleDbConnection
+
+    Public Sub conexionBdApp()
+        Dim cadenaConexion As String = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
+            "Data Source=" & My.Application.Info.DirectoryPath & "\" & "base_app" & _
+            ";Jet OLEDB:Database Password=<DB_PASSWORD>"
+
+        Try
+            If conexion.State = ConnectionState.Open Then
+                conexion.Close()
+            End If
+
+            conexion.ConnectionString = cadenaConexion
+            conexion.Open()
+        Catch ex As Exception
+            ' On any open failure actualizaBaseApp gets the same string and the open is tried
+            ' again, until it succeeds.
+            modBaseApp.actualizaBaseApp(cadenaConexion)
+            modConexionApp.conexionBdApp()
+        End Try
+    End Sub
+
+    Public Function consultar(sql As String) As DataTable
+        Dim adapter As New OleDbDataAdapter
+        Dim dt As New DataSet
+
+        adapter = New OleDbDataAdapter(sql, conexion)
+        adapter.Fill(dt)
+
+        ' Only the first result table is returned, so the SQL should be a single SELECT.
+        Return dt.Tables(0)
+    End Function
+
+    Public Sub execSql(sql As String)
+        Dim cmd As New OleDbCommand(sql, conexion)
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    Public Sub execSql(sql As String, ParamArray parametros() As Object)
+        Dim cmd As New OleDbCommand(sql, conexion)
+
+        For Each valor As Object In parametros
+            ' The name is ignored by OLE DB; values bind in the order they are passed.
+            cmd.Parameters.AddWithValue("?", valor)
+        Next
+
+        cmd.ExecuteNonQuery()
+    End Sub
+End Module
