@@ -787,7 +787,7 @@ Public Class frmEditarCliente
         End If
     End Sub
 
-    Private Sub lvReparto_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub lvReparto_DoubleClick(sender As Object, e As EventArgs) Handles lvReparto.DoubleClick
         modificarDireccionReparto()
     End Sub
 

@@ -264,7 +264,7 @@ Partial Public Class frmEditarEmpresa
     End Sub
 
 
-    Private Sub btnAñadirCuenta_Click(sender As Object, e As EventArgs)
+    Private Sub btnAñadirCuenta_Click(sender As Object, e As EventArgs) Handles btnAñadirCuenta.Click
         ' "nueva" marks the panel as adding rather than editing. The list stays disabled until
         ' cancelarCuenta re-enables it.
         lbAccionCuentas.Text = "nueva"

@@ -52,7 +52,7 @@ Partial Public Class frmEditarEmpresa
     ''' Clears the account cells instead of removing the row, so the id survives for the DELETE at
     ''' save time.
     ''' </summary>
-    Private Sub btnEliminarCuenta_Click(sender As Object, e As EventArgs)
+    Private Sub btnEliminarCuenta_Click(sender As Object, e As EventArgs) Handles btnEliminarCuenta.Click
         With lvCuentas
             .Items(.SelectedIndices(0)).SubItems(1).Text = ""
             .Items(.SelectedIndices(0)).SubItems(2).Text = ""
@@ -61,7 +61,7 @@ Partial Public Class frmEditarEmpresa
         End With
     End Sub
 
-    Private Sub btnModificarCuenta_Click(sender As Object, e As EventArgs)
+    Private Sub btnModificarCuenta_Click(sender As Object, e As EventArgs) Handles btnModificarCuenta.Click
         modificarCuenta()
     End Sub
     ''' <summary>
@@ -97,11 +97,11 @@ Partial Public Class frmEditarEmpresa
         End With
     End Sub
 
-    Private Sub lvCuentas_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub lvCuentas_DoubleClick(sender As Object, e As EventArgs) Handles lvCuentas.DoubleClick
         modificarCuenta()
     End Sub
 
-    Private Sub txtIban_Click(sender As Object, e As EventArgs) Handles txtCcc6.Click, txtCcc1.Click, txtCcc5.Click
+    Private Sub txtIban_Click(sender As Object, e As EventArgs) Handles txtCcc6.Click, txtCcc1.Click, txtCcc5.Click, txtCcc2.Click, txtCcc3.Click, txtCcc4.Click
         ' A throwaway TextBox receives the keypad result. When nothing is entered it stays empty
         ' and the account fields are left untouched.
         Dim tb As New TextBox
@@ -138,7 +138,7 @@ Partial Public Class frmEditarEmpresa
         End If
     End Sub
 
-    Private Sub btnAñadirReparto_Click(sender As Object, e As EventArgs)
+    Private Sub btnAñadirReparto_Click(sender As Object, e As EventArgs) Handles btnAñadirReparto.Click
         ' Premises can only be added once a CIF is entered. With the CIF empty the click does
         ' nothing.
         If txtCif.Text = "" Then
@@ -154,7 +154,7 @@ Partial Public Class frmEditarEmpresa
         End If
     End Sub
 
-    Private Sub btnModificarReparto_Click(sender As Object, e As EventArgs)
+    Private Sub btnModificarReparto_Click(sender As Object, e As EventArgs) Handles btnModificarReparto.Click
         modificarLocal()
     End Sub
     Private Sub modificarLocal()
@@ -185,7 +185,7 @@ Partial Public Class frmEditarEmpresa
         End With
     End Sub
 
-    Private Sub btnEliminarReparto_Click(sender As Object, e As EventArgs)
+    Private Sub btnEliminarReparto_Click(sender As Object, e As EventArgs) Handles btnEliminarReparto.Click
         If MsgBox("Seguro que quieres eliminar el local seleccionado", vbYesNo + vbInformation, "Aviso") = vbYes Then
             Dim fila As Integer = lvLocal.SelectedIndices(0)
             With lvLocal
@@ -220,7 +220,7 @@ Partial Public Class frmEditarEmpresa
     ''' Requires a CIF and a name. It then writes the company, its bank accounts and premises, and
     ''' the logo before closing the form.
     ''' </summary>
-    Private Sub btnAceptar_Click(sender As Object, e As EventArgs)
+    Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
         If txtCif.Text = "" Then
             MsgBox("Es necesario que ponga el C.I.F.", vbInformation, "Aviso")
             txtCif.Focus()
@@ -441,7 +441,7 @@ Partial Public Class frmEditarEmpresa
         End If
     End Sub
 
-    Private Sub txtEmailServidor_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtEmailServidor_LostFocus(sender As Object, e As EventArgs) Handles txtEmailServidor.LostFocus
         ' The comparison is exact and case-sensitive, so only the literal "smtp.gmail.com" shows
         ' the button.
         If txtEmailServidor.Text = "smtp.gmail.com" Then

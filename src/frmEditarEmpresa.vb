@@ -1,14 +1,14 @@
 Partial Public Class frmEditarEmpresa
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnCerrar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnCerrar_Click(sender As System.Object, e As System.EventArgs) Handles btnCerrar.Click
         ' Dispose closes the form and releases its controls, so this instance cannot be shown
         ' again.
         Me.Dispose()
     End Sub
 
 #Region "TECLADO"
-    Private Sub txtTexto_Click(sender As System.Object, e As System.EventArgs) Handles txtVia.Click, txtNombreComercial.Click, txtDireccion.Click, txtNombre.Click, txtCif.Click, txtWeb.Click, txtEmail.Click, txtPais.Click, txtEmailServidorImap.Click,
+    Private Sub txtTexto_Click(sender As System.Object, e As System.EventArgs) Handles txtVia.Click, txtNombreComercial.Click, txtDireccion.Click, txtNombre.Click, txtCif.Click, txtWeb.Click, txtEmail.Click, txtPais.Click, txtEmailServidorImap.Click, txtEmailServidor.Click, txtEmailContraseña.Click, txtRgseaa.Click,
         txtProvincia.Click, txtMunicipio.Click, txtPiso.Click, txtEsc.Click, txtPuerta.Click, txtNumero.Click, txtApellido2.Click, txtApellido1.Click
         ' With the alphabetic keyboard switched off, a click does nothing and the field is typed
         ' into directly.

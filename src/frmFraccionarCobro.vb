@@ -270,14 +270,14 @@ Public Class frmFraccionarCobro
         Dim tCuenta As Double = 0
         Dim tCobro As Double
 
-        For x = 0 To lvNota.Items.Count - 1
+        For x As Integer = 0 To lvNota.Items.Count - 1
             Dim t As Double = lvNota.Items(x).SubItems(4).Text
             tCuenta = tCuenta + t
         Next
         lbCuenta.Text = FormatNumber(tCuenta)
 
         tCobro = 0
-        For x = 0 To lvDevolucion.Items.Count - 1
+        For x As Integer = 0 To lvDevolucion.Items.Count - 1
             Dim t As Double = lvDevolucion.Items(x).SubItems(4).Text
             tCobro = tCobro + t
         Next

@@ -3,7 +3,7 @@ Public Class frmListadoPedidosLlevar
     Friend Sub cargarDatos()
         tbPedidos = consultar("SELECT ing_pedidos.id, ing_pedidos.fecha, ing_pedidos.hora, ing_pedidos.nombre, ing_pedidos.comentarios, ing_pedidos.telefono, rrhh_personal.nombre personal
 FROM ing_pedidos JOIN rrhh_personal ON ing_pedidos.idpersonal=rrhh_personal.id 
-ORDER BY ing_pedidos.fecha, ing_pedidos.hora", rs:=bdEmpresaServer)
+ORDER BY ing_pedidos.fecha, ing_pedidos.hora", baseDatos:=bdEmpresaServer)
 
         lvPedidos.Items.Clear()
         For i = 0 To tbPedidos.Rows.Count - 1
@@ -30,7 +30,7 @@ ORDER BY ing_pedidos.fecha, ing_pedidos.hora", rs:=bdEmpresaServer)
 
         Dim tbPartidas = consultar("SELECT ing_facturaspartidas.id, ing_facturaspartidas.cantidad, alm_productos.concepto, ing_facturaspartidas.comentarios
 FROM ing_facturas JOIN ing_facturaspartidas ON ing_facturas.id=ing_facturaspartidas.idfactura JOIN alm_productos ON ing_facturaspartidas.idProducto=alm_productos.id
-WHERE ing_facturas.idpedido=" & lbId.Text & "", rs:=bdEmpresaServer)
+WHERE ing_facturas.idpedido=" & lbId.Text & "", baseDatos:=bdEmpresaServer)
         lvListado.Items.Clear()
         For i = 0 To tbPartidas.Rows.Count - 1
             lvListado.Items.Add(tbPartidas.Rows(i)("id"))
@@ -67,11 +67,11 @@ WHERE ing_facturas.idpedido=" & lbId.Text & "", rs:=bdEmpresaServer)
     Friend Sub eliminarPedido()
         ' The invoice id is read into tbExiste before ing_facturas is deleted, so the later delete
         ' of its lines can still find it; only the first matching invoice's id is used.
-        execSql("DELETE FROM ing_pedidos WHERE id=" & lbId.Text & "", rs:=bdEmpresaServer)
-        Dim tbExiste = consultar("SELECT * FROM  ing_facturas WHERE idpedido=" & lbId.Text & "", rs:=bdEmpresaServer)
+        execSql("DELETE FROM ing_pedidos WHERE id=" & lbId.Text & "", baseDatos:=bdEmpresaServer)
+        Dim tbExiste = consultar("SELECT * FROM  ing_facturas WHERE idpedido=" & lbId.Text & "", baseDatos:=bdEmpresaServer)
         If tbExiste.Rows.Count > 0 Then
-            execSql("DELETE FROM ing_facturas WHERE idpedido=" & lbId.Text & "", rs:=bdEmpresaServer)
-            execSql("DELETE FROM ing_facturaspartidas WHERE idfactura=" & tbExiste.Rows(0)("id") & "", rs:=bdEmpresaServer)
+            execSql("DELETE FROM ing_facturas WHERE idpedido=" & lbId.Text & "", baseDatos:=bdEmpresaServer)
+            execSql("DELETE FROM ing_facturaspartidas WHERE idfactura=" & tbExiste.Rows(0)("id") & "", baseDatos:=bdEmpresaServer)
             limpiar()
         End If
         cargarDatos()

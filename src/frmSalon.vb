@@ -23,7 +23,7 @@ Public Class frmSalon
     Private Sub cargarMesas(idSalon As Integer)
         Dim dtMesas As DataTable = consultar("SELECT * FROM lcl_mesas WHERE idsalon=" & idSalon & "", bdEmpresaServer)
         For i = 0 To dtMesas.Rows.Count - 1
-            Dim pathRotarImagen As String = My.Application.Info.DirectoryPath + "\mesas\" & dtMesas.Rows(i).Item("idmesa")
+            Dim pathRotarImagen As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "mesas", dtMesas.Rows(i).Item("idmesa"))
 
             ' Width is 50 px per unit of tamaño, and height keeps the image's aspect ratio. For
             ' example, tamaño 1.5 with a 100x200 image gives 75x150.

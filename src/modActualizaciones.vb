@@ -4,11 +4,11 @@ Imports System.ComponentModel
 
 Module modActualizaciones
 
-    Dim servidor As String = "203.0.113.10"
-    Dim puerto As Integer = 22
-    Dim usuario As String = "update_user"
-    Dim contraseña As String = "<PASSWORD>"
-    Dim directorio As String = "httpdocs/actualizaciones"
+    Dim servidor As String = My.Settings.servidorActualizaciones
+    Dim puerto As Integer = My.Settings.puertoActualizaciones
+    Dim usuario As String = My.Settings.usuarioActualizaciones
+    Dim contraseña As String = My.Settings.contraseñaActualizaciones
+    Dim directorio As String = My.Settings.directorioActualizaciones
 
     Function BuscarNuevaActualizacion(versionActual As String, fichero As String) As String
         Dim archivoActualiza As String = ""

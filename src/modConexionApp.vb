@@ -1,13 +1,13 @@
 Imports System.Data.OleDb
 
-Module modConexionApp
+Public NotInheritable Class modConexionApp
     ''' <summary>
     ''' One connection is shared by every call in this module; conexionBdApp must open it before
     ''' consultar or execSql run.
     ''' </summary>
-    Private conexion As New OleDbConnection
+    Private Shared conexion As New OleDbConnection
 
-    Public Sub conexionBdApp()
+    Public Shared Sub conexionBdApp()
         Dim cadenaConexion As String = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
             "Data Source=" & My.Application.Info.DirectoryPath & "\" & "base_app" & _
             ";Jet OLEDB:Database Password=<DB_PASSWORD>"
@@ -27,7 +27,7 @@ Module modConexionApp
         End Try
     End Sub
 
-    Public Function consultar(sql As String) As DataTable
+    Public Shared Function consultar(sql As String) As DataTable
         Dim adapter As New OleDbDataAdapter
         Dim dt As New DataSet
 
@@ -38,12 +38,12 @@ Module modConexionApp
         Return dt.Tables(0)
     End Function
 
-    Public Sub execSql(sql As String)
+    Public Shared Sub execSql(sql As String)
         Dim cmd As New OleDbCommand(sql, conexion)
         cmd.ExecuteNonQuery()
     End Sub
 
-    Public Sub execSql(sql As String, ParamArray parametros() As Object)
+    Public Shared Sub execSql(sql As String, ParamArray parametros() As Object)
         Dim cmd As New OleDbCommand(sql, conexion)
 
         For Each valor As Object In parametros
@@ -53,4 +53,4 @@ Module modConexionApp
 
         cmd.ExecuteNonQuery()
     End Sub
-End Module
+End Class

@@ -18,10 +18,10 @@ Imports MilaLia.modEjecuciones
 Module modDespacho
     Private bdEmpDespacho As String
     Private idActividadDespacho, idUsuarioDespacho As Integer
-    Private servidorDespacho As String = "203.0.113.10"
-    Private usuarioDespacho As String = "<usuario>"
-    Private contraseñaDespacho As String = "<contraseña>"
-    Private puertoDespacho As Integer = 3306
+    Private servidorDespacho As String = My.Settings.servidorDespacho
+    Private usuarioDespacho As String = My.Settings.usuarioDespacho
+    Private contraseñaDespacho As String = My.Settings.contraseñaDespacho
+    Private puertoDespacho As Integer = My.Settings.puertoDespacho
     Private conexionServidorDespacho As New MySqlConnection
     ''' <summary>
     ''' Any open connection is closed first, because ADO.NET rejects a ConnectionString change on an

@@ -19,10 +19,24 @@ Module modEjecuciones
         If System.Diagnostics.Process.GetProcessesByName(nombreAplicacionCompleto).Length > 1 Then
             End
         End If
+        AddHandler Application.Idle, AddressOf rehabilitarVentanas
         ' Both connections are opened before the main form runs.
         modConexionApp.conexionBdApp()
         modConexionServer.conectar()
         Application.Run(frmPrincipal)
+    End Sub
+
+    ''' <summary>
+    ''' Mono deja deshabilitadas las ventanas de debajo cuando un diálogo modal se cierra con
+    ''' Me.Dispose() en lugar de Close. Con la cola libre se habilitan de nuevo las que no quedan
+    ''' bajo el último diálogo modal abierto.
+    ''' </summary>
+    Private Sub rehabilitarVentanas(sender As Object, e As EventArgs)
+        Dim ventanas As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim desde As Integer = Math.Max(0, ventanas.FindLastIndex(Function(f) f.Modal))
+        For i As Integer = desde To ventanas.Count - 1
+            If Not ventanas(i).Enabled Then ventanas(i).Enabled = True
+        Next
     End Sub
 
     Private Function textoSql(valor As String) As String

@@ -465,4 +465,28 @@ Module modFunciones_comunes
             Return True
         End If
     End Function
+
+    ''' <summary>
+    ''' Fills txtDesde and txtHasta with the first and last day (dd/MM, the year is shown apart) of
+    ''' the month or quarter chosen in txtMes; ejercicio decides the end of February. The empty item
+    ''' leaves both boxes as they are.
+    ''' </summary>
+    Friend Sub FECHASDEMES(txtMes As ComboBox, txtDesde As TextBox, txtHasta As TextBox, ejercicio As Integer)
+        Dim meses() As String = {"Enero", "Febrero", "Marzo", "Abril", "Mayo", "Junio", "Julio", "Agosto", "Septiembre", "Octubre", "Noviembre", "Diciembre"}
+        Dim mesDesde, mesHasta As Integer
+
+        If txtMes.Text = "" Then Exit Sub
+
+        If txtMes.Text.EndsWith("Trimestre") Then
+            ' "2º Trimestre" gives months 4 to 6.
+            mesHasta = CInt(txtMes.Text.Substring(0, 1)) * 3
+            mesDesde = mesHasta - 2
+        Else
+            mesDesde = Array.IndexOf(meses, txtMes.Text) + 1
+            mesHasta = mesDesde
+        End If
+
+        txtDesde.Text = "01/" & Format(mesDesde, "00")
+        txtHasta.Text = Format(Date.DaysInMonth(ejercicio, mesHasta), "00") & "/" & Format(mesHasta, "00")
+    End Sub
 End Module

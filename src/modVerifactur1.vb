@@ -78,7 +78,7 @@ Module modVerifactur1
         documentoXml.Flush()
         documentoXml.Close()
 
-        Dim respuestaSolicitudAeat As String = modClienteAeat.EnviarSolicitudConCertificado(ficheroXML, "https://prewww1.aeat.es/wlpl/TIKE-CONT/ws/SistemaFacturacion/VerifactuSOAP", iDEmisorFactura)
+        Dim respuestaSolicitudAeat As String = modClienteAeat.EnviarSolicitudConCertificado(ficheroXML, My.Settings.urlVerifactu, iDEmisorFactura)
         Dim estadoEnvio As String = procesarRespuestaAeat(respuestaSolicitudAeat)
 
         ' The reply text separates "Label: value" fields with vbCrLf. "Estado del envío:" does not
@@ -296,7 +296,7 @@ Module modVerifactur1
     End Function
 
     Private Function getHashVerifactu(referencia As String) As String
-        Using sha256 = SHA256.Create()
+        Using sha256 = System.Security.Cryptography.SHA256.Create()
             Dim bytes = System.Text.Encoding.UTF8.GetBytes(referencia)
             Dim hash = sha256.ComputeHash(bytes)
             ' The result is 64 uppercase hex characters, the shape the code-2000 regex expects in

@@ -43,6 +43,105 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://prewww1.aeat.es/wlpl/TIKE-CONT/ws/SistemaFacturacion/VerifactuSOAP")>  _
+        Public ReadOnly Property urlVerifactu() As String
+            Get
+                Return CType(Me("urlVerifactu"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("203.0.113.10")>  _
+        Public ReadOnly Property servidorActualizaciones() As String
+            Get
+                Return CType(Me("servidorActualizaciones"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("22")>  _
+        Public ReadOnly Property puertoActualizaciones() As Integer
+            Get
+                Return CType(Me("puertoActualizaciones"),Integer)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("update_user")>  _
+        Public ReadOnly Property usuarioActualizaciones() As String
+            Get
+                Return CType(Me("usuarioActualizaciones"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("<PASSWORD>")>  _
+        Public ReadOnly Property contraseñaActualizaciones() As String
+            Get
+                Return CType(Me("contraseñaActualizaciones"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("httpdocs/actualizaciones")>  _
+        Public ReadOnly Property directorioActualizaciones() As String
+            Get
+                Return CType(Me("directorioActualizaciones"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("203.0.113.10")>  _
+        Public ReadOnly Property servidorDespacho() As String
+            Get
+                Return CType(Me("servidorDespacho"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("<usuario>")>  _
+        Public ReadOnly Property usuarioDespacho() As String
+            Get
+                Return CType(Me("usuarioDespacho"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("<contraseña>")>  _
+        Public ReadOnly Property contraseñaDespacho() As String
+            Get
+                Return CType(Me("contraseñaDespacho"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("3306")>  _
+        Public ReadOnly Property puertoDespacho() As Integer
+            Get
+                Return CType(Me("puertoDespacho"),Integer)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://api.haddock.app")>  _
+        Public ReadOnly Property urlHaddock() As String
+            Get
+                Return CType(Me("urlHaddock"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

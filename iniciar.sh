@@ -1,0 +1,8 @@
+#!/bin/bash
+# Arranca el programa (bajo Xvfb si no hay pantalla) con los servidores de stubs/, en cultura es-ES.
+cd "$(dirname "$0")"
+dotnet build src -v q -nologo || exit 1
+bash stubs/servicios.sh || exit 1
+cd src/bin/Debug/net48
+export LANG=es_ES.UTF-8 MONO_IOMAP=all
+if [ -n "$DISPLAY" ]; then exec mono MilaLia.exe; else exec xvfb-run -a -s "-screen 0 1280x1024x24" mono MilaLia.exe; fi

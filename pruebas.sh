@@ -1,0 +1,14 @@
+#!/bin/bash
+# Compila el programa y sus pruebas, arranca los servidores de stubs/ (en su propia carpeta y
+# puerto) y pasa las pruebas con NUnit bajo Xvfb, en cultura es-ES. Termina con "N passed, N failed".
+cd "$(dirname "$0")"
+export MILALIA_DATOS=/tmp/milalia-pruebas MILALIA_PUERTO_DB=3307
+dotnet build tests/MilaLia.Tests -v q -nologo || exit 1
+bash stubs/servicios.sh || exit 1
+cd tests/MilaLia.Tests/bin/Debug/net48
+LANG=es_ES.UTF-8 MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
+  mono nunit3-console.exe MilaLia.Tests.dll --inprocess --domain=None --noheader --result=resultado.xml "$@"
+estado=$?
+cabecera=$(grep -m1 -o '<test-run [^>]*' resultado.xml)
+echo "$(echo "$cabecera" | grep -o ' passed="[0-9]*"' | tr -dc 0-9) passed, $(echo "$cabecera" | grep -o ' failed="[0-9]*"' | tr -dc 0-9) failed"
+exit $estado

@@ -1,0 +1,36 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>
+''' Typed wrapper over the embedded Crystal Reports layout for the ticket of a bill without a customer, with the Verifactu QR (prmQr).
+''' </summary>
+Public Class rptFacturaVerifactu
+    Inherits ReportClass
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rptFacturaVerifactu.rpt"
+        End Get
+        Set(value As String)
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return True
+        End Get
+        Set(value As Boolean)
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MilaLia.rptFacturaVerifactu.rpt"
+        End Get
+        Set(value As String)
+        End Set
+    End Property
+End Class

@@ -1,0 +1,18 @@
+' Antes de todas las pruebas los ajustes del programa apuntan a los servidores de esta máquina que
+' arranca stubs/servicios.sh, igual que hace iniciar.sh con MilaLia.exe.config.
+<SetUpFixture>
+Public Class Entorno
+    <OneTimeSetUp>
+    Public Sub ApuntarAEstaMaquina()
+        Dim ajustes = Global.MilaLia.My.MySettings.Default
+        ajustes("servidorActualizaciones") = "127.0.0.1"
+        ajustes("puertoActualizaciones") = CInt(If(Environment.GetEnvironmentVariable("MILALIA_PUERTO_SFTP"), "2222"))
+        ajustes("usuarioActualizaciones") = "milalia"
+        ajustes("contraseñaActualizaciones") = "milalia"
+        ajustes("directorioActualizaciones") = "actualizaciones"
+        ajustes("servidorDespacho") = "127.0.0.1"
+        ajustes("puertoDespacho") = CInt(PuertoDb)
+        ajustes("usuarioDespacho") = UsuarioDb
+        ajustes("contraseñaDespacho") = UsuarioDb
+    End Sub
+End Class
