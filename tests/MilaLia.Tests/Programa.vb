@@ -7,6 +7,68 @@ Public Module Programa
     Public ReadOnly PuertoDb As String = If(Environment.GetEnvironmentVariable("MILALIA_PUERTO_DB"), "3306")
     Public Const UsuarioDb As String = "milalia"
 
+    Friend ReadOnly Property Formularios As Global.MilaLia.My.MyProject.MyForms
+        Get
+            Return Global.MilaLia.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Primer arranque desde Sub main sobre una carpeta y un servidor vacíos, contestando como el
+    ''' usuario: conexión al MariaDB de las pruebas y una primera empresa. Cierra la pantalla
+    ''' principal al mostrarse; devuelve cuántos salones y grupos mostraba.
+    ''' </summary>
+    Public Function PrimerArranque() As Integer()
+        File.Delete(Path.Combine(Carpeta, "base_app"))
+        For Each fila As DataRow In Consulta("SHOW DATABASES LIKE 'gtd\_%'").Rows
+            Consulta("DROP DATABASE `" & fila(0) & "`")
+        Next
+        BorrarImpresos()
+        Pantalla.Vaciar()
+        Pantalla.AlAbrir(Of frmEditarConexion)(
+            Sub(f)
+                f.txtServidor.Text = "127.0.0.1"
+                f.txtPuerto.Text = PuertoDb
+                f.txtUsuario.Text = UsuarioDb
+                f.txtContraseña.Text = UsuarioDb
+                f.btnAceptar.PerformClick()
+            End Sub)
+        Pantalla.AlAbrir(Of frmEditarEmpresa)(
+            Sub(f)
+                f.txtNombreComercial.Text = "Bar La Plaza"
+                f.txtNombre.Text = "Ana"
+                f.txtApellido1.Text = "Pérez"
+                f.txtCif.Text = "12345678Z"
+                f.txtMunicipio.Text = "Madrid"
+                f.btnAceptar.PerformClick()
+            End Sub)
+        Dim vistos(1) As Integer
+        Pantalla.AlAbrir(Of frmPrincipal)(
+            Sub(f)
+                vistos(0) = f.pnSalones.Controls.Count
+                vistos(1) = f.pnProductos.Controls.Count
+                Pantalla.Cerrar(f)
+            End Sub)
+        modEjecuciones.main()
+        Return vistos
+    End Function
+
+    ''' <summary>
+    ''' La pantalla principal del programa ya arrancado (con el primer arranque hecho si hace falta).
+    ''' Una pantalla nueva no arranca otra escucha de comandas: la del primer arranque sigue viva.
+    ''' </summary>
+    Public Function Principal() As frmPrincipal
+        If modComunes.RWEMPRESA Is Nothing Then PrimerArranque()
+        Dim f = Formularios.frmPrincipal
+        If Not f.Visible Then
+            f.tareaComandas = True
+            f.Show()
+            Esperar(Function() f.Visible)
+        End If
+        Application.DoEvents()
+        Return f
+    End Function
+
     ''' <summary>Consulta directa al servidor, para comprobar lo que el programa dejó escrito.</summary>
     Public Function Consulta(sql As String, Optional baseDatos As String = "") As DataTable
         Dim tabla As New DataTable
