@@ -4,5 +4,7 @@ cd "$(dirname "$0")"
 dotnet build src -v q -nologo || exit 1
 bash stubs/servicios.sh || exit 1
 cd src/bin/Debug/net48
+# Verifactu va al sustituto de la AEAT de stubs/ en esta máquina.
+sed -i '/name="urlVerifactu"/{n;s|<value>.*</value>|<value>http://127.0.0.1:'"${MILALIA_PUERTO_AEAT:-8081}"'/wlpl/TIKE-CONT/ws/SistemaFacturacion/VerifactuSOAP</value>|}' MilaLia.exe.config
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 if [ -n "$DISPLAY" ]; then exec mono MilaLia.exe; else exec xvfb-run -a -s "-screen 0 1280x1024x24" mono MilaLia.exe; fi

@@ -365,9 +365,10 @@ Module modVerifactur1
                              String.Format("Estado: {0}", estadoRegistro)
 
                     If Not String.IsNullOrEmpty(errorCodigo) Then
-                        ' For code 2000, the regex pulls the 64-hex fingerprint out of the
-                        ' description and reports it as "Huella correcta". If the pattern is not
-                        ' found, nothing is added.
+                        ' A rejection is written as an "Error:" line, the form emitirFacturas reads
+                        ' into errorVerifactu. For code 2000, the regex pulls the 64-hex fingerprint
+                        ' out of the description and reports it as "Huella correcta". If the pattern
+                        ' is not found, nothing is added.
                         If errorCodigo = "2000" Then
                             ' Caso especial: se incluye la huella calculada
                             Dim patternHuella As String = "Huella calculada:\s*([A-Fa-f0-9]{64})"
@@ -375,10 +376,10 @@ Module modVerifactur1
                             Dim match = regex.Match(errorDescripcion)
 
                             If match.Success Then
-                                respuesta &= vbCrLf & String.Format("Huella correcta: {0}", match.Groups(1).Value)
+                                respuesta &= vbCrLf & String.Format("Error: ({0}) Huella correcta: {1}", errorCodigo, match.Groups(1).Value)
                             End If
                         Else
-                            respuesta &= vbCrLf & String.Format("Error ({0}): {1}", errorCodigo, errorDescripcion)
+                            respuesta &= vbCrLf & String.Format("Error: ({0}) {1}", errorCodigo, errorDescripcion)
                         End If
                     End If
                 Next

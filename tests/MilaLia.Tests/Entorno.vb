@@ -14,5 +14,6 @@ Public Class Entorno
         ajustes("puertoDespacho") = CInt(PuertoDb)
         ajustes("usuarioDespacho") = UsuarioDb
         ajustes("contraseñaDespacho") = UsuarioDb
+        ajustes("urlVerifactu") = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("MILALIA_PUERTO_AEAT"), "8081") & "/wlpl/TIKE-CONT/ws/SistemaFacturacion/VerifactuSOAP"
     End Sub
 End Class
