@@ -29,7 +29,9 @@ Module modEjecuciones
     ''' <summary>
     ''' Mono deja deshabilitadas las ventanas de debajo cuando un diálogo modal se cierra con
     ''' Me.Dispose() en lugar de Close. Con la cola libre se habilitan de nuevo las que no quedan
-    ''' bajo el último diálogo modal abierto.
+    ''' bajo el último diálogo modal abierto. Y si el diálogo se liberó desde otro abierto encima
+    ''' (frmMensaje llamando a eliminar), su bucle modal no acaba nunca: se le da en su lugar una
+    ''' ventana oculta, que Mono toma por cerrada, y el ShowDialog vuelve.
     ''' </summary>
     Private Sub rehabilitarVentanas(sender As Object, e As EventArgs)
         Dim ventanas As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
@@ -37,6 +39,18 @@ Module modEjecuciones
         For i As Integer = desde To ventanas.Count - 1
             If Not ventanas(i).Enabled Then ventanas(i).Enabled = True
         Next
+
+        Dim tipoHilo As Type = GetType(Application).GetNestedType("MWFThread", Reflection.BindingFlags.NonPublic)
+        If tipoHilo Is Nothing Then Exit Sub
+        Dim miembros = Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim hilo As Object = tipoHilo.GetProperty("Current", miembros).GetValue(Nothing)
+        Dim contexto As ApplicationContext = tipoHilo.GetProperty("Context", miembros).GetValue(hilo)
+        If contexto IsNot Nothing AndAlso contexto.MainForm IsNot Nothing AndAlso contexto.MainForm.IsDisposed Then
+            Dim sustituto As New Form
+            Dim ventanaCreada As IntPtr = sustituto.Handle
+            contexto.MainForm = sustituto
+            If ventanas.Count > 0 Then ventanas(0).BeginInvoke(New MethodInvoker(Sub() Return))
+        End If
     End Sub
 
     Private Function textoSql(valor As String) As String
