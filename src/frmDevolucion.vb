@@ -4,9 +4,15 @@ Imports MySql.Data.MySqlClient
 ''' row can move between them by copying its texts.
 ''' </summary>
 Public Class frmDevolucion
+    ''' <summary>
+    ''' Lines of the invoice as sold, kept for the IVA of each returned product.
+    ''' </summary>
+    Dim tbPartidas As DataTable
+
     Friend Sub cargarDatos()
         ' Val yields 0 when lbIdFactura holds no number, so the query then asks for invoice 0.
         Dim rs As DataTable = modConexionServer.consultar("SELECT ing_facturaspartidas.*, alm_productos.concepto FROM ing_facturaspartidas JOIN alm_productos ON ing_facturaspartidas.idProducto=alm_productos.id WHERE ing_facturaspartidas.idfactura=" & CLng(Val(lbIdFactura.Text)) & "", modConexionServer.bdEmpresaServer)
+        tbPartidas = rs
         For i As Integer = 0 To rs.Rows.Count - 1
             With lvNota
                 ' Rows are addressed by the loop index, so lvNota must be empty before this runs.
@@ -29,7 +35,6 @@ Public Class frmDevolucion
         Dim cantidad As Integer = 1
         Dim concepto As String = CStr(lvNota.Items(id).SubItems(2).Text)
         Dim precio As Double = CDbl(lvNota.Items(id).SubItems(3).Text)
-        Dim previo As Double = CDbl(lvNota.Items(id).SubItems(4).Text)
 
         Dim canOrigen As Integer = CInt(lvNota.Items(id).SubItems(1).Text)
         Dim cantidadRestante = canOrigen - cantidad
@@ -64,7 +69,7 @@ Public Class frmDevolucion
             .Items(n).SubItems.Add(FormatNumber(cantidad, -1))
             .Items(n).SubItems.Add(concepto)
             .Items(n).SubItems.Add(FormatNumber(precio, -1))
-            .Items(n).SubItems.Add(FormatNumber(previo, -1))
+            .Items(n).SubItems.Add(FormatNumber(cantidad * precio, -1))
         End With
     End Sub
 
@@ -77,7 +82,6 @@ Public Class frmDevolucion
         Dim cantidad As Integer = 1
         Dim concepto As String = CStr(lvDevolucion.Items(id).SubItems(2).Text)
         Dim precio As Double = CDbl(lvDevolucion.Items(id).SubItems(3).Text)
-        Dim previo As Double = CDbl(lvDevolucion.Items(id).SubItems(4).Text)
 
         Dim canOrigen As Integer = CInt(lvDevolucion.Items(id).SubItems(1).Text)
         Dim cantidadRestante = canOrigen - cantidad
@@ -107,7 +111,7 @@ Public Class frmDevolucion
             .Items(n).SubItems.Add(FormatNumber(cantidad, -1))
             .Items(n).SubItems.Add(concepto)
             .Items(n).SubItems.Add(FormatNumber(precio, -1))
-            .Items(n).SubItems.Add(FormatNumber(previo, -1))
+            .Items(n).SubItems.Add(FormatNumber(cantidad * precio, -1))
         End With
     End Sub
 
@@ -123,8 +127,10 @@ Public Class frmDevolucion
             Dim concepto As String = CStr(lvDevolucion.Items(index).SubItems(2).Text)
             Dim precio As Double = CDbl(lvDevolucion.Items(index).SubItems(3).Text)
             Dim Total As Double = CDbl(-lvDevolucion.Items(index).SubItems(4).Text)
-            ' Rows in frmPrincipal.lvNota carry four columns beyond these five: the negated
-            ' quantity again, two zeros and an empty string.
+            Dim iva As Double = tbPartidas.Select("idProducto=" & idProducto)(0)("iva")
+            ' Rows in frmPrincipal.lvNota carry five columns beyond these five, in its order: the
+            ' negated quantity again as printed, none charged, no comment, no course and the IVA
+            ' the line was sold with.
             With frmPrincipal.lvNota
                 .Items.Add(idProducto)
                 .Items(.Items.Count - 1).SubItems.Add(FormatNumber(cantidad, -1))
@@ -133,21 +139,24 @@ Public Class frmDevolucion
                 .Items(.Items.Count - 1).SubItems.Add(FormatNumber(Total, -1))
                 .Items(.Items.Count - 1).SubItems.Add(FormatNumber(cantidad, -1))
                 .Items(.Items.Count - 1).SubItems.Add(FormatNumber(0, -1))
-                .Items(.Items.Count - 1).SubItems.Add(FormatNumber(0, -1))
                 .Items(.Items.Count - 1).SubItems.Add("")
+                .Items(.Items.Count - 1).SubItems.Add(0)
+                .Items(.Items.Count - 1).SubItems.Add(FormatNumber(iva, -1))
             End With
         Next
 
         ' The total is recalculated once, after all returned lines are added.
         frmPrincipal.calcularTotal()
 
-        ' lbDestino must be read here, before frmListadoVentas is disposed below.
+        ' lbDestino must be read here, before frmListadoVentas is closed below.
         If frmListadoVentas.lbDestino.Text = "configuracion" Then
             frmConfiguracion.cerrarConfiguracion = True
         End If
-        frmVentaVista.Dispose()
-        frmListadoVentas.Dispose()
-        frmImformes.Dispose()
+        ' Close, not Dispose: under Mono a modal form disposed from a dialog opened over it never
+        ' leaves its ShowDialog. frmVentaVista disposes itself once this returns.
+        frmVentaVista.Close()
+        frmListadoVentas.Close()
+        frmImformes.Close()
 
         MyBase.Dispose()
     End Sub

@@ -256,8 +256,6 @@ Public Class frmZ
 
         'listo los datos.
         Me.lvZ.Items.Clear()
-        ' This report does not set the cash, card and total labels, so those keep the values of
-        ' the previously shown report.
         Dim total, total_n As Double
 
         For y As Integer = 0 To Me.tbZ.Rows.Count - 1
@@ -271,7 +269,20 @@ Public Class frmZ
                 total += total_n
             End With
         Next
-        Console.WriteLine(total)
+
+        ' Payments are not kept per product, so card is the day's card payments and the rest of
+        ' the total counts as cash, as in the sales history.
+        conectar()
+        conexionServidor.ChangeDatabase(bdEmpresaServer)
+        Dim cmd As New MySqlCommand("SELECT SUM(ing_facturascobros.cobrado) FROM ing_facturas JOIN ing_facturascobros ON ing_facturas.id = ing_facturascobros.idfactura WHERE ing_facturas.fecha = @fecha AND ing_facturascobros.formaCobro = 'TARJETA'", conexionServidor)
+        cmd.Parameters.AddWithValue("@fecha", f)
+        Dim suma As Object = cmd.ExecuteScalar()
+        conexionServidor.Close()
+        Dim tarjeta As Double = If(IsDBNull(suma), 0, suma)
+
+        lbEfectivo.Text = FormatNumber(total - tarjeta)
+        lbTarjeta.Text = FormatNumber(tarjeta)
+        lbTotal.Text = FormatNumber(total)
     End Sub
 
     ''' <summary>
