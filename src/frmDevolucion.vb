@@ -148,15 +148,13 @@ Public Class frmDevolucion
         ' The total is recalculated once, after all returned lines are added.
         frmPrincipal.calcularTotal()
 
-        ' lbDestino must be read here, before frmListadoVentas is closed below.
+        ' lbDestino must be read here, before frmListadoVentas is disposed below.
         If frmListadoVentas.lbDestino.Text = "configuracion" Then
             frmConfiguracion.cerrarConfiguracion = True
         End If
-        ' Close, not Dispose: under Mono a modal form disposed from a dialog opened over it never
-        ' leaves its ShowDialog. frmVentaVista disposes itself once this returns.
-        frmVentaVista.Close()
-        frmListadoVentas.Close()
-        frmImformes.Close()
+        frmVentaVista.Dispose()
+        frmListadoVentas.Dispose()
+        frmImformes.Dispose()
 
         MyBase.Dispose()
     End Sub

@@ -15,10 +15,6 @@ Public Class frmListadoVentas
     Dim tbFacturas As DataTable
 
     Friend Sub cargarListado()
-        ' Invoices can only be deleted when the list is opened from the configuration screen. Set
-        ' here, as the callers set lbDestino before loading, because a closed list may be reused.
-        btnEliminar.Visible = (lbDestino.Text = "configuracion")
-
         Dim desde As String = filtradoFechaDesde
         Dim hasta As String = filtradoFechaHasta
         If chHoy.Checked Then
@@ -93,6 +89,11 @@ WHERE ing_facturas.numero<>0 AND ing_facturas.fecha BETWEEN @desde AND @hasta"
         lbEfectivo.Text = FormatNumber(efectivo)
         lbTarjeta.Text = FormatNumber(tarjeta)
         lbTotal.Text = FormatNumber(total)
+    End Sub
+
+    Private Sub frmListadoVentas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Invoices can only be deleted when the list is opened from the configuration screen.
+        btnEliminar.Visible = (lbDestino.Text = "configuracion")
     End Sub
 
     Private Sub chHoy_CheckedChanged(sender As Object, e As EventArgs) Handles chHoy.CheckedChanged
