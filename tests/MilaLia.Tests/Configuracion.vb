@@ -1,0 +1,306 @@
+Imports System.Reflection
+
+' Pantallas de configuración (issue 9), abiertas con el botón Configuración de la pantalla
+' principal (tras frmLogin cuando algún empleado tiene clave): personal, salones y mesas, grupos y
+' combinaciones, productos, clientes y modelo de impresora del cajón. Cada prueba comprueba lo que
+' queda escrito y cómo lo usa después la pantalla principal.
+<TestFixture, Apartment(Threading.ApartmentState.STA)>
+Public Class Configuracion
+    Private f As frmPrincipal
+    Private bd As String
+    Private idMesa, idCamarero As Integer
+
+    <OneTimeSetUp>
+    Public Sub Preparar()
+        f = Principal()
+        bd = bdEmpresaServer
+        Consulta("INSERT INTO lcl_salones (nombre) VALUES ('Barra')", bd)
+        Consulta("INSERT INTO lcl_mesas (idsalon, idmesa, nombre, x, y) SELECT MAX(id), 1, 'B1', 10, 10 FROM lcl_salones", bd)
+        idMesa = Valor("SELECT MAX(id) FROM lcl_mesas", bd)
+        Consulta("INSERT INTO rrhh_personal (nombre, telefono) VALUES ('Camarero', '')", bd)
+        idCamarero = Valor("SELECT MAX(id) FROM rrhh_personal", bd)
+        f.limpiarTodo()
+    End Sub
+
+    <SetUp>
+    Public Sub Limpiar()
+        Pantalla.Vaciar()
+    End Sub
+
+    ' Abre Configuración desde la pantalla principal (con la clave del primer empleado que la
+    ' tenga, si alguno la tiene), pulsa el botón elegido (lo que haga la prueba en la pantalla que
+    ' abre va ya en la cola) y cierra Configuración, con lo que la pantalla principal se recarga.
+    Private Sub Configurar(boton As Func(Of frmConfiguracion, Button))
+        Dim clave = Consulta("SELECT id, clave FROM rrhh_personal WHERE clave<>'' AND papelera=False ORDER BY nombre LIMIT 1", bd)
+        If clave.Rows.Count > 0 Then
+            AlAbrir(Of frmLogin)(Sub(l)
+                                     l.txtPersonal.SelectedValue = clave.Rows(0)("id")
+                                     l.txtClave.Text = clave.Rows(0)("clave")
+                                     l.btnAceptar.PerformClick()
+                                 End Sub)
+        End If
+        AlAbrir(Of frmConfiguracion)(Sub(c)
+                                         boton(c).PerformClick()
+                                         Pulsar(c.btnCerrar)
+                                     End Sub)
+        Pulsar(f.btnConfiguracion)
+        Assert.AreEqual(0, Pendientes, "quedaron pantallas sin abrir")
+    End Sub
+
+    ' Pulsa un botón de una pantalla que puede acabar de volver de un diálogo: Mono la rehabilita
+    ' cuando la interfaz queda libre (Application.Idle), que aquí no llega mientras corre la acción.
+    Private Sub Pulsar(b As Button)
+        Esperar(Function()
+                    Application.RaiseIdle(EventArgs.Empty)
+                    Return b.CanSelect
+                End Function, 10)
+        b.PerformClick()
+    End Sub
+
+    ' Lo que hace el usuario con el ratón donde no hay PerformClick (filas, imágenes, etiquetas).
+    Private Sub Raton(control As Control, evento As String, Optional e As EventArgs = Nothing)
+        GetType(Control).GetMethod("On" & evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {If(e, EventArgs.Empty)})
+    End Sub
+
+    Private Sub ElegirFila(lista As ListView, columna As Integer, texto As String, Optional doble As Boolean = False)
+        lista.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(columna).Text.Trim() = texto).Selected = True
+        Raton(lista, "Click")
+        If doble Then Raton(lista, "DoubleClick")
+    End Sub
+
+    Private Function Boton(panel As Control, texto As String) As Button
+        Dim botones = panel.Controls.OfType(Of Button).Where(Function(b) b.Text = texto).ToList()
+        Assert.AreEqual(1, botones.Count, texto & " entre " & String.Join(", ", panel.Controls.OfType(Of Button).Select(Function(b) b.Text)))
+        Return botones(0)
+    End Function
+
+    ' La mesa de la barra, libre, con lo pedido desde la pantalla principal y el camarero elegido:
+    ' quedan a la vista sus botones de cuenta y cobro.
+    Private Sub Pedir(grupo As String, ParamArray productos() As String)
+        Consulta("UPDATE lcl_mesas SET estado='', idFactura=0 WHERE id=" & idMesa, bd)
+        f.limpiarTodo()
+        f.cargarMesaSalon(idMesa)
+        Pulsar(Boton(f.pnProductos, grupo))
+        For Each producto In productos
+            Pulsar(Boton(f.pnProductos, producto))
+        Next
+        Pulsar(CType(f.pnPersonal.Controls(CStr(idCamarero)), Button))
+    End Sub
+
+    <Test>
+    Public Sub PersonalSeAñadeModificaOrdenaYBorraYLaPantallaPrincipalLoSigue()
+        Dim arriba As String = ""
+        AlAbrir(Of frmListadoPersonal)(
+            Sub(l)
+                For Each nombre In {"Marta", "Pedro"}
+                    AlAbrir(Of frmEditarPersonal)(Sub(p)
+                                                      p.txtNombre.Text = nombre
+                                                      p.txtTelefono.Text = "600000000"
+                                                      p.BackColor = Color.Orange
+                                                      p.btnAceptar.PerformClick()
+                                                  End Sub)
+                    Pulsar(l.btnAñadir)
+                Next
+                AlAbrir(Of frmEditarPersonal)(Sub(p)
+                                                  Assert.AreEqual("600000000", p.txtTelefono.Text)
+                                                  p.txtTelefono.Text = "611222333"
+                                                  p.BackColor = Color.Plum
+                                                  p.btnAceptar.PerformClick()
+                                              End Sub)
+                ElegirFila(l.lvListado, 1, "Pedro")
+                Pulsar(l.btnModificar)
+                AlAbrir(Of frmEditarPersonal)(Sub(p) p.btnEliminar.PerformClick())
+                AlAbrir(Of frmMensaje)(Sub(m) m.btnSi.PerformClick())
+                ElegirFila(l.lvListado, 1, "Marta", True)
+                ' Pedro sube por encima del de arriba; el orden se guarda al cerrar.
+                ElegirFila(l.lvListado, 1, "Pedro")
+                arriba = l.lvListado.Items(l.lvListado.SelectedIndices(0) - 1).SubItems(1).Text
+                Pulsar(l.btnSubirOrden)
+                Pulsar(l.btnCerrar)
+            End Sub)
+        Configurar(Function(c) c.btnPersonal)
+
+        Dim pedro = Consulta("SELECT * FROM rrhh_personal WHERE nombre='Pedro'", bd).Rows(0)
+        Assert.AreEqual("611222333", pedro("telefono"))
+        Assert.AreEqual(Color.Plum.ToArgb(), CInt(pedro("color")))
+        Assert.IsTrue(Valor("SELECT papelera FROM rrhh_personal WHERE nombre='Marta'", bd))
+        Dim botones = f.pnPersonal.Controls.OfType(Of Button).Select(Function(b) b.Text).ToList()
+        Assert.That(botones, Has.Member("Pedro").And.No.Member("Marta"))
+        Assert.Less(botones.IndexOf("Pedro"), botones.IndexOf(arriba))
+        Assert.AreEqual(Color.Plum.ToArgb(), Boton(f.pnPersonal, "Pedro").BackColor.ToArgb())
+    End Sub
+
+    <Test>
+    Public Sub LaClaveEquivocadaSeRechazaYConLaBuenaSeEntraEnConfiguracion()
+        Consulta("INSERT INTO rrhh_personal (nombre, telefono, clave) VALUES ('Encargada', '', '4321')", bd)
+        Dim id As Integer = Valor("SELECT MAX(id) FROM rrhh_personal", bd)
+        Dim usuario As String = ""
+        AlAbrir(Of frmLogin)(Sub(l)
+                                 l.txtPersonal.SelectedValue = id
+                                 l.txtClave.Text = "1111"
+                                 l.btnAceptar.PerformClick()
+                                 l.txtClave.Text = "4321"
+                                 l.btnAceptar.PerformClick()
+                             End Sub)
+        AlAbrir(Of frmConfiguracion)(Sub(c)
+                                         usuario = c.lbIdUsuario.Text
+                                         c.btnCerrar.PerformClick()
+                                     End Sub)
+        Pulsar(f.btnConfiguracion)
+
+        Assert.That(Mensajes, Has.Member("La clave no es correcta"))
+        Assert.AreEqual(CStr(id), usuario)
+    End Sub
+
+    <Test>
+    Public Sub UnSalonNuevoConTresMesasColocadasSeUsaDesdeLaPantallaPrincipal()
+        AlAbrir(Of frmListaSalones)(
+            Sub(l)
+                AlAbrir(Of frmEditarSalon)(Sub(s)
+                                               s.txtNombre.Text = "Jardín"
+                                               s.btnAceptar.PerformClick()
+                                           End Sub)
+                Pulsar(l.btnAñadirSalon)
+                l.lbSalones.SelectedIndex = l.lbSalones.FindStringExact("Jardín")
+                ' Cuatro mesas de los tipos 1, 2, 3 y 1; la segunda se arrastra y la cuarta se quita.
+                For Each tipo In {0, 1, 2, 0}
+                    Raton(l.flMesas.Controls(tipo), "Click")
+                Next
+                Dim mesa = l.pnPlano.Controls.Cast(Of Control).Single(Function(m) m.Name = "2")
+                Raton(mesa, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                Raton(mesa, "MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 305, 205, 0))
+                Raton(mesa, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 305, 205, 0))
+                Raton(l.pnPlano.Controls.Cast(Of Control).Single(Function(m) m.Name = "4"), "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                Pulsar(l.btnEliminarMesa)
+                Pulsar(l.btnCerrar)
+            End Sub)
+        Configurar(Function(c) c.btnSalones)
+
+        Dim idSalon As Integer = Valor("SELECT id FROM lcl_salones WHERE nombre='Jardín' AND papelera=False", bd)
+        Dim mesas = Consulta("SELECT * FROM lcl_mesas WHERE idsalon=" & idSalon & " ORDER BY nombre", bd)
+        Assert.AreEqual({"1", "2", "3"}, mesas.Rows.Cast(Of DataRow).Select(Function(m) CStr(m("nombre"))).ToArray())
+        Assert.AreEqual({1, 2, 3}, mesas.Rows.Cast(Of DataRow).Select(Function(m) CInt(m("idmesa"))).ToArray())
+        Assert.AreEqual({10, 310, 10}, mesas.Rows.Cast(Of DataRow).Select(Function(m) CInt(m("x"))).ToArray())
+        Assert.AreEqual({10, 210, 10}, mesas.Rows.Cast(Of DataRow).Select(Function(m) CInt(m("y"))).ToArray())
+        Assert.IsTrue(mesas.Rows.Cast(Of DataRow).All(Function(m) m("estado") = "" AndAlso m("idFactura") = 0))
+
+        ' El salón está en la pantalla principal; su plano muestra las tres mesas y la segunda se abre.
+        Dim vistas As New List(Of String)
+        AlAbrir(Of frmSalon)(Sub(s)
+                                 Dim etiquetas = s.pbPlano.Controls.Cast(Of Control).Select(Function(m) m.Controls(0)).ToList()
+                                 vistas.AddRange(etiquetas.Select(Function(e) e.Text & "@" & e.Parent.Left & "," & e.Parent.Top))
+                                 Raton(etiquetas.Single(Function(e) e.Text = "2"), "Click")
+                             End Sub)
+        Pulsar(Boton(f.pnSalones, "Jardín"))
+        Assert.AreEqual({"1@13,13", "2@415,281", "3@13,13"}, vistas.OrderBy(Function(v) v).ToArray())
+        Assert.AreEqual("Salon: Jardín - Mesa: 2", f.lbMesa.Text)
+    End Sub
+
+    <Test>
+    Public Sub UnGrupoNuevoQuedaConElGrupoConQueSeCombina()
+        AlAbrir(Of frmListaProductos)(
+            Sub(l)
+                AlAbrir(Of frmEditarGrupo)(Sub(g)
+                                               g.txtNombre.Text = "Salsas"
+                                               g.btnAceptar.PerformClick()
+                                           End Sub)
+                Pulsar(l.btnAñadirGrupo)
+                AlAbrir(Of frmListaGrupos)(Sub(g)
+                                               g.lvListado.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Salsas").Checked = True
+                                               g.btnAceptar.PerformClick()
+                                           End Sub)
+                AlAbrir(Of frmEditarGrupo)(Sub(g)
+                                               g.txtNombre.Text = "Tapas"
+                                               g.chVisible.Checked = True
+                                               g.BackColor = Color.Khaki
+                                               Pulsar(g.btnAddCombinacion)
+                                               Pulsar(g.btnAceptar)
+                                           End Sub)
+                Pulsar(l.btnAñadirGrupo)
+                ' Al volver a abrir Tapas se ve su combinación.
+                Dim combinaciones As New List(Of String)
+                AlAbrir(Of frmEditarGrupo)(Sub(g)
+                                               combinaciones.AddRange(g.lvCombinaciones.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+                                               g.btnCerrar.PerformClick()
+                                           End Sub)
+                ElegirFila(l.lvGrupos, 1, "Tapas")
+                Pulsar(l.btnModificarGrupo)
+                Assert.AreEqual({"Salsas"}, combinaciones.ToArray())
+                Pulsar(l.btnCerrar)
+            End Sub)
+        Configurar(Function(c) c.btnProductos)
+
+        Dim tapas = Consulta("SELECT * FROM alm_grupos WHERE concepto='Tapas'", bd).Rows(0)
+        Assert.IsTrue(tapas("visible"))
+        Assert.AreEqual(Color.Khaki.ToArgb(), CInt(tapas("color")))
+        Assert.AreEqual(Valor("SELECT id FROM alm_grupos WHERE concepto='Salsas'", bd),
+                        Valor("SELECT idCombinacion FROM alm_grupos_combinaciones WHERE idGrupo=" & tapas("id"), bd))
+    End Sub
+
+    <Test>
+    Public Sub ProductosNuevosYModificadosSeVendenDesdeLaPantallaPrincipalYElBorradoNo()
+        Consulta("INSERT INTO alm_grupos (concepto, impresora, visible) VALUES ('Raciones', '', 1)", bd)
+        Dim idGrupo As Integer = Valor("SELECT MAX(id) FROM alm_grupos", bd)
+        AlAbrir(Of frmListaProductos)(
+            Sub(l)
+                ElegirFila(l.lvGrupos, 1, "Raciones")
+                For Each producto In {"Croquetas|6,50", "Bravas|4,00", "Borrar|1,00"}
+                    AlAbrir(Of frmEditarProducto)(Sub(p)
+                                                      p.txtNombre.Text = producto.Split("|")(0)
+                                                      p.txtPrecio.Text = producto.Split("|")(1)
+                                                      p.btnAceptar.PerformClick()
+                                                  End Sub)
+                    Pulsar(l.btnAñadirProducto)
+                Next
+                AlAbrir(Of frmEditarProducto)(Sub(p)
+                                                  Assert.AreEqual("4,00", p.txtPrecio.Text)
+                                                  p.txtPrecio.Text = "4,50"
+                                                  p.btnAceptar.PerformClick()
+                                              End Sub)
+                ElegirFila(l.lvProductos, 1, "Bravas")
+                Pulsar(l.btnModificarProducto)
+                AlAbrir(Of frmEditarProducto)(Sub(p) p.btnEliminar.PerformClick())
+                AlAbrir(Of frmMensaje)(Sub(m) m.btnSi.PerformClick())
+                ElegirFila(l.lvProductos, 1, "Borrar", True)
+                Pulsar(l.btnCerrar)
+            End Sub)
+        Configurar(Function(c) c.btnProductos)
+
+        Dim productos = Consulta("SELECT concepto, precio_venta, tipoiva, papelera FROM alm_productos WHERE idgrupo=" & idGrupo & " ORDER BY orden", bd)
+        Assert.AreEqual({"Croquetas 6,50 False", "Bravas 4,50 False", "Borrar 1,00 True"},
+                        productos.Rows.Cast(Of DataRow).Select(Function(p) p("concepto") & " " & p("precio_venta") & " " & p("papelera")).ToArray())
+        Assert.IsTrue(productos.Rows.Cast(Of DataRow).All(Function(p) p("tipoiva") = RWEMPRESA("iva")))
+
+        Pedir("Raciones", "Croquetas", "Bravas")
+        Assert.That(f.pnProductos.Controls.OfType(Of Button).Select(Function(b) b.Text), Has.No.Member("Borrar"))
+        Pulsar(Boton(f.pnPersonal, "Cuenta"))
+        Dim factura = Consulta("SELECT * FROM ing_facturas ORDER BY id DESC LIMIT 1", bd).Rows(0)
+        Dim lineas = Consulta("SELECT alm_productos.concepto, ing_facturaspartidas.precio FROM ing_facturaspartidas JOIN alm_productos ON alm_productos.id=ing_facturaspartidas.idProducto WHERE idfactura=" & factura("id") & " ORDER BY precio DESC", bd)
+        Assert.AreEqual({"Croquetas 6,50", "Bravas 4,50"}, lineas.Rows.Cast(Of DataRow).Select(Function(p) p("concepto") & " " & p("precio")).ToArray())
+        Assert.AreEqual(11D, factura("importe"))
+    End Sub
+
+    <Test>
+    Public Sub UnProductoSinNombreOSinPrecioNoSeGuarda()
+        Dim abierto As Boolean
+        AlAbrir(Of frmListaProductos)(
+            Sub(l)
+                AlAbrir(Of frmEditarProducto)(Sub(p)
+                                                  p.txtPrecio.Text = "2,00"
+                                                  p.btnAceptar.PerformClick()
+                                                  p.txtNombre.Text = "Pan"
+                                                  p.txtPrecio.Text = ""
+                                                  p.btnAceptar.PerformClick()
+                                                  abierto = p.Visible
+                                                  p.btnCerrar.PerformClick()
+                                              End Sub)
+                Pulsar(l.btnAñadirProducto)
+                Pulsar(l.btnCerrar)
+            End Sub)
+        Configurar(Function(c) c.btnProductos)
+
+        Assert.AreEqual(2, Mensajes.Where(Function(m) m = "Es necesario que ponga el nombre y el precio").Count())
+        Assert.IsTrue(abierto)
+        Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM alm_productos WHERE concepto='Pan' OR concepto=''", bd)))
+    End Sub
+End Class
