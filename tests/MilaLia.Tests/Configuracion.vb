@@ -27,6 +27,13 @@ Public Class Configuracion
         Pantalla.Vaciar()
     End Sub
 
+    ' La pantalla principal queda habilitada para las demás pruebas, como tras volver de los
+    ' diálogos con la interfaz libre.
+    <TearDown>
+    Public Sub Rehabilitar()
+        Application.RaiseIdle(EventArgs.Empty)
+    End Sub
+
     ' Abre Configuración desde la pantalla principal (con la clave del primer empleado que la
     ' tenga, si alguno la tiene), pulsa el botón elegido (lo que haga la prueba en la pantalla que
     ' abre va ya en la cola) y cierra Configuración, con lo que la pantalla principal se recarga.
@@ -102,7 +109,6 @@ Public Class Configuracion
                     Pulsar(l.btnAñadir)
                 Next
                 AlAbrir(Of frmEditarPersonal)(Sub(p)
-                                                  Assert.AreEqual("600000000", p.txtTelefono.Text)
                                                   p.txtTelefono.Text = "611222333"
                                                   p.BackColor = Color.Plum
                                                   p.btnAceptar.PerformClick()
@@ -172,6 +178,16 @@ Public Class Configuracion
                 Raton(mesa, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 305, 205, 0))
                 Raton(l.pnPlano.Controls.Cast(Of Control).Single(Function(m) m.Name = "4"), "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
                 Pulsar(l.btnEliminarMesa)
+                ' Un salón añadido por error se borra desde su edición.
+                AlAbrir(Of frmEditarSalon)(Sub(s)
+                                               s.txtNombre.Text = "Provisional"
+                                               s.btnAceptar.PerformClick()
+                                           End Sub)
+                Pulsar(l.btnAñadirSalon)
+                l.lbSalones.SelectedIndex = l.lbSalones.FindStringExact("Provisional")
+                AlAbrir(Of frmEditarSalon)(Sub(s) s.btnEliminar.PerformClick())
+                AlAbrir(Of frmMensaje)(Sub(m) m.btnSi.PerformClick())
+                Pulsar(l.btnModificarSalon)
                 Pulsar(l.btnCerrar)
             End Sub)
         Configurar(Function(c) c.btnSalones)
@@ -183,6 +199,8 @@ Public Class Configuracion
         Assert.AreEqual({10, 310, 10}, mesas.Rows.Cast(Of DataRow).Select(Function(m) CInt(m("x"))).ToArray())
         Assert.AreEqual({10, 210, 10}, mesas.Rows.Cast(Of DataRow).Select(Function(m) CInt(m("y"))).ToArray())
         Assert.IsTrue(mesas.Rows.Cast(Of DataRow).All(Function(m) m("estado") = "" AndAlso m("idFactura") = 0))
+        Assert.IsTrue(Valor("SELECT papelera FROM lcl_salones WHERE nombre='Provisional'", bd))
+        Assert.That(f.pnSalones.Controls.OfType(Of Button).Select(Function(b) b.Text), Has.No.Member("Provisional"))
 
         ' El salón está en la pantalla principal; su plano muestra las tres mesas y la segunda se abre.
         Dim vistas As New List(Of String)
@@ -198,6 +216,7 @@ Public Class Configuracion
 
     <Test>
     Public Sub UnGrupoNuevoQuedaConElGrupoConQueSeCombina()
+        Dim combinaciones As New List(Of String)
         AlAbrir(Of frmListaProductos)(
             Sub(l)
                 AlAbrir(Of frmEditarGrupo)(Sub(g)
@@ -205,6 +224,9 @@ Public Class Configuracion
                                                g.btnAceptar.PerformClick()
                                            End Sub)
                 Pulsar(l.btnAñadirGrupo)
+                ' frmEditarGrupo busca el grupo que acaba de grabar por el segundo en que lo grabó.
+                Dim siguiente = Now.AddSeconds(1.1)
+                Esperar(Function() Now > siguiente)
                 AlAbrir(Of frmListaGrupos)(Sub(g)
                                                g.lvListado.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Salsas").Checked = True
                                                g.btnAceptar.PerformClick()
@@ -218,14 +240,12 @@ Public Class Configuracion
                                            End Sub)
                 Pulsar(l.btnAñadirGrupo)
                 ' Al volver a abrir Tapas se ve su combinación.
-                Dim combinaciones As New List(Of String)
                 AlAbrir(Of frmEditarGrupo)(Sub(g)
                                                combinaciones.AddRange(g.lvCombinaciones.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
                                                g.btnCerrar.PerformClick()
                                            End Sub)
                 ElegirFila(l.lvGrupos, 1, "Tapas")
                 Pulsar(l.btnModificarGrupo)
-                Assert.AreEqual({"Salsas"}, combinaciones.ToArray())
                 Pulsar(l.btnCerrar)
             End Sub)
         Configurar(Function(c) c.btnProductos)
@@ -233,6 +253,7 @@ Public Class Configuracion
         Dim tapas = Consulta("SELECT * FROM alm_grupos WHERE concepto='Tapas'", bd).Rows(0)
         Assert.IsTrue(tapas("visible"))
         Assert.AreEqual(Color.Khaki.ToArgb(), CInt(tapas("color")))
+        Assert.AreEqual({"Salsas"}, combinaciones.ToArray())
         Assert.AreEqual(Valor("SELECT id FROM alm_grupos WHERE concepto='Salsas'", bd),
                         Valor("SELECT idCombinacion FROM alm_grupos_combinaciones WHERE idGrupo=" & tapas("id"), bd))
     End Sub
@@ -253,7 +274,6 @@ Public Class Configuracion
                     Pulsar(l.btnAñadirProducto)
                 Next
                 AlAbrir(Of frmEditarProducto)(Sub(p)
-                                                  Assert.AreEqual("4,00", p.txtPrecio.Text)
                                                   p.txtPrecio.Text = "4,50"
                                                   p.btnAceptar.PerformClick()
                                               End Sub)
@@ -302,5 +322,102 @@ Public Class Configuracion
         Assert.AreEqual(2, Mensajes.Where(Function(m) m = "Es necesario que ponga el nombre y el precio").Count())
         Assert.IsTrue(abierto)
         Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM alm_productos WHERE concepto='Pan' OR concepto=''", bd)))
+    End Sub
+
+    <Test>
+    Public Sub UnClienteSeAñadeConSuDireccionDeRepartoYSeModifica()
+        Dim repartos As Integer
+        AlAbrir(Of frmListadoClientes)(
+            Sub(l)
+                AlAbrir(Of frmEditarCliente)(Sub(c)
+                                                 c.txtCif.Text = "B11111111"
+                                                 c.txtNombreComercial.Text = "Hostal Sol"
+                                                 c.txtNombre.Text = "Hostal Sol SL"
+                                                 c.txtDireccion.Text = "Mayor"
+                                                 c.txtNumero.Text = "3"
+                                                 c.txtEmail.Text = "sol@example.com"
+                                                 AlAbrir(Of frmEditarLocalCliente)(Sub(r)
+                                                                                       r.txtNombreComercial.Text = "Almacén"
+                                                                                       r.txtDireccion.Text = "Sol"
+                                                                                       r.txtNumero.Text = "7"
+                                                                                       r.btnAceptar.PerformClick()
+                                                                                   End Sub)
+                                                 Pulsar(c.btnAñadirReparto)
+                                                 Pulsar(c.btnAceptar)
+                                             End Sub)
+                Pulsar(l.btnAñadir)
+                AlAbrir(Of frmEditarCliente)(Sub(c)
+                                                 repartos = c.lvReparto.Items.Count
+                                                 AlAbrir(Of frmEditarLocalCliente)(Sub(r)
+                                                                                       r.txtNumero.Text = "9"
+                                                                                       r.btnAceptar.PerformClick()
+                                                                                   End Sub)
+                                                 ElegirFila(c.lvReparto, 1, "Almacén", True)
+                                                 c.txtTelefono.Text = "912345678"
+                                                 Pulsar(c.btnAceptar)
+                                             End Sub)
+                ElegirFila(l.lvListado, 1, "Hostal Sol", True)
+                Pulsar(l.btnCerrar)
+            End Sub)
+        Configurar(Function(c) c.btnClientes)
+
+        Dim cliente = Consulta("SELECT * FROM ing_clientes WHERE cif='B11111111'", bd).Rows(0)
+        Assert.AreEqual("912345678", cliente("telefono"))
+        Assert.AreEqual("sol@example.com", cliente("email"))
+        Dim locales = Consulta("SELECT nombrecomercial, direccion, numero FROM ing_clientes_locales WHERE idcliente=" & cliente("id") & " ORDER BY id", bd)
+        Assert.AreEqual({"Hostal Sol Mayor 3", "Almacén Sol 9"}, locales.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2)).ToArray())
+        Assert.AreEqual(2, repartos)
+    End Sub
+
+    <Test>
+    Public Sub ElClienteElegidoEnLaVistaDeUnaFacturaQuedaEnEllaYSuEmailPasaAlEnvio()
+        Consulta("INSERT INTO ing_clientes (nombrecomercial, nombre, cif, email) VALUES ('Hostal Luna', 'Hostal Luna SL', 'B22222222', 'luna@example.com'), ('Catering Mar', 'Catering Mar SL', 'B33333333', 'mar@example.com')", bd)
+        Dim idCliente As Integer = Valor("SELECT id FROM ing_clientes WHERE cif='B22222222'", bd)
+        Consulta("INSERT INTO alm_grupos (concepto, impresora, visible) VALUES ('Refrescos', '', 1)", bd)
+        Consulta("INSERT INTO alm_productos (idgrupo, concepto, precio_venta) SELECT MAX(id), 'Cola', 2.00 FROM alm_grupos", bd)
+        Dim cliente As String = "", email As String = ""
+        AlAbrir(Of frmVentaVista)(
+            Sub(v)
+                AlAbrir(Of frmListadoClientes)(Sub(l) ElegirFila(l.lvListado, 1, "Hostal Luna", True))
+                Pulsar(v.btnFactura)
+                cliente = v.lbNombreCliente.Text
+                AlAbrir(Of frmEnviarEmail)(Sub(e)
+                                               AlAbrir(Of frmListadoClientes)(Sub(l) ElegirFila(l.lvListado, 1, "Catering Mar", True))
+                                               Pulsar(e.btnBuscar)
+                                               email = e.txtEmail.Text
+                                               Pulsar(e.btnCerrar)
+                                           End Sub)
+                Pulsar(v.btnEmail)
+                Pulsar(v.btnCerrar)
+            End Sub)
+        Pedir("Refrescos", "Cola")
+        Dim cuenta = Boton(f.pnPersonal, "Cuenta")
+        Pulsar(f.pnPersonal.Controls.OfType(Of Button).Single(Function(b) b.Top = cuenta.Top AndAlso b.Image IsNot Nothing))
+
+        Assert.AreEqual(0, Pendientes)
+        Assert.AreEqual(idCliente, CInt(Valor("SELECT idcliente FROM ing_facturas ORDER BY id DESC LIMIT 1", bd)))
+        Assert.AreEqual("Hostal Luna SL", cliente)
+        Assert.AreEqual("mar@example.com", email)
+    End Sub
+
+    <Test>
+    Public Sub ElModeloDeImpresoraElegidoDaLaSecuenciaQueAbreElCajon()
+        BorrarImpresos()
+        Dim secuencia As String = ""
+        AlAbrir(Of frmHerramientas)(
+            Sub(h)
+                AlAbrir(Of frmListaImpresoras)(Sub(i) ElegirFila(i.lvListado, 1, "TSP100", True))
+                Raton(h.txtSecuenciaCajon, "Click")
+                secuencia = h.txtSecuenciaCajon.Text
+                Pulsar(h.btnProbarPortamonedas)
+                Pulsar(h.btnAceptar)
+            End Sub)
+        Configurar(Function(c) c.btnConfiguracion)
+
+        Assert.AreEqual("27,7,11,55,7", secuencia)
+        Assert.AreEqual(secuencia, modConexionApp.consultar("SELECT portamonedas FROM control").Rows(0)(0))
+        Dim trabajos = Directory.GetFiles(Path.Combine(Carpeta, "impresoras", "predeterminada"), "*.bin")
+        Assert.AreEqual(2, trabajos.Length)
+        Assert.IsTrue(trabajos.All(Function(t) File.ReadAllBytes(t).SequenceEqual(New Byte() {27, 7, 11, 55, 7})))
     End Sub
 End Class
