@@ -20,6 +20,15 @@ Public Class Configuracion
         Consulta("INSERT INTO rrhh_personal (nombre, telefono) VALUES ('Camarero', '')", bd)
         idCamarero = Valor("SELECT MAX(id) FROM rrhh_personal", bd)
         f.limpiarTodo()
+        ' Las facturas toman la hora del reloj de la pantalla, que la escribe en su primer tic.
+        Esperar(Function() f.lbHora.Text Like "##:##:##")
+    End Sub
+
+    ' Sin empleados con clave, las demás pruebas abren Configuración sin pasar por frmLogin.
+    <OneTimeTearDown>
+    Public Sub Terminar()
+        Consulta("UPDATE rrhh_personal SET papelera=True WHERE clave<>''", bd)
+        f.limpiarTodo()
     End Sub
 
     <SetUp>
