@@ -97,7 +97,7 @@ Public Class Configuracion
         f.limpiarTodo()
         f.cargarMesaSalon(idMesa)
         Pulsar(Boton(f.pnProductos, grupo))
-        For Each producto In productos
+        For Each producto As String In productos
             Pulsar(Boton(f.pnProductos, producto))
         Next
         Pulsar(CType(f.pnPersonal.Controls(CStr(idCamarero)), Button))
@@ -274,7 +274,7 @@ Public Class Configuracion
         AlAbrir(Of frmListaProductos)(
             Sub(l)
                 ElegirFila(l.lvGrupos, 1, "Raciones")
-                For Each producto In {"Croquetas|6,50", "Bravas|4,00", "Borrar|1,00"}
+                For Each producto As String In {"Croquetas|6,50", "Bravas|4,00", "Borrar|1,00"}
                     AlAbrir(Of frmEditarProducto)(Sub(p)
                                                       p.txtNombre.Text = producto.Split("|")(0)
                                                       p.txtPrecio.Text = producto.Split("|")(1)
