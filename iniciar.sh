@@ -4,5 +4,6 @@ cd "$(dirname "$0")"
 dotnet build src -v q -nologo || exit 1
 bash stubs/servicios.sh || exit 1
 cd src/bin/Debug/net48
+sed -i '/name="urlHaddock"/{n;s|<value>.*</value>|<value>http://127.0.0.1:'"${MILALIA_PUERTO_HADDOCK:-8082}"'</value>|}' MilaLia.exe.config
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 if [ -n "$DISPLAY" ]; then exec mono MilaLia.exe; else exec xvfb-run -a -s "-screen 0 1280x1024x24" mono MilaLia.exe; fi

@@ -13,8 +13,7 @@ Module modEmail
     ''' the SMTP server accepted the message, and False after showing the error.
     ''' </summary>
     Friend Function enviar(de As String, asunto As String, para As String, mensaje As String, rutaAdjunto As String, servidorSmtp As String, servidorImap As String, clave As String, ssl As Boolean) As Boolean
-        ' Without ssl the connection is upgraded only if the server offers STARTTLS, so a plain
-        ' server also works.
+        ' Without ssl the connection is upgraded only if the server offers STARTTLS.
         Dim opciones As SecureSocketOptions = If(ssl, SecureSocketOptions.SslOnConnect, SecureSocketOptions.StartTlsWhenAvailable)
         Dim correo As New MimeMessage()
         Try
@@ -23,14 +22,15 @@ Module modEmail
             correo.Subject = asunto
             Dim cuerpo As New BodyBuilder()
             cuerpo.TextBody = mensaje
-            cuerpo.Attachments.Add(rutaAdjunto)
+            ' The attachment takes the file's own name: MimeKit would cut the path at "/" only, and the
+            ' program builds it with "\".
+            cuerpo.Attachments.Add(System.IO.Path.GetFileName(rutaAdjunto), System.IO.File.ReadAllBytes(rutaAdjunto))
             correo.Body = cuerpo.ToMessageBody()
 
             Dim partes() As String = servidorSmtp.Split(":"c)
             Using smtp As New SmtpClient()
                 smtp.Connect(partes(0), If(partes.Length > 1, CInt(partes(1)), 0), opciones)
-                ' Log in only when the server asks for it, as a server without AUTH refuses the login.
-                If smtp.Capabilities.HasFlag(SmtpCapabilities.Authentication) Then smtp.Authenticate(de, clave)
+                smtp.Authenticate(de, clave)
                 smtp.Send(correo)
                 smtp.Disconnect(True)
             End Using

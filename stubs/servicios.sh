@@ -20,3 +20,82 @@ for h in localhost %; do
   mariadb --socket="$DATOS/db.sock" -e "CREATE USER IF NOT EXISTS 'milalia'@'$h' IDENTIFIED BY 'milalia';
     GRANT ALL ON *.* TO 'milalia'@'$h' WITH GRANT OPTION;"
 done
+# Correo para el envío de facturas (frmEnviarEmail): servidores de Debian en 127.0.0.1. dovecot da
+# IMAP (puerto MILALIA_PUERTO_IMAP, 2143) y el envío SMTP con AUTH (MILALIA_PUERTO_SUBMISSION, 2587),
+# con el buzón bar@laplaza.test, clave milalia; lo que se envía lo pasa a aiosmtpd
+# (MILALIA_PUERTO_SMTP, 2525), que lo deja como maildir en $DATOS/correo/recibidos. Los buzones IMAP
+# quedan en $DATOS/correo/buzones.
+PUERTO_SMTP=${MILALIA_PUERTO_SMTP:-2525}
+PUERTO_SUBMISSION=${MILALIA_PUERTO_SUBMISSION:-2587}
+PUERTO_IMAP=${MILALIA_PUERTO_IMAP:-2143}
+CORREO="$DATOS/correo"
+# dovecot no deja entrar al buzón con el usuario root: como root, los buzones son del usuario dovecot.
+if [ "$(id -u)" = 0 ]; then USUARIO_CORREO=dovecot; else USUARIO_CORREO=$(id -un); fi
+mkdir -p "$CORREO/buzones" && chown "$USUARIO_CORREO" "$CORREO/buzones"
+if ! kill -0 "$(cat "$CORREO/smtp.pid" 2> /dev/null)" 2> /dev/null; then
+  setsid /usr/bin/python3 -m aiosmtpd -n -l "127.0.0.1:$PUERTO_SMTP" -c aiosmtpd.handlers.Mailbox "$CORREO/recibidos" \
+    > "$CORREO/smtp.log" 2>&1 < /dev/null &
+  echo $! > "$CORREO/smtp.pid"
+fi
+echo 'bar@laplaza.test:{PLAIN}milalia' > "$CORREO/usuarios"
+cat > "$CORREO/dovecot.conf" <<FIN
+base_dir = $CORREO/run
+state_dir = $CORREO/estado
+log_path = $CORREO/dovecot.log
+protocols = imap submission
+listen = 127.0.0.1
+ssl = no
+disable_plaintext_auth = no
+auth_mechanisms = plain login
+passdb {
+  driver = passwd-file
+  args = $CORREO/usuarios
+}
+userdb {
+  driver = static
+  args = uid=$USUARIO_CORREO gid=$USUARIO_CORREO home=$CORREO/buzones/%u
+}
+first_valid_uid = 1
+mail_location = maildir:~/Maildir
+namespace inbox {
+  inbox = yes
+  mailbox Sent {
+    special_use = \Sent
+    auto = subscribe
+  }
+}
+service imap-login {
+  inet_listener imap {
+    port = $PUERTO_IMAP
+  }
+  inet_listener imaps {
+    port = 0
+  }
+}
+service submission-login {
+  inet_listener submission {
+    port = $PUERTO_SUBMISSION
+  }
+}
+submission_relay_host = 127.0.0.1
+submission_relay_port = $PUERTO_SMTP
+FIN
+if [ "$(id -u)" != 0 ]; then
+  printf 'default_login_user = %s\ndefault_internal_user = %s\n' "$USUARIO_CORREO" "$USUARIO_CORREO" >> "$CORREO/dovecot.conf"
+fi
+if ! kill -0 "$(cat "$CORREO/run/master.pid" 2> /dev/null)" 2> /dev/null; then
+  setsid dovecot -F -c "$CORREO/dovecot.conf" > "$CORREO/dovecot.err" 2>&1 < /dev/null &
+fi
+# Sustituto del servicio Haddock (stubs/Haddock) en 127.0.0.1, puerto MILALIA_PUERTO_HADDOCK (8082):
+# da token solo al valor Basic con que se arranca (MILALIA_HADDOCK_BASIC, por defecto el del programa)
+# y deja cada envío como una línea JSON en $DATOS/haddock/recibido.jsonl.
+export MILALIA_PUERTO_HADDOCK=${MILALIA_PUERTO_HADDOCK:-8082}
+if ! kill -0 "$(cat "$DATOS/haddock.pid" 2> /dev/null)" 2> /dev/null; then
+  dotnet build "$(dirname "$0")/Haddock" -v q -nologo > "$DATOS/haddock-build.log" 2>&1 || { cat "$DATOS/haddock-build.log"; exit 1; }
+  setsid mono "$(dirname "$0")/Haddock/bin/Debug/net48/Haddock.exe" "${MILALIA_HADDOCK_BASIC:-YOUR_API_BASIC_AUTH}" \
+    "$DATOS/haddock/recibido.jsonl" > "$DATOS/haddock.log" 2>&1 < /dev/null &
+  echo $! > "$DATOS/haddock.pid"
+fi
+for p in $PUERTO_SMTP $PUERTO_SUBMISSION $PUERTO_IMAP $MILALIA_PUERTO_HADDOCK; do
+  for i in $(seq 40); do (echo > "/dev/tcp/127.0.0.1/$p") 2> /dev/null && break; sleep 0.25; done
+done

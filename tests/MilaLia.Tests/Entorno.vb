@@ -14,5 +14,6 @@ Public Class Entorno
         ajustes("puertoDespacho") = CInt(PuertoDb)
         ajustes("usuarioDespacho") = UsuarioDb
         ajustes("contraseñaDespacho") = UsuarioDb
+        ajustes("urlHaddock") = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("MILALIA_PUERTO_HADDOCK"), "8082")
     End Sub
 End Class
