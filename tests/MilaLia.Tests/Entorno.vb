@@ -15,5 +15,6 @@ Public Class Entorno
         ajustes("usuarioDespacho") = UsuarioDb
         ajustes("contraseñaDespacho") = UsuarioDb
         ajustes("urlVerifactu") = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("MILALIA_PUERTO_AEAT"), "8081") & "/wlpl/TIKE-CONT/ws/SistemaFacturacion/VerifactuSOAP"
+        ajustes("urlHaddock") = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("MILALIA_PUERTO_HADDOCK"), "8082")
     End Sub
 End Class
