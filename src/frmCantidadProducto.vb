@@ -5,15 +5,15 @@ Public Class frmCantidadProducto
         Dim dr As DataRow
 
         dts = Consultar("SELECT * FROM alm_tiempos ORDER BY orden", bdEmpresaServer)
-        ' A blank row with id 0 goes first, so a line can have no course timing; CInt of the
-        ' selected value then stores 0.
+        ' A blank row with orden 0 goes first, so a line can have no course timing; CInt of the
+        ' selected value then stores 0. The line keeps the course's orden, as agregarProducto does.
         dr = dts.NewRow
-        dr("id") = 0
+        dr("orden") = 0
         dr("concepto") = ""
         dts.Rows.InsertAt(dr, 0)
         With txtiempoPlato
             .DataSource = dts
-            .ValueMember = "id"
+            .ValueMember = "orden"
             .DisplayMember = "concepto"
             .SelectedValue = 0
         End With

@@ -181,6 +181,9 @@ Public Class frmFraccionarCobro
             .carcularDevolucion()
             .ShowDialog()
         End With
+        ' Once the last part is charged the bill is closed and so is this form, after the payment
+        ' dialog on top of it has gone.
+        If lvNota.Items.Count = 0 AndAlso lvDevolucion.Items.Count = 0 Then Dispose()
     End Sub
 
     Private Sub recibo()
@@ -237,12 +240,12 @@ Public Class frmFraccionarCobro
     Friend Sub cobrarSeleccionados()
         ' With nothing left on the account side, the whole invoice is settled. It is marked
         ' COBRADO, its table is freed, every line gets cobrados set to cantidad whatever was
-        ' selected, and the form closes.
+        ' selected, and the charge side is cleared so btnDevolver_Click closes the form.
         If lvNota.Items.Count = 0 Then
             execSql("UPDATE ing_facturas SET estado='COBRADO' WHERE id=" & lbIdFactura.Text & "", bdEmpresaServer)
             execSql("UPDATE lcl_mesas SET estado = '', idFactura=0 WHERE idFactura =" & lbIdFactura.Text & "", bdEmpresaServer)
             consultar("UPDATE ing_facturaspartidas SET cobrados=cantidad WHERE idfactura=" & lbIdFactura.Text & "", bdEmpresaServer)
-            Dispose()
+            lvDevolucion.Items.Clear()
         Else
             Dim r As Integer
             With Me.lvDevolucion

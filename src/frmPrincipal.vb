@@ -601,6 +601,15 @@ WHERE idfactura=" & rwFactura("id") & " ORDER BY tiempo ASC", bdEmpresaServer)
             End If
         Next
     End Sub
+    ''' <summary>
+    ''' A click on the products title opens the keyboard to search products by name.
+    ''' </summary>
+    Private Sub lbTituloProductos_Click(sender As Object, e As EventArgs) Handles lbTituloProductos.Click
+        With frmTecladoAlfabetico
+            .gbDestino.Text = "Buscar Producto"
+            .ShowDialog()
+        End With
+    End Sub
     Private Sub clicBtnGrupo(sender As Object, e As EventArgs)
         lbTituloProductos.Text = CType(sender, Button).Text
         cargarProductos(CType(sender, Button).Name)
@@ -1067,9 +1076,9 @@ WHERE idfactura=" & rwFactura("id") & " ORDER BY tiempo ASC", bdEmpresaServer)
         'Hay partidos que puedrn no estar impresos y otros si
         If IsNothing(rwFactura) Then
             execSql("INSERT INTO ing_facturas (idpersonal, idmesa, idpedido, fecha, hora, numero,  importe, modificacion) VALUES (" & idPersonal & ", " & idMesa & ", " & idPedido & ", '" & formatoFechaDb(fechaFactura) & "', '" & horaFactura & "', " & numero & ", '" & totalCuenta & "', '" & modificacion & "')", bdEmpresaServer)
-            ' A new header is found again by its modificacion timestamp, so that value must
-            ' identify a single row.
-            rwFactura = consultar("SELECT * FROM ing_facturas WHERE modificacion='" & modificacion & "'", bdEmpresaServer).Rows(0)
+            ' A new header is found again by its modificacion timestamp. Another bill saved in the
+            ' same second has it too, so the newest row (highest id) is the one just inserted.
+            rwFactura = consultar("SELECT * FROM ing_facturas WHERE modificacion='" & modificacion & "'", bdEmpresaServer).Select("", "id DESC")(0)
         Else
             Dim complemento As String = ""
             ' Number and time are written only while the stored number is 0. Once numbered, a bill

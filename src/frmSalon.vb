@@ -115,6 +115,9 @@ Public Class frmSalon
                             ' joined by $.
                             .lbDestino.Text = "salones_traspasarProductos$" & idMesa
                             .ShowDialog()
+                            ' After a yes the products have been moved and the plan closes, once
+                            ' the message on top of it has gone.
+                            If .respuesta Then Me.Dispose()
                         End With
                 End Select
             Case ""
@@ -172,6 +175,5 @@ Public Class frmSalon
         ' Every origin line was copied above, so the origin invoice and its lines can be removed.
         execSql("DELETE FROM ing_facturas WHERE id=" & idFacturaOrigen & "", bdEmpresaServer)
         execSql("DELETE FROM ing_facturaspartidas WHERE idfactura=" & idFacturaOrigen & "", bdEmpresaServer)
-        Me.Dispose()
     End Sub
 End Class

@@ -505,7 +505,7 @@ ORDER BY id, orden", conn)
                 If imprimir Then
                     For j As Integer = 0 To tbPartidasFiltradas.Rows.Count - 1
                         Dim id As Object = tbPartidasFiltradas.Rows(j)("id")
-                        Dim cantidadOriginal As Integer = Convert.ToInt32(tbPartidasFiltradas.Rows(j)("cantidadOriginal"))
+                        Dim cantidadOriginal As Decimal = Convert.ToDecimal(tbPartidasFiltradas.Rows(j)("cantidadOriginal"))
 
                         If cantidadOriginal = 0 Then
                             ' Eliminar el registro si cantidadOriginal es 0

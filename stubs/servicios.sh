@@ -8,6 +8,9 @@ mkdir -p "$DATOS"
 # busca el runtime al arrancar (modFunciones_comunes.programas).
 CR=/etc/mono/registry/LocalMachine/software/microsoft/windows/currentversion/uninstall/crystalreports
 mkdir -p $CR && printf '<values>\n<value name="DisplayName"\ntype="string">SAP Crystal Reports runtime engine for .NET Framework (32-bit)</value>\n</values>\n' > $CR/values.xml
+# La clave Run del usuario, que en Windows existe siempre: Herramientas la lee al abrirse
+# (frmHerramientas.comprobraInciarWindows) y la escribe al aceptar.
+mkdir -p ~/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run
 if [ ! -d "$DATOS/db/mysql" ]; then
   mariadb-install-db --user=root --datadir="$DATOS/db" --lower-case-table-names=1 > "$DATOS/db-install.log" 2>&1
 fi

@@ -1,0 +1,366 @@
+Imports MySql.Data.MySqlClient
+
+' Venta en las mesas desde la pantalla principal: abrir mesa, pedir (con combinación y media
+' ración), dejarla pendiente y que la escucha de comandas la imprima en cocina, cuenta, cobro,
+' cobro fraccionado, traspaso, eliminar, cajón y búsqueda de productos.
+<TestFixture, Apartment(Threading.ApartmentState.STA)>
+Public Class VentaEnMesas
+    Private f As frmPrincipal
+    Private bd As String
+    Private Const Salon As String = "Terraza"
+    Private Const Secuencia As String = "27,112,0,25,250"
+
+    ' Carta, sala y personal mínimos; el primer plato se borró y se volvió a crear, así que su id
+    ' (6) ya no es su orden (2). Después, en Herramientas: pedidos al mostrador (comandas a cocina),
+    ' cajón y recibo en el cobro fraccionado.
+    <OneTimeSetUp>
+    Public Sub Preparar()
+        Pantalla.Vaciar()
+        Dim mostrada = Formularios.frmPrincipal.Visible
+        f = Principal()
+        ' Al mostrarse busca actualizaciones en otro hilo; sin servidor lo avisa con un MsgBox que
+        ' deja la pantalla deshabilitada hasta contestarlo.
+        If Not mostrada Then Esperar(Function() Pantalla.Mensajes.Count > 0, 3)
+        Esperar(Function() f.Enabled)
+        bd = modConexionServer.bdEmpresaServer
+        Dim sql = "DELETE FROM alm_tiempos WHERE orden=2;
+INSERT INTO alm_tiempos (concepto, color, orden) VALUES ('PRIMER PLATO', '-60', 2);
+INSERT INTO lcl_salones (nombre, orden) VALUES (@salon, 1);
+INSERT INTO alm_grupos (concepto, idTiempo, impresora, orden, visible) VALUES ('Bebidas', 1, 'barra', 1, 1);
+INSERT INTO alm_grupos (concepto, idTiempo, impresora, orden, visible) VALUES ('Raciones', (SELECT id FROM alm_tiempos WHERE orden=2), 'cocina', 2, 1);
+INSERT INTO alm_grupos (concepto, impresora, orden, visible) VALUES ('Salsas', '', 3, 0);
+INSERT INTO alm_grupos_combinaciones (idCombinacion, idGrupo) SELECT s.id, r.id FROM alm_grupos s, alm_grupos r WHERE s.concepto='Salsas' AND r.concepto='Raciones';
+INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Caña', 'CAÑA', 2, 'REDUCIDO', '', 1 FROM alm_grupos WHERE concepto='Bebidas';
+INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Agua', 'AGUA', 1.5, 'REDUCIDO', '', 2 FROM alm_grupos WHERE concepto='Bebidas';
+INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Calamares', 'CALAM', 12, 'REDUCIDO', 'freidora', 1 FROM alm_grupos WHERE concepto='Raciones';
+INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Tortilla', 'TORT', 9, 'REDUCIDO', '', 2 FROM alm_grupos WHERE concepto='Raciones';
+INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, incremento_combinacion, tipoiva, impresora) SELECT id, 'Alioli', 'ALI', 0, 0.5, 'REDUCIDO', '' FROM alm_grupos WHERE concepto='Salsas';
+INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
+        Using conexion As New MySqlConnection($"Server=127.0.0.1;Port={PuertoDb};Uid={UsuarioDb};Pwd={UsuarioDb};Database={bd};Allow User Variables=true")
+            conexion.Open()
+            Dim orden As New MySqlCommand(sql, conexion)
+            orden.Parameters.AddWithValue("@salon", Salon)
+            orden.ExecuteNonQuery()
+            Dim idSalon = CInt(New MySqlCommand("SELECT MAX(id) FROM lcl_salones", conexion).ExecuteScalar())
+            For i = 1 To 8
+                Dim mesa As New MySqlCommand("INSERT INTO lcl_mesas (idsalon, idmesa, nombre, x, y) VALUES (@salon, 1, @nombre, @x, @y)", conexion)
+                mesa.Parameters.AddWithValue("@salon", idSalon)
+                mesa.Parameters.AddWithValue("@nombre", "Mesa " & i)
+                mesa.Parameters.AddWithValue("@x", 20 + 90 * ((i - 1) Mod 4))
+                mesa.Parameters.AddWithValue("@y", 20 + 90 * ((i - 1) \ 4))
+                mesa.ExecuteNonQuery()
+            Next
+        End Using
+        Herramientas(Sub(h)
+                         h.chPedidosMostrador.Checked = True
+                         h.txtSecuenciaCajon.Text = Secuencia
+                         h.chImprimirPagoFraccionado.Checked = True
+                         Clic(h.btnAceptar)
+                     End Sub)
+    End Sub
+
+    <SetUp>
+    Public Sub Limpiar()
+        Pantalla.Vaciar()
+        BorrarImpresos()
+    End Sub
+
+    <Test>
+    Public Sub MesaConPedidoQueLaCocinaImprime()
+        AbrirMesa("Mesa 1")
+        Assert.AreEqual("Salon: " & Salon & " - Mesa: Mesa 1", f.lbMesa.Text)
+        Assert.AreEqual(Color.Green, f.lbMesa.BackColor)
+        Pedir("Bebidas", "Caña", "Caña", "Agua")
+        Pedir("Raciones", "Calamares+Alioli")
+        ' Media ración de calamares con alioli; el agua se quita.
+        Pantalla.AlAbrir(Of frmCantidadProducto)(Sub(c)
+                                                     c.txtCantidad.Text = "0,5"
+                                                     Clic(c.btnAceptar)
+                                                 End Sub)
+        PulsarLinea("Calamares")
+        Pantalla.AlAbrir(Of frmCantidadProducto)(Sub(c) Clic(c.btnBorrarLinea))
+        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Clic(m.btnSi))
+        PulsarLinea("Agua")
+        Assert.AreEqual("10,25", f.lbTotal.Text)
+        DejarPendiente("Luis")
+
+        Dim mesa = Consulta("SELECT estado, idFactura FROM lcl_mesas WHERE nombre='Mesa 1'", bd).Rows(0)
+        Assert.AreEqual("PENDIENTE", mesa("estado"))
+        Dim calamares = Lineas(mesa("idFactura")).Single(Function(l) l("concepto") = "Calamares")
+        Assert.AreEqual(0.5D, calamares("cantidad"))
+        Assert.AreEqual(6.25D, calamares("total"))
+        Assert.AreEqual(2, calamares("tiempo"))
+        Assert.AreEqual("Alioli", calamares("comentarios"))
+
+        ' La escucha de comandas del maestro manda cada línea a la impresora de su grupo y a la de
+        ' su producto, y las marca impresas sin perder la media ración.
+        Dim comanda = Function(impresora As String) Impresos(impresora).FirstOrDefault(Function(t) t.Contains("prmMesa = Mesa: Mesa 1"))
+        Assert.IsTrue(Esperar(Function() {"cocina", "freidora", "barra"}.All(Function(i) comanda(i) IsNot Nothing), 30))
+        StringAssert.Contains("Informe: rptComandaTiempos", comanda("cocina"))
+        StringAssert.Contains("0,50 | Calamares | Alioli | cocina | PRIMER PLATO", comanda("cocina"))
+        StringAssert.Contains("0,50 | Calamares | Alioli | freidora | PRIMER PLATO", comanda("freidora"))
+        StringAssert.Contains("2,00 | Caña |  | barra | BEBIDA", comanda("barra"))
+        Assert.IsTrue(Esperar(Function() Lineas(mesa("idFactura")).All(Function(l) l("impresos") = l("cantidad")), 30))
+        Assert.AreEqual({"Agua", "Calamares", "Caña"}, Lineas(mesa("idFactura")).Select(Function(l) l("concepto")).ToArray())
+    End Sub
+
+    <Test>
+    Public Sub CuentaNumeraLaFacturaYImprimeElTique()
+        MesaPendiente("Mesa 2", "Luis", "Caña", "Tortilla")
+        AbrirMesa("Mesa 2")
+        Assert.AreEqual(Color.Red, f.lbMesa.BackColor)
+        Personal("Marta")
+        Clic(Boton(f.pnPersonal, "Cuenta"))
+
+        Dim mesa = Consulta("SELECT estado, idFactura FROM lcl_mesas WHERE nombre='Mesa 2'", bd).Rows(0)
+        Assert.AreEqual("CUENTA", mesa("estado"))
+        Dim numero = Valor("SELECT numero FROM ing_facturas WHERE id=" & mesa("idFactura"), bd)
+        Assert.Greater(numero, 0)
+        Dim tique = Impresos().Single()
+        StringAssert.Contains("Informe: rptFactura" & vbLf, tique.Replace(vbCr, ""))
+        StringAssert.Contains("prmNumero = " & numero, tique)
+        StringAssert.Contains("prmSalonMesa = Salon: " & Salon & "  Mesa: Mesa 2", tique)
+        StringAssert.Contains("| Tortilla | 9,00 |", tique)
+        StringAssert.Contains("prmTotal = 11,00", tique)
+        AbrirMesa("Mesa 2")
+        Assert.AreEqual(Color.Yellow, f.lbMesa.BackColor)
+        Clic(f.btnReset)
+    End Sub
+
+    <Test>
+    Public Sub CobrarEnEfectivoConCambioYConTarjeta()
+        MesaPendiente("Mesa 3", "Luis", "Caña", "Tortilla")
+        Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 3'", bd)
+        AbrirMesa("Mesa 3")
+        Personal("Luis")
+        Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
+                                           Clic(c.btn20e)
+                                           Assert.AreEqual("9,00", c.txtDevolucion.Text)
+                                           Clic(c.btnAceptar)
+                                       End Sub)
+        Clic(Boton(f.pnPersonal, "Cobrar"))
+        Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
+        Dim cobro = Consulta("SELECT cobrado, formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura, bd).Rows(0)
+        Assert.AreEqual(11D, cobro("cobrado"))
+        Assert.AreEqual("EFECTIVO", cobro("formaCobro"))
+        Assert.AreEqual("", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 3'", bd))
+        Assert.That(Cajon(), Has.Some.EqualTo(Secuencia))
+
+        MesaPendiente("Mesa 3", "Marta", "Agua")
+        idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 3'", bd)
+        AbrirMesa("Mesa 3")
+        Personal("Marta")
+        Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
+                                           Clic(c.btnTarjeta)
+                                           Clic(c.btnAceptar)
+                                       End Sub)
+        Clic(Boton(f.pnPersonal, "Cobrar"))
+        Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
+        Assert.AreEqual("TARJETA", Valor("SELECT formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura, bd))
+    End Sub
+
+    <Test>
+    Public Sub CobroFraccionadoConReciboHastaCerrarLaCuenta()
+        MesaPendiente("Mesa 4", "Luis", "Caña", "Caña", "Tortilla")
+        Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 4'", bd)
+        AbrirMesa("Mesa 4")
+        Personal("Luis")
+        Pantalla.AlAbrir(Of frmFraccionarCobro)(
+            Sub(fr)
+                ' Primero la tortilla con tarjeta, luego el resto en efectivo.
+                Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
+                                                   Clic(c.btnTarjeta)
+                                                   Clic(c.btnAceptar)
+                                               End Sub)
+                Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
+                                                   Clic(c.btn5e)
+                                                   Clic(c.btnAceptar)
+                                               End Sub)
+                Dim tortilla = fr.lvNota.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = "Tortilla")
+                tortilla.Selected = True
+                Pulsar(fr.lvNota)
+                Assert.AreEqual("9,00", fr.lbCobro.Text)
+                Clic(fr.btnDevolver)
+                Assert.AreEqual("4,00", fr.lbCuenta.Text)
+                Clic(fr.btnTodoTiket)
+                Clic(fr.btnDevolver)
+            End Sub)
+        Dim fraccionar = f.pnPersonal.Controls.OfType(Of Button).Single(Function(b) b.Text = "" AndAlso b.Top = Boton(f.pnPersonal, "Cobrar").Top)
+        Clic(fraccionar)
+        Assert.AreEqual(0, Pantalla.Pendientes)
+
+        Dim cobros = Consulta("SELECT cobrado, formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura & " ORDER BY id", bd)
+        Assert.AreEqual({9D, 4D}, cobros.Rows.Cast(Of DataRow).Select(Function(r) r("cobrado")).ToArray())
+        Assert.AreEqual({"TARJETA", "EFECTIVO"}, cobros.Rows.Cast(Of DataRow).Select(Function(r) r("formaCobro")).ToArray())
+        Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
+        Assert.AreEqual("", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 4'", bd))
+        Dim recibos = Impresos().Where(Function(t) t.Contains("Informe: rptRecibo")).ToList()
+        Assert.AreEqual(2, recibos.Count)
+        StringAssert.Contains("| Tortilla | 9,00 |", recibos(0))
+        StringAssert.Contains("| Caña | 2,00 | 4,00", recibos(1))
+    End Sub
+
+    <Test>
+    Public Sub TraspasarAMesaLibreYJuntarConUnaPendiente()
+        MesaPendiente("Mesa 5", "Luis", "Caña", "Tortilla")
+        Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 5'", bd)
+        Traspasar("Mesa 5", "Mesa 6")
+        Assert.AreEqual("", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 5'", bd))
+        Dim destino = Consulta("SELECT estado, idFactura FROM lcl_mesas WHERE nombre='Mesa 6'", bd).Rows(0)
+        Assert.AreEqual("PENDIENTE", destino("estado"))
+        Assert.AreEqual(idFactura, destino("idFactura"))
+
+        MesaPendiente("Mesa 7", "Marta", "Caña")
+        Dim idFacturaDestino = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 7'", bd)
+        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Clic(m.btnSi))
+        Traspasar("Mesa 6", "Mesa 7")
+        Assert.AreEqual("", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 6'", bd))
+        Assert.AreEqual(idFacturaDestino, Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 7'", bd))
+        Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM ing_facturas WHERE id=" & idFactura, bd)))
+        Dim juntas = Lineas(idFacturaDestino)
+        Assert.AreEqual({"Caña", "Tortilla"}, juntas.Select(Function(r) r("concepto")).ToArray())
+        Assert.AreEqual({2D, 1D}, juntas.Select(Function(r) r("cantidad")).ToArray())
+    End Sub
+
+    <Test>
+    Public Sub EliminarLaCuentaDeUnaMesa()
+        MesaPendiente("Mesa 8", "Luis", "Agua")
+        Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 8'", bd)
+        AbrirMesa("Mesa 8")
+        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Clic(m.btnSi))
+        Clic(f.btnEliminar)
+        Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM ing_facturas WHERE id=" & idFactura, bd)))
+        Dim mesa = Consulta("SELECT estado, idFactura FROM lcl_mesas WHERE nombre='Mesa 8'", bd).Rows(0)
+        Assert.AreEqual("", mesa("estado"))
+        Assert.AreEqual(0, mesa("idFactura"))
+        Assert.AreEqual("Cuenta", f.lbMesa.Text)
+    End Sub
+
+    <Test>
+    Public Sub AbrirElCajonDesdeLaPantallaYDesdeHerramientas()
+        Clic(f.btnCajon)
+        Assert.AreEqual({Secuencia, Secuencia}, Cajon())
+        BorrarImpresos()
+        Herramientas(Sub(h)
+                         Clic(h.btnProbarPortamonedas)
+                         Clic(h.btnCerrar)
+                     End Sub)
+        Assert.AreEqual({Secuencia, Secuencia}, Cajon())
+    End Sub
+
+    <Test>
+    Public Sub BuscarUnProductoPorParteDelNombre()
+        Pantalla.AlAbrir(Of frmTecladoAlfabetico)(Sub(t)
+                                                      Clic(t.btnA)
+                                                      Clic(t.btnG)
+                                                      Clic(t.btnEnter)
+                                                  End Sub)
+        Pulsar(f.lbTituloProductos)
+        Dim productos = f.pnProductos.Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray()
+        Assert.AreEqual({"Grupos", "AGUA"}, productos)
+        Clic(f.btnReset)
+    End Sub
+
+    ' ---- Lo que hace el usuario en la pantalla principal ----
+
+    Private Function Boton(panel As Control, texto As String) As Button
+        Return panel.Controls.OfType(Of Button).First(Function(b) b.Text = texto)
+    End Function
+
+    ' Entre dos clics del usuario la cola de mensajes queda libre y el programa rehabilita ahí las
+    ' ventanas que deja deshabilitadas el Dispose de un diálogo (modEjecuciones.rehabilitarVentanas).
+    ' Las pruebas no dejan correr el bucle de mensajes entre paso y paso: se lanza ese momento.
+    Private Sub Libre()
+        GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("RaiseIdle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {EventArgs.Empty})
+    End Sub
+
+    Private Sub Clic(b As Button)
+        Libre()
+        b.PerformClick()
+    End Sub
+
+    ' Clic en un control que no es un botón (etiqueta, lista).
+    Private Sub Pulsar(c As Control)
+        Libre()
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Sub AbrirMesa(mesa As String)
+        Pantalla.AlAbrir(Of frmSalon)(Sub(s) Pulsar(EtiquetaMesa(s, mesa)))
+        Clic(Boton(f.pnSalones, Salon))
+    End Sub
+
+    Private Function EtiquetaMesa(s As frmSalon, mesa As String) As Label
+        Return s.pbPlano.Controls.Cast(Of Control).SelectMany(Function(p) p.Controls.OfType(Of Label)).First(Function(l) l.Text = mesa)
+    End Function
+
+    ' Las raciones llevan combinaciones: "Calamares+Alioli" la añade con alioli.
+    Private Sub Pedir(grupo As String, ParamArray productos As String())
+        Clic(Boton(f.pnProductos, grupo))
+        For Each producto In productos
+            Dim partes = producto.Split("+"c)
+            If grupo = "Raciones" Then
+                Pantalla.AlAbrir(Of frmCombinacionesProductos)(Sub(c)
+                                                                   If partes.Length > 1 Then Clic(Boton(c.pnCombinacion, partes(1)))
+                                                                   Clic(c.btnAñadirProducto)
+                                                                   Clic(c.btnCerrar)
+                                                               End Sub)
+            End If
+            Clic(Boton(f.pnProductos, partes(0)))
+        Next
+        Clic(Boton(f.pnProductos, "Grupos"))
+    End Sub
+
+    Private Sub PulsarLinea(concepto As String)
+        f.lvNota.SelectedItems.Clear()
+        f.lvNota.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = concepto).Selected = True
+        Pulsar(f.lvNota)
+    End Sub
+
+    Private Sub Personal(nombre As String)
+        Clic(Boton(f.pnPersonal, nombre))
+    End Sub
+
+    Private Sub DejarPendiente(camarero As String)
+        Personal(camarero)
+        Clic(Boton(f.pnPersonal, "Hacer pedido"))
+    End Sub
+
+    Private Sub MesaPendiente(mesa As String, camarero As String, ParamArray productos As String())
+        AbrirMesa(mesa)
+        For Each producto In productos
+            Pedir(If(producto = "Tortilla", "Raciones", "Bebidas"), producto)
+        Next
+        DejarPendiente(camarero)
+    End Sub
+
+    Private Sub Traspasar(origen As String, destino As String)
+        AbrirMesa(origen)
+        Pantalla.AlAbrir(Of frmTraspasoMesa)(Sub(t) Clic(Boton(t.pnSalones, Salon)))
+        Pantalla.AlAbrir(Of frmSalon)(Sub(s) Pulsar(EtiquetaMesa(s, destino)))
+        Clic(f.btnTraspasoMesa)
+    End Sub
+
+    ' Configuración > Herramientas, como la abre el usuario.
+    Private Sub Herramientas(accion As Action(Of frmHerramientas))
+        Pantalla.AlAbrir(Of frmConfiguracion)(Sub(c)
+                                                  Pantalla.AlAbrir(Of frmHerramientas)(accion)
+                                                  Clic(c.btnConfiguracion)
+                                                  Clic(c.btnCerrar)
+                                              End Sub)
+        Clic(f.btnConfiguracion)
+    End Sub
+
+    ' Líneas guardadas de una factura, por producto.
+    Private Function Lineas(idFactura As Object) As DataRow()
+        Return Consulta("SELECT p.concepto, l.cantidad, l.impresos, l.total, l.tiempo, l.comentarios FROM ing_facturaspartidas l JOIN alm_productos p ON p.id=l.idProducto WHERE l.idfactura=" & idFactura & " ORDER BY p.concepto", bd).Rows.Cast(Of DataRow).ToArray()
+    End Function
+
+    ' Secuencias que recibió el cajón (trabajos .bin del sustituto de clsAbrirCajon).
+    Private Function Cajon() As String()
+        Dim impresoras = Path.Combine(Carpeta, "impresoras")
+        If Not Directory.Exists(impresoras) Then Return {}
+        Return Directory.GetFiles(impresoras, "*.bin", SearchOption.AllDirectories).OrderBy(Function(x) x).
+            Select(Function(x) String.Join(",", File.ReadAllBytes(x))).ToArray()
+    End Function
+End Class
