@@ -36,7 +36,7 @@ INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, 
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Tortilla', 'TORT', 9, 'REDUCIDO', '', 2 FROM alm_grupos WHERE concepto='Raciones';
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, incremento_combinacion, tipoiva, impresora) SELECT id, 'Alioli', 'ALI', 0, 0.5, 'REDUCIDO', '' FROM alm_grupos WHERE concepto='Salsas';
 INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
-        Using conexion As New MySqlConnection($"Server=127.0.0.1;Port={PuertoDb};Uid={UsuarioDb};Pwd={UsuarioDb};Database={bd};Allow User Variables=true")
+        Using conexion As New MySqlConnection($"Server=127.0.0.1;Port={PuertoDb};Uid={UsuarioDb};Pwd={UsuarioDb};Database={bd}")
             conexion.Open()
             Dim orden As New MySqlCommand(sql, conexion)
             orden.Parameters.AddWithValue("@salon", Salon)
@@ -59,6 +59,17 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                      End Sub)
     End Sub
 
+    ' Las demás pruebas encuentran los ajustes de Herramientas como estaban.
+    <OneTimeTearDown>
+    Public Sub Restaurar()
+        Herramientas(Sub(h)
+                         h.chPedidosMostrador.Checked = False
+                         h.txtSecuenciaCajon.Text = ""
+                         h.chImprimirPagoFraccionado.Checked = False
+                         Clic(h.btnAceptar)
+                     End Sub)
+    End Sub
+
     <SetUp>
     Public Sub Limpiar()
         Pantalla.Vaciar()
@@ -67,7 +78,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
 
     <Test>
     Public Sub MesaConPedidoQueLaCocinaImprime()
-        AbrirMesa("Mesa 1")
+        Assert.AreEqual(Color.Transparent, AbrirMesa("Mesa 1"))
         Assert.AreEqual("Salon: " & Salon & " - Mesa: Mesa 1", f.lbMesa.Text)
         Assert.AreEqual(Color.Green, f.lbMesa.BackColor)
         Pedir("Bebidas", "Caña", "Caña", "Agua")
@@ -107,7 +118,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
     <Test>
     Public Sub CuentaNumeraLaFacturaYImprimeElTique()
         MesaPendiente("Mesa 2", "Luis", "Caña", "Tortilla")
-        AbrirMesa("Mesa 2")
+        Assert.AreEqual(Color.Red, AbrirMesa("Mesa 2"))
         Assert.AreEqual(Color.Red, f.lbMesa.BackColor)
         Personal("Marta")
         Clic(Boton(f.pnPersonal, "Cuenta"))
@@ -122,9 +133,18 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         StringAssert.Contains("prmSalonMesa = Salon: " & Salon & "  Mesa: Mesa 2", tique)
         StringAssert.Contains("| Tortilla | 9,00 |", tique)
         StringAssert.Contains("prmTotal = 11,00", tique)
-        AbrirMesa("Mesa 2")
+        ' Con un cliente en la factura, la cuenta sale con sus datos y el mismo número.
+        Consulta("INSERT INTO ing_clientes (nombre, apellido1, apellido2, cif) VALUES ('Eva', 'Gil', '', 'B11111111')", bd)
+        Consulta("UPDATE ing_facturas SET idcliente=(SELECT MAX(id) FROM ing_clientes) WHERE id=" & mesa("idFactura"), bd)
+        BorrarImpresos()
+        Assert.AreEqual(Color.Yellow, AbrirMesa("Mesa 2"))
         Assert.AreEqual(Color.Yellow, f.lbMesa.BackColor)
-        Clic(f.btnReset)
+        Personal("Marta")
+        Clic(Boton(f.pnPersonal, "Cuenta"))
+        tique = Impresos().Single()
+        StringAssert.Contains("Informe: rptFacturaDatos", tique)
+        StringAssert.Contains("prmNombreCliente = Eva Gil", tique)
+        StringAssert.Contains("prmNumero = " & numero, tique)
     End Sub
 
     <Test>
@@ -133,12 +153,14 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 3'", bd)
         AbrirMesa("Mesa 3")
         Personal("Luis")
+        Dim cambio = ""
         Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
                                            Clic(c.btn20e)
-                                           Assert.AreEqual("9,00", c.txtDevolucion.Text)
+                                           cambio = c.txtDevolucion.Text
                                            Clic(c.btnAceptar)
                                        End Sub)
         Clic(Boton(f.pnPersonal, "Cobrar"))
+        Assert.AreEqual("9,00", cambio)
         Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
         Dim cobro = Consulta("SELECT cobrado, formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura, bd).Rows(0)
         Assert.AreEqual(11D, cobro("cobrado"))
@@ -165,6 +187,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 4'", bd)
         AbrirMesa("Mesa 4")
         Personal("Luis")
+        Dim partes As New List(Of String)
         Pantalla.AlAbrir(Of frmFraccionarCobro)(
             Sub(fr)
                 ' Primero la tortilla con tarjeta, luego el resto en efectivo.
@@ -179,14 +202,15 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                 Dim tortilla = fr.lvNota.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = "Tortilla")
                 tortilla.Selected = True
                 Pulsar(fr.lvNota)
-                Assert.AreEqual("9,00", fr.lbCobro.Text)
+                partes.Add(fr.lbCobro.Text)
                 Clic(fr.btnDevolver)
-                Assert.AreEqual("4,00", fr.lbCuenta.Text)
+                partes.Add(fr.lbCuenta.Text)
                 Clic(fr.btnTodoTiket)
                 Clic(fr.btnDevolver)
             End Sub)
         Dim fraccionar = f.pnPersonal.Controls.OfType(Of Button).Single(Function(b) b.Text = "" AndAlso b.Top = Boton(f.pnPersonal, "Cobrar").Top)
         Clic(fraccionar)
+        Assert.AreEqual({"9,00", "4,00"}, partes)
         Assert.AreEqual(0, Pantalla.Pendientes)
 
         Dim cobros = Consulta("SELECT cobrado, formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura & " ORDER BY id", bd)
@@ -258,6 +282,8 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Pulsar(f.lbTituloProductos)
         Dim productos = f.pnProductos.Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray()
         Assert.AreEqual({"Grupos", "AGUA"}, productos)
+        Clic(Boton(f.pnProductos, "AGUA"))
+        Assert.AreEqual("Agua", f.lvNota.Items(0).SubItems(2).Text)
         Clic(f.btnReset)
     End Sub
 
@@ -285,10 +311,16 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    Private Sub AbrirMesa(mesa As String)
-        Pantalla.AlAbrir(Of frmSalon)(Sub(s) Pulsar(EtiquetaMesa(s, mesa)))
+    ' Abre la mesa desde el plano del salón; devuelve el color con que el plano la pintaba.
+    Private Function AbrirMesa(mesa As String) As Color
+        Dim color As Color
+        Pantalla.AlAbrir(Of frmSalon)(Sub(s)
+                                          color = EtiquetaMesa(s, mesa).Parent.BackColor
+                                          Pulsar(EtiquetaMesa(s, mesa))
+                                      End Sub)
         Clic(Boton(f.pnSalones, Salon))
-    End Sub
+        Return color
+    End Function
 
     Private Function EtiquetaMesa(s As frmSalon, mesa As String) As Label
         Return s.pbPlano.Controls.Cast(Of Control).SelectMany(Function(p) p.Controls.OfType(Of Label)).First(Function(l) l.Text = mesa)
