@@ -383,7 +383,7 @@ Public Class Configuracion
         Consulta("INSERT INTO ing_clientes (nombrecomercial, nombre, cif, email) VALUES ('Hostal Luna', 'Hostal Luna SL', 'B22222222', 'luna@example.com'), ('Catering Mar', 'Catering Mar SL', 'B33333333', 'mar@example.com')", bd)
         Dim idCliente As Integer = Valor("SELECT id FROM ing_clientes WHERE cif='B22222222'", bd)
         Consulta("INSERT INTO alm_grupos (concepto, impresora, visible) VALUES ('Refrescos', '', 1)", bd)
-        Consulta("INSERT INTO alm_productos (idgrupo, concepto, precio_venta) SELECT MAX(id), 'Cola', 2.00 FROM alm_grupos", bd)
+        Consulta("INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta) SELECT MAX(id), 'Cola', 'Cola', 2.00 FROM alm_grupos", bd)
         Dim cliente As String = "", email As String = ""
         AlAbrir(Of frmVentaVista)(
             Sub(v)

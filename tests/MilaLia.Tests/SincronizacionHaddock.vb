@@ -75,7 +75,7 @@ Public Class SincronizacionHaddock
     ' El valor Basic lo fija el programa: el de otra cuenta solo puede llegar llamando al módulo.
     <Test>
     Public Sub UnValorBasicAjenoSeRechazaSeAvisaYNoMarcaNada()
-        Consulta("INSERT INTO alm_productos (concepto, precio_venta) VALUES ('Agua', 1.50)", BaseEmpresa())
+        Consulta("INSERT INTO alm_productos (concepto, abreviado, precio_venta) VALUES ('Agua', 'Agua', 1.50)", BaseEmpresa())
 
         modHaddock.sincronizarProductos("YOUR_API_KEY", "YOUR_API_SECRET", "OTRA_CUENTA")
 

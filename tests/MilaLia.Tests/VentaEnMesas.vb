@@ -329,7 +329,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
     ' Las raciones llevan combinaciones: "Calamares+Alioli" la añade con alioli.
     Private Sub Pedir(grupo As String, ParamArray productos As String())
         Clic(Boton(f.pnProductos, grupo))
-        For Each producto In productos
+        For Each producto As String In productos
             Dim partes = producto.Split("+"c)
             If grupo = "Raciones" Then
                 Pantalla.AlAbrir(Of frmCombinacionesProductos)(Sub(c)
@@ -360,7 +360,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
 
     Private Sub MesaPendiente(mesa As String, camarero As String, ParamArray productos As String())
         AbrirMesa(mesa)
-        For Each producto In productos
+        For Each producto As String In productos
             Pedir(If(producto = "Tortilla", "Raciones", "Bebidas"), producto)
         Next
         DejarPendiente(camarero)

@@ -15,7 +15,7 @@ Public Module VentaMostrador
     Public Function CobrarCañas(f As frmPrincipal, unidades As Integer) As DataRow
         Dim bd = BaseEmpresa()
         Consulta("INSERT INTO alm_grupos (concepto, impresora, visible) SELECT 'Bebidas', '', True FROM DUAL WHERE NOT EXISTS (SELECT id FROM alm_grupos WHERE concepto='Bebidas')", bd)
-        Consulta("INSERT INTO alm_productos (idgrupo, concepto, precio_venta, tipoiva) SELECT id, 'Caña', 2.50, 'GENERAL' FROM alm_grupos WHERE concepto='Bebidas' AND NOT EXISTS (SELECT id FROM alm_productos WHERE concepto='Caña')", bd)
+        Consulta("INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva) SELECT id, 'Caña', 'Caña', 2.50, 'GENERAL' FROM alm_grupos WHERE concepto='Bebidas' AND NOT EXISTS (SELECT id FROM alm_productos WHERE concepto='Caña')", bd)
         Consulta("INSERT INTO rrhh_personal (nombre) SELECT 'Luis' FROM DUAL WHERE NOT EXISTS (SELECT id FROM rrhh_personal WHERE nombre='Luis')", bd)
         f.limpiarTodo()
         Libre(f)

@@ -18,7 +18,7 @@ Public Class Verifactu
         idMesa = Valor("SELECT MAX(id) FROM lcl_mesas", bd)
         Consulta("INSERT INTO alm_grupos (concepto, visible) VALUES ('Bebidas', 1)", bd)
         idGrupo = Valor("SELECT MAX(id) FROM alm_grupos", bd)
-        Consulta("INSERT INTO alm_productos (idgrupo, concepto, precio_venta) VALUES (" & idGrupo & ", 'Caña', 2.50)", bd)
+        Consulta("INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta) VALUES (" & idGrupo & ", 'Caña', 'Caña', 2.50)", bd)
         idProducto = Valor("SELECT MAX(id) FROM alm_productos", bd)
         Consulta("INSERT INTO rrhh_personal (nombre) VALUES ('Luis')", bd)
         idPersonal = Valor("SELECT MAX(id) FROM rrhh_personal", bd)
