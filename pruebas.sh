@@ -3,6 +3,7 @@
 # puerto) y pasa las pruebas con NUnit bajo Xvfb, en cultura es-ES. Termina con "N passed, N failed".
 cd "$(dirname "$0")"
 export MILALIA_DATOS=${MILALIA_DATOS:-/tmp/milalia-pruebas} MILALIA_PUERTO_DB=${MILALIA_PUERTO_DB:-3307}
+export MILALIA_PUERTO_SFTP=${MILALIA_PUERTO_SFTP:-2223}
 dotnet build tests/MilaLia.Tests -v q -nologo || exit 1
 bash stubs/servicios.sh || exit 1
 cd tests/MilaLia.Tests/bin/Debug/net48

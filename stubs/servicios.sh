@@ -20,3 +20,22 @@ for h in localhost %; do
   mariadb --socket="$DATOS/db.sock" -e "CREATE USER IF NOT EXISTS 'milalia'@'$h' IDENTIFIED BY 'milalia';
     GRANT ALL ON *.* TO 'milalia'@'$h' WITH GRANT OPTION;"
 done
+# Servidor de actualizaciones: OpenSSH (openssh-server) solo con SFTP en 127.0.0.1, usuario milalia/milalia,
+# que empieza en $DATOS/sftp, donde la carpeta actualizaciones tiene un instalador anterior y otro posterior
+# a la versión del programa (Version: 2.24). Su clave de equipo y su configuración quedan en $DATOS/sftp.
+PUERTO_SFTP=${MILALIA_PUERTO_SFTP:-2222}
+SFTP="$DATOS/sftp"
+mkdir -p "$SFTP/actualizaciones" /run/sshd
+id milalia > /dev/null 2>&1 || useradd --system --no-create-home --shell /usr/sbin/nologin milalia
+echo 'milalia:milalia' | chpasswd
+[ -f "$SFTP/clave" ] || ssh-keygen -q -t ed25519 -N '' -f "$SFTP/clave"
+[ -f "$SFTP/actualizaciones/Setup_MilaLia_2.23" ] || seq 1 20000 > "$SFTP/actualizaciones/Setup_MilaLia_2.23"
+[ -f "$SFTP/actualizaciones/Setup_MilaLia_2.25" ] || seq 1 50000 | sed 's/$/ MilaLia 2.25/' > "$SFTP/actualizaciones/Setup_MilaLia_2.25"
+printf '%s\n' "Port $PUERTO_SFTP" "ListenAddress 127.0.0.1" "HostKey $SFTP/clave" "PidFile $SFTP/sshd.pid" \
+  "UsePAM no" "PasswordAuthentication yes" "KbdInteractiveAuthentication no" "AllowUsers milalia" \
+  "Subsystem sftp internal-sftp" "ForceCommand internal-sftp -d $SFTP" > "$SFTP/sshd_config"
+if ! kill -0 "$(cat "$SFTP/sshd.pid" 2> /dev/null)" 2> /dev/null; then
+  rm -f "$SFTP/sshd.pid"
+  setsid /usr/sbin/sshd -D -f "$SFTP/sshd_config" -E "$SFTP/sshd.log" < /dev/null > /dev/null 2>&1 &
+  for i in $(seq 20); do [ -f "$SFTP/sshd.pid" ] && break; sleep 0.2; done
+fi
