@@ -4,12 +4,15 @@ cd "$(dirname "$0")"
 dotnet build src -v q -nologo || exit 1
 bash stubs/servicios.sh || exit 1
 cd src/bin/Debug/net48
-# Actualizaciones (SFTP) en el servidor de servicios.sh.
+# Actualizaciones (SFTP) y asesoría (MariaDB) en los servidores de servicios.sh.
 sed -i '/name="servidorActualizaciones"/{n;s|<value>.*</value>|<value>127.0.0.1</value>|}' MilaLia.exe.config
 sed -i "/name=\"puertoActualizaciones\"/{n;s|<value>.*</value>|<value>${MILALIA_PUERTO_SFTP:-2222}</value>|}" MilaLia.exe.config
 sed -i '/name="usuarioActualizaciones"/{n;s|<value>.*</value>|<value>milalia</value>|}' MilaLia.exe.config
 sed -i '/name="contraseñaActualizaciones"/{n;s|<value>.*</value>|<value>milalia</value>|}' MilaLia.exe.config
 sed -i '/name="directorioActualizaciones"/{n;s|<value>.*</value>|<value>actualizaciones</value>|}' MilaLia.exe.config
+sed -i '/name="servidorDespacho"/{n;s|<value>.*</value>|<value>127.0.0.1</value>|}' MilaLia.exe.config
 sed -i "/name=\"puertoDespacho\"/{n;s|<value>.*</value>|<value>${MILALIA_PUERTO_DB:-3306}</value>|}" MilaLia.exe.config
+sed -i '/name="usuarioDespacho"/{n;s|<value>.*</value>|<value>milalia</value>|}' MilaLia.exe.config
+sed -i '/name="contraseñaDespacho"/{n;s|<value>.*</value>|<value>milalia</value>|}' MilaLia.exe.config
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 if [ -n "$DISPLAY" ]; then exec mono MilaLia.exe; else exec xvfb-run -a -s "-screen 0 1280x1024x24" mono MilaLia.exe; fi

@@ -113,8 +113,8 @@ Module modDespacho
             Dim cliente As String = (clienteDespacho.Item("nombre") & " " & clienteDespacho.Item("apellido1") & " " & clienteDespacho.Item("apellido2")).ToString.Trim
             Dim totalFac As Decimal = tbFacturas.Rows(f).Item("importe")
 
-            Dim subtotal As Decimal = totalFac / (iva + 1)
-            Dim tolTotal As Decimal = subtotal + (iva / 100)
+            Dim subtotal As Decimal = totalFac / (iva / 100 + 1)
+            Dim tolTotal As Decimal = subtotal * iva / 100
 
             Dim sbtTotal As String = formatoDecimalDb(subtotal.ToString)
             Dim ivaTotal As String = formatoDecimalDb(tolTotal.ToString)

@@ -39,3 +39,5 @@ if ! kill -0 "$(cat "$SFTP/sshd.pid" 2> /dev/null)" 2> /dev/null; then
   setsid /usr/sbin/sshd -D -f "$SFTP/sshd_config" -E "$SFTP/sshd.log" < /dev/null > /dev/null 2>&1 &
   for i in $(seq 20); do [ -f "$SFTP/sshd.pid" ] && break; sleep 0.2; done
 fi
+# Servidor de la asesoría (despacho): sus bases asesoria_god_* en el mismo MariaDB (stubs/despacho.sql).
+mariadb --socket="$DATOS/db.sock" < "$(dirname "$0")/despacho.sql"
