@@ -9,8 +9,9 @@ Public Module PantallaHerramientas
     ''' </summary>
     Public Sub EnHerramientas(accion As Action(Of frmHerramientas))
         Dim principal = Programa.Principal()
-        ' Tras un diálogo cerrado con Dispose la pantalla principal sigue deshabilitada hasta que la
-        ' cola queda libre y rehabilitarVentanas la habilita, como pasa entre dos clics del usuario.
+        ' Tras un diálogo cerrado con Dispose, la ventana de debajo sigue deshabilitada hasta que la
+        ' cola queda libre y rehabilitarVentanas la habilita, como pasa entre dos clics del usuario:
+        ' aquí y al volver de Herramientas a Configuración.
         Application.RaiseIdle(EventArgs.Empty)
         If CInt(Valor("SELECT COUNT(*) FROM rrhh_personal WHERE clave<>'' AND papelera=False", bdEmpresaServer)) > 0 Then
             Pantalla.AlAbrir(Of frmLogin)(
@@ -19,10 +20,12 @@ Public Module PantallaHerramientas
                     f.btnAceptar.PerformClick()
                 End Sub)
         End If
-        Pantalla.AlAbrir(Of frmConfiguracion)(Sub(f) f.btnConfiguracion.PerformClick())
-        ' Herramientas se cierra con Dispose: Configuración se cierra cuando vuelve a estar arriba y
-        ' rehabilitarVentanas la ha habilitado de nuevo.
-        Pantalla.AlAbrir(Of frmConfiguracion)(Sub(f) f.btnCerrar.PerformClick())
+        Pantalla.AlAbrir(Of frmConfiguracion)(
+            Sub(f)
+                f.btnConfiguracion.PerformClick()
+                Application.RaiseIdle(EventArgs.Empty)
+                f.btnCerrar.PerformClick()
+            End Sub)
         Pantalla.AlAbrir(Of frmHerramientas)(
             Sub(f)
                 Try
