@@ -69,6 +69,15 @@ Public Module Programa
         Return f
     End Function
 
+    ''' <summary>
+    ''' Deja la carta, la sala y el personal de la empresa vacíos, para que una prueba que busca
+    ''' botones por su texto no encuentre los de otra.
+    ''' </summary>
+    Public Sub VaciarCarta(baseDatos As String)
+        Consulta("DELETE FROM lcl_mesas; DELETE FROM lcl_salones; DELETE FROM alm_grupos_combinaciones;
+DELETE FROM alm_productos; DELETE FROM alm_grupos; DELETE FROM rrhh_personal", baseDatos)
+    End Sub
+
     ''' <summary>Consulta directa al servidor, para comprobar lo que el programa dejó escrito.</summary>
     Public Function Consulta(sql As String, Optional baseDatos As String = "") As DataTable
         Dim tabla As New DataTable

@@ -23,6 +23,7 @@ Public Class VentaEnMesas
         If Not mostrada Then Esperar(Function() Pantalla.Mensajes.Count > 0, 3)
         Esperar(Function() f.Enabled)
         bd = modConexionServer.bdEmpresaServer
+        VaciarCarta(bd)
         Dim sql = "DELETE FROM alm_tiempos WHERE orden=2;
 INSERT INTO alm_tiempos (concepto, color, orden) VALUES ('PRIMER PLATO', '-60', 2);
 INSERT INTO lcl_salones (nombre, orden) VALUES (@salon, 1);
