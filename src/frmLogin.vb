@@ -1,3 +1,5 @@
+Imports MySql.Data.MySqlClient
+
 ''' <summary>
 ''' Asks a staff member for their password. A correct one sets frmPrincipal.idUsuario; a wrong one,
 ''' or closing, leaves it at the 0 limpiarTodo set before.
@@ -28,7 +30,12 @@ Public Class frmLogin
     End Sub
 
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
-        Dim clave As String = consultar("SELECT clave FROM rrhh_personal WHERE id=" & txtPersonal.SelectedValue & "", bdEmpresaServer).Rows(0)("clave")
+        conectar()
+        conexionServidor.ChangeDatabase(bdEmpresaServer)
+        Dim cmd As New MySqlCommand("SELECT clave FROM rrhh_personal WHERE id=@id", conexionServidor)
+        cmd.Parameters.AddWithValue("@id", txtPersonal.SelectedValue)
+        Dim clave As String = cmd.ExecuteScalar()
+        conexionServidor.Close()
         If clave = txtClave.Text Then
             frmPrincipal.idUsuario = txtPersonal.SelectedValue
             Dispose()

@@ -237,7 +237,7 @@ Module modTaberdic
             ' localhost, that folder is reached through a UNC share named after the server.
             Dim rutaImagen As String = "C:\wamp64\www\" & NOMBREAPP & "\archivo\emp_" & idEmpresa & "\planos"
             If RWCONTROL("servidor") <> "localhost" Then
-                rutaImagen = "\\" & RWCONTROL("servidor") & "\wamp64\www\" & NOMBREAPP & "\archivo\emp_" & RWEMPRESA("id") & "\planos"
+                rutaImagen = "\\" & RWCONTROL("servidor") & "\wamp64\www\" & NOMBREAPP & "\archivo\emp_" & idEmpresa & "\planos"
             End If
             If Not IO.Directory.Exists(rutaImagen) Then
                 IO.Directory.CreateDirectory(rutaImagen)

@@ -20,3 +20,6 @@ for h in localhost %; do
   mariadb --socket="$DATOS/db.sock" -e "CREATE USER IF NOT EXISTS 'milalia'@'$h' IDENTIFIED BY 'milalia';
     GRANT ALL ON *.* TO 'milalia'@'$h' WITH GRANT OPTION;"
 done
+# El registro de Mono empieza vacío: la clave Run del usuario, que en Windows siempre existe, queda
+# creada para "Iniciar con Windows" (frmHerramientas).
+mkdir -p "$HOME/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run"

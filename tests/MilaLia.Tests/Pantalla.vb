@@ -68,7 +68,7 @@ Public Module Pantalla
                 Mensajes.Add(If(texto, f.Text))
                 Anotar("MsgBox: " & If(texto, f.Text))
                 Dim botones = f.Controls.OfType(Of Button)().ToList()
-                Dim boton = If(botones.FirstOrDefault(Function(b) b.DialogResult = RespuestaMensaje), botones.FirstOrDefault())
+                Dim boton = If(botones.FirstOrDefault(Function(b) b.DialogResult = RespuestaMensaje OrElse b.Text = RespuestaMensaje.ToString()), botones.FirstOrDefault())
                 f.Tag = "respondido"
                 f.BeginInvoke(Sub() If boton IsNot Nothing Then boton.PerformClick() Else f.Close())
                 Continue For
