@@ -184,10 +184,11 @@ Public Class PuestaEnMarcha
 
     <Test>
     Public Sub LaClaveBuenaAbreConfiguracionYLaMalaNo()
+        Consulta("DELETE FROM rrhh_personal WHERE clave<>''", "gtd_emp" & RWEMPRESA("id"))
         Consulta("INSERT INTO rrhh_personal (nombre, clave) VALUES ('Luis', '1234'), ('Marta', '')", "gtd_emp" & RWEMPRESA("id"))
         Try
             Dim ventana = Inicio()
-            Dim idLuis = CInt(Valor("SELECT id FROM rrhh_personal WHERE nombre='Luis'", "gtd_emp" & RWEMPRESA("id")))
+            Dim idLuis = CInt(Valor("SELECT id FROM rrhh_personal WHERE nombre='Luis' AND clave='1234'", "gtd_emp" & RWEMPRESA("id")))
 
             ' Clave mala: lo dice, sigue pidiéndola; al cerrar no se abre Configuración.
             Dialogo(Of frmLogin)(Sub(l)
