@@ -131,7 +131,7 @@ Module modTaberdic
 
             ' Every imported invoice gets a single cash payment for its full total, so it reads as
             ' fully charged.
-            execSql("INSERT INTO ing_facturascobros (idfactura, fecha, fuente, cobrado, formaCobro) VALUES (" & idFactura & ", '" & cadenaSql(fecha) & "', 'EFECTIVO', '" & cadenaSql(formatoDecimalDb(total)) & "', 'EFECTIVO')", bdEmpresaServer)
+            execSql("INSERT INTO ing_facturascobros (idfactura, fecha, fuente, cobrado, formaCobro) VALUES (" & idFactura & ", '" & cadenaSql(fecha) & "', 'EFECTIVO', '" & cadenaSql(total) & "', 'EFECTIVO')", bdEmpresaServer)
 
             frmProgreso.progreso(i)
         Next
@@ -207,7 +207,7 @@ Module modTaberdic
             Dim email As String = If(IsDBNull(tbClientes.Rows(i)("email")), String.Empty, tbClientes.Rows(i)("email").ToString())
 
             Dim formaPago As String = "EFECTIVO"
-            execSql("INSERT INTO ing_clientes (nombrecomercial, nombre, apellido1, apellido2, via, direccion, numero, escalera, piso, puerta, codigopostal, poblacion, Provincia, Pais, cif, telefono, telefono2, fax, email, formapago, numpagos, pago1, pago2, pago3, pago4, iban, imprimircuentaempresa)VALUES ('" & cadenaSql(nombrecomercial) & "', '" & cadenaSql(nombre) & "', '" & cadenaSql(apellido1) & "',  '" & cadenaSql(apellido2) & "', '" & cadenaSql(via) & "', '" & cadenaSql(direccion) & "', '" & cadenaSql(numero) & "', '" & cadenaSql(escalera) & "', '" & cadenaSql(piso) & "', '" & cadenaSql(puerta) & "', '" & cadenaSql(codigopostal) & "', '" & cadenaSql(poblacion) & "', '" & cadenaSql(Provincia) & "', '" & cadenaSql(Pais) & "', '" & cadenaSql(cif) & "', '" & cadenaSql(telefono) & "', '" & cadenaSql(telefono2) & "', '" & cadenaSql(fax) & "','" & cadenaSql(email) & "', '" & formaPago & "','', '', '', '', '', '', False)", bdEmpresaServer)
+            execSql("INSERT INTO ing_clientes (nombrecomercial, nombre, apellido1, apellido2, via, direccion, numero, escalera, piso, puerta, codigopostal, poblacion, Provincia, Pais, cif, telefono, telefono2, fax, email, formapago, numpagos, pago1, pago2, pago3, pago4, iban, imprimircuentaempresa)VALUES ('" & cadenaSql(nombrecomercial) & "', '" & cadenaSql(nombre) & "', '" & cadenaSql(apellido1) & "',  '" & cadenaSql(apellido2) & "', '" & cadenaSql(via) & "', '" & cadenaSql(direccion) & "', '" & cadenaSql(numero) & "', '" & cadenaSql(escalera) & "', '" & cadenaSql(piso) & "', '" & cadenaSql(puerta) & "', '" & cadenaSql(codigopostal) & "', '" & cadenaSql(poblacion) & "', '" & cadenaSql(Provincia) & "', '" & cadenaSql(Pais) & "', '" & cadenaSql(cif) & "', '" & cadenaSql(telefono) & "', '" & cadenaSql(telefono2) & "', '" & cadenaSql(fax) & "','" & cadenaSql(email) & "', '" & formaPago & "', 0, '', '', '', '', '', False)", bdEmpresaServer)
 
             ' The client id is the highest id in the whole table, with no filter. The branch row
             ' below attaches to it, so nothing may insert clients in between.

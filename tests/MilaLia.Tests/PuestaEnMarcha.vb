@@ -4,55 +4,7 @@ Imports Microsoft.Win32
 ' el teclado numérico, la identificación del personal, el cierre del día y las opciones del terminal.
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class PuestaEnMarcha
-
-    <SetUp>
-    Public Sub Preparar()
-        Pantalla.Vaciar()
-        fallo = Nothing
-    End Sub
-
-    ' La pantalla principal, cuando ya se puede usar. La búsqueda de actualizaciones de una pantalla
-    ' recién abierta puede avisar con un MsgBox desde su hilo, que la deshabilita mientras dura; y un
-    ' diálogo cerrado con Dispose la deja deshabilitada hasta que la interfaz queda ociosa, donde el
-    ' programa la habilita (rehabilitarVentanas). Sin Application.Run que lance Idle, se lanza aquí
-    ' (Application.RaiseIdle, pública en Mono pero no en .NET).
-    Private Shared ReadOnly ocioso As Reflection.MethodInfo = GetType(Application).GetMethod("RaiseIdle")
-
-    Private Shared Function Inicio() As frmPrincipal
-        Dim f = Principal()
-        Esperar(Function()
-                    ocioso.Invoke(Nothing, {EventArgs.Empty})
-                    Return f.Enabled AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal)
-                End Function)
-        Return f
-    End Function
-
-    ' Lo que hará el usuario en el próximo diálogo de tipo T. Si falla (una comprobación), el diálogo
-    ' se cierra y el fallo sale en el clic que lo abrió, en lugar de dejar la prueba parada.
-    Private Shared fallo As Exception
-
-    Private Shared Sub Dialogo(Of T As Form)(accion As Action(Of T))
-        Pantalla.AlAbrir(Of T)(Sub(f)
-                                   Try
-                                       accion(f)
-                                   Catch ex As Exception
-                                       If fallo Is Nothing Then fallo = ex
-                                       If Not f.IsDisposed Then f.Dispose()
-                                   End Try
-                               End Sub)
-    End Sub
-
-    ' Un clic del usuario (también en un campo de texto, que no tiene PerformClick). Si abrió un
-    ' diálogo, al volver la interfaz queda ociosa y la ventana de debajo se habilita otra vez.
-    Private Shared Sub Clic(c As Control)
-        If TypeOf c Is Button Then
-            CType(c, Button).PerformClick()
-        Else
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-        End If
-        ocioso.Invoke(Nothing, {EventArgs.Empty})
-        If fallo IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fallo).Throw()
-    End Sub
+    Inherits PruebaConPantallas
 
     ' Configuración > Empresa desde la pantalla principal; accion trabaja en la ficha de la empresa.
     Private Shared Sub EditarEmpresa(accion As Action(Of frmEditarEmpresa))
