@@ -10,7 +10,11 @@ Public MustInherit Class PruebaConPantallas
     Private Shared ReadOnly ocioso As Reflection.MethodInfo = GetType(Application).GetMethod("RaiseIdle")
 
     Protected Shared Function Inicio() As frmPrincipal
+        Dim antes = Pantalla.Mensajes.Count
+        Dim nueva = modComunes.RWEMPRESA Is Nothing OrElse Not Formularios.frmPrincipal.Visible
         Dim f = Principal()
+        ' El aviso llega poco después de abrirse (o no llega, si encuentra el servidor).
+        If nueva Then Esperar(Function() Pantalla.Mensajes.Count > antes, 3)
         Esperar(Function()
                     ocioso.Invoke(Nothing, {EventArgs.Empty})
                     Return f.Enabled AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal)

@@ -110,41 +110,12 @@ Public Class ZImportacionTaberdic
                 f.chHistorico.Checked = True
                 f.btnAceptar.PerformClick()
             End Sub)
-            ' La pantalla principal del primer arranque se mira y se cierra en cuanto se puede usar,
-            ' aunque una importación fallida deje encima la ventana de progreso.
-            Dim reloj As New Timer With {.Interval = 200}
-            AddHandler reloj.Tick, Sub()
-                                       Dim f = Application.OpenForms.OfType(Of frmPrincipal)().FirstOrDefault(Function(p) p.Visible)
-                                       If f Is Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal) Then Return
-                                       reloj.Stop()
-                                       salones = Textos(f.pnSalones)
-                                       grupos = Textos(f.pnProductos)
-                                       personal = Textos(f.pnPersonal)
-                                       f.Close()
-                                   End Sub
-            reloj.Start()
-            modEjecuciones.main()
-
-            Assert.AreEqual("Casa Pepe", Valor("SELECT nombrecomercial FROM empresas", "gtd_comun"))
-            CollectionAssert.AreEquivalent({"Terraza"}, salones)
-            CollectionAssert.AreEquivalent({"Bebidas", "Tapas"}, grupos)
-            CollectionAssert.IsSubsetOf({"Ana", "Juan", "Rosa"}, personal)
-
-            ' Los productos de un grupo, las mesas del salón, el cliente y el histórico.
-            Dim ventana = Inicio()
-            Clic(ventana.pnProductos.Controls.Cast(Of Control).First(Function(b) b.Text = "Bebidas"))
-            CollectionAssert.IsSubsetOf({"Caña", "Vino"}, Textos(ventana.pnProductos))
-            Dim mesas As New List(Of String)
+            Dim productos, mesas, clientes, historico As New List(Of String)
+            Dim total As String = ""
             Dialogo(Of frmSalon)(Sub(f)
                 mesas = f.pbPlano.Controls.Cast(Of Control).SelectMany(Function(m) Textos(m)).ToList()
                 f.btnCerrar.PerformClick()
             End Sub)
-            Clic(ventana.pnSalones.Controls(0))
-            CollectionAssert.AreEquivalent({"T1", "T2"}, mesas)
-
-            Dim clientes As New List(Of String)
-            Dim historico As New List(Of String)
-            Dim total As String = ""
             Dialogo(Of frmImformes)(Sub(f)
                 Clic(f.btnClientes)
                 Clic(f.btnHistorico)
@@ -159,7 +130,43 @@ Public Class ZImportacionTaberdic
                 total = f.lbTotal.Text
                 f.btnCerrar.PerformClick()
             End Sub)
-            Clic(ventana.btnInformes)
+            ' En la pantalla principal del primer arranque, en cuanto se puede usar (aunque una
+            ' importación fallida deje encima la ventana de progreso): los salones, grupos y personal,
+            ' los productos de un grupo, las mesas del salón, el cliente y el histórico.
+            ' Como en Inicio, antes se espera el aviso de la búsqueda de actualizaciones.
+            Dim fallo As Exception = Nothing
+            Dim antes = Pantalla.Mensajes.Count
+            Dim abierta = Date.MaxValue
+            Dim reloj As New Timer With {.Interval = 200}
+            AddHandler reloj.Tick, Sub()
+                                       Dim f = Application.OpenForms.OfType(Of frmPrincipal)().FirstOrDefault(Function(p) p.Visible AndAlso p.Enabled)
+                                       If f Is Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal) Then Return
+                                       If abierta = Date.MaxValue Then abierta = Now
+                                       If Pantalla.Mensajes.Count = antes AndAlso Now < abierta.AddSeconds(3) Then Return
+                                       reloj.Stop()
+                                       Try
+                                           salones = Textos(f.pnSalones)
+                                           grupos = Textos(f.pnProductos)
+                                           personal = Textos(f.pnPersonal)
+                                           Clic(f.pnProductos.Controls.Cast(Of Control).First(Function(b) b.Text = "Bebidas"))
+                                           productos = Textos(f.pnProductos)
+                                           Clic(f.pnSalones.Controls(0))
+                                           Clic(f.btnInformes)
+                                       Catch ex As Exception
+                                           fallo = ex
+                                       End Try
+                                       f.Close()
+                                   End Sub
+            reloj.Start()
+            modEjecuciones.main()
+            If fallo IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fallo).Throw()
+
+            Assert.AreEqual("Casa Pepe", Valor("SELECT nombrecomercial FROM empresas", "gtd_comun"))
+            CollectionAssert.AreEquivalent({"Terraza"}, salones)
+            CollectionAssert.AreEquivalent({"Bebidas", "Tapas"}, grupos)
+            CollectionAssert.IsSubsetOf({"Ana", "Juan", "Rosa"}, personal)
+            CollectionAssert.IsSubsetOf({"Caña", "Vino"}, productos)
+            CollectionAssert.AreEquivalent({"T1", "T2"}, mesas)
             Assert.AreEqual(0, Pantalla.Pendientes, "quedaron pantallas sin abrir")
             CollectionAssert.Contains(clientes, "Eventos Sol")
             Assert.AreEqual(FormatNumber(11.75), total)
@@ -170,6 +177,9 @@ Public Class ZImportacionTaberdic
             Assert.AreEqual(11.75, CDbl(Valor("SELECT SUM(cobrado) FROM ing_facturascobros", bd)), 0.001)
         Finally
             Directory.Delete(origen, True)
+            ' Sin avisos de otra pantalla principal aún abiertos al empezar el siguiente arranque.
+            Esperar(Function() False, 1)
+            Esperar(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal))
             CerrarPrincipal()
             PrimerArranque()
         End Try
