@@ -298,7 +298,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
     ' ventanas que deja deshabilitadas el Dispose de un diálogo (modEjecuciones.rehabilitarVentanas).
     ' Las pruebas no dejan correr el bucle de mensajes entre paso y paso: se lanza ese momento.
     Private Sub Libre()
-        GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("RaiseIdle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {EventArgs.Empty})
+        Application.RaiseIdle(EventArgs.Empty)
     End Sub
 
     Private Sub Clic(b As Button)

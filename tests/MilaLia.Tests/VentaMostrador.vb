@@ -50,7 +50,7 @@ Public Module VentaMostrador
     ''' </summary>
     Public Sub Reposo()
         Application.DoEvents()
-        GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("RaiseIdle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {EventArgs.Empty})
+        Application.RaiseIdle(EventArgs.Empty)
     End Sub
 
     Private Function Boton(panel As Panel, texto As String) As Button
