@@ -62,12 +62,13 @@ Public Module Caja
     End Function
 
     ''' <summary>
-    ''' Pulsa el botón. Fuera de Application.Run nada lanza Idle, donde el programa rehabilita las
-    ''' ventanas que un diálogo cerrado dejó inactivas: antes se lanza como lo haría el bucle.
+    ''' Pulsa el botón (o hace clic en otro control). Fuera de Application.Run nada lanza Idle, donde el
+    ''' programa rehabilita las ventanas que un diálogo cerrado dejó inactivas: antes se lanza como lo
+    ''' haría el bucle.
     ''' </summary>
-    Public Sub Pulsar(boton As Button)
+    Public Sub Pulsar(control As Control)
         Application.RaiseIdle(EventArgs.Empty)
-        boton.PerformClick()
+        If TypeOf control Is Button Then CType(control, Button).PerformClick() Else Clic(control)
     End Sub
 
     ''' <summary>

@@ -56,7 +56,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                          h.chPedidosMostrador.Checked = True
                          h.txtSecuenciaCajon.Text = Secuencia
                          h.chImprimirPagoFraccionado.Checked = True
-                         Clic(h.btnAceptar)
+                         Pulsar(h.btnAceptar)
                      End Sub)
     End Sub
 
@@ -67,7 +67,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                          h.chPedidosMostrador.Checked = False
                          h.txtSecuenciaCajon.Text = ""
                          h.chImprimirPagoFraccionado.Checked = False
-                         Clic(h.btnAceptar)
+                         Pulsar(h.btnAceptar)
                      End Sub)
     End Sub
 
@@ -87,11 +87,11 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         ' Media ración de calamares con alioli; el agua se quita.
         Pantalla.AlAbrir(Of frmCantidadProducto)(Sub(c)
                                                      c.txtCantidad.Text = "0,5"
-                                                     Clic(c.btnAceptar)
+                                                     Pulsar(c.btnAceptar)
                                                  End Sub)
         PulsarLinea("Calamares")
-        Pantalla.AlAbrir(Of frmCantidadProducto)(Sub(c) Clic(c.btnBorrarLinea))
-        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Clic(m.btnSi))
+        Pantalla.AlAbrir(Of frmCantidadProducto)(Sub(c) Pulsar(c.btnBorrarLinea))
+        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Pulsar(m.btnSi))
         PulsarLinea("Agua")
         Assert.AreEqual("10,25", f.lbTotal.Text)
         DejarPendiente("Luis")
@@ -122,7 +122,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Assert.AreEqual(Color.Red, AbrirMesa("Mesa 2"))
         Assert.AreEqual(Color.Red, f.lbMesa.BackColor)
         Personal("Marta")
-        Clic(Boton(f.pnPersonal, "Cuenta"))
+        Pulsar(Boton(f.pnPersonal, "Cuenta"))
 
         Dim mesa = Consulta("SELECT estado, idFactura FROM lcl_mesas WHERE nombre='Mesa 2'", bd).Rows(0)
         Assert.AreEqual("CUENTA", mesa("estado"))
@@ -141,7 +141,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Assert.AreEqual(Color.Yellow, AbrirMesa("Mesa 2"))
         Assert.AreEqual(Color.Yellow, f.lbMesa.BackColor)
         Personal("Marta")
-        Clic(Boton(f.pnPersonal, "Cuenta"))
+        Pulsar(Boton(f.pnPersonal, "Cuenta"))
         tique = Impresos().Single()
         StringAssert.Contains("Informe: rptFacturaDatos", tique)
         StringAssert.Contains("prmNombreCliente = Eva Gil", tique)
@@ -156,11 +156,11 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Personal("Luis")
         Dim cambio = ""
         Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
-                                           Clic(c.btn20e)
+                                           Pulsar(c.btn20e)
                                            cambio = c.txtDevolucion.Text
-                                           Clic(c.btnAceptar)
+                                           Pulsar(c.btnAceptar)
                                        End Sub)
-        Clic(Boton(f.pnPersonal, "Cobrar"))
+        Pulsar(Boton(f.pnPersonal, "Cobrar"))
         Assert.AreEqual("9,00", cambio)
         Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
         Dim cobro = Consulta("SELECT cobrado, formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura, bd).Rows(0)
@@ -174,10 +174,10 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         AbrirMesa("Mesa 3")
         Personal("Marta")
         Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
-                                           Clic(c.btnTarjeta)
-                                           Clic(c.btnAceptar)
+                                           Pulsar(c.btnTarjeta)
+                                           Pulsar(c.btnAceptar)
                                        End Sub)
-        Clic(Boton(f.pnPersonal, "Cobrar"))
+        Pulsar(Boton(f.pnPersonal, "Cobrar"))
         Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
         Assert.AreEqual("TARJETA", Valor("SELECT formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura, bd))
     End Sub
@@ -193,24 +193,24 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
             Sub(fr)
                 ' Primero la tortilla con tarjeta, luego el resto en efectivo.
                 Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
-                                                   Clic(c.btnTarjeta)
-                                                   Clic(c.btnAceptar)
+                                                   Pulsar(c.btnTarjeta)
+                                                   Pulsar(c.btnAceptar)
                                                End Sub)
                 Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
-                                                   Clic(c.btn5e)
-                                                   Clic(c.btnAceptar)
+                                                   Pulsar(c.btn5e)
+                                                   Pulsar(c.btnAceptar)
                                                End Sub)
                 Dim tortilla = fr.lvNota.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = "Tortilla")
                 tortilla.Selected = True
                 Pulsar(fr.lvNota)
                 partes.Add(fr.lbCobro.Text)
-                Clic(fr.btnDevolver)
+                Pulsar(fr.btnDevolver)
                 partes.Add(fr.lbCuenta.Text)
-                Clic(fr.btnTodoTiket)
-                Clic(fr.btnDevolver)
+                Pulsar(fr.btnTodoTiket)
+                Pulsar(fr.btnDevolver)
             End Sub)
         Dim fraccionar = f.pnPersonal.Controls.OfType(Of Button).Single(Function(b) b.Text = "" AndAlso b.Top = Boton(f.pnPersonal, "Cobrar").Top)
-        Clic(fraccionar)
+        Pulsar(fraccionar)
         Assert.AreEqual({"9,00", "4,00"}, partes)
         Assert.AreEqual(0, Pantalla.Pendientes)
 
@@ -237,7 +237,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
 
         MesaPendiente("Mesa 7", "Marta", "Caña")
         Dim idFacturaDestino = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 7'", bd)
-        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Clic(m.btnSi))
+        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Pulsar(m.btnSi))
         Traspasar("Mesa 6", "Mesa 7")
         Assert.AreEqual("", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 6'", bd))
         Assert.AreEqual(idFacturaDestino, Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 7'", bd))
@@ -252,8 +252,8 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         MesaPendiente("Mesa 8", "Luis", "Agua")
         Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 8'", bd)
         AbrirMesa("Mesa 8")
-        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Clic(m.btnSi))
-        Clic(f.btnEliminar)
+        Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Pulsar(m.btnSi))
+        Pulsar(f.btnEliminar)
         Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM ing_facturas WHERE id=" & idFactura, bd)))
         Dim mesa = Consulta("SELECT estado, idFactura FROM lcl_mesas WHERE nombre='Mesa 8'", bd).Rows(0)
         Assert.AreEqual("", mesa("estado"))
@@ -263,12 +263,12 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
 
     <Test>
     Public Sub AbrirElCajonDesdeLaPantallaYDesdeHerramientas()
-        Clic(f.btnCajon)
+        Pulsar(f.btnCajon)
         Assert.AreEqual({Secuencia, Secuencia}, Cajon())
         BorrarImpresos()
         Herramientas(Sub(h)
-                         Clic(h.btnProbarPortamonedas)
-                         Clic(h.btnCerrar)
+                         Pulsar(h.btnProbarPortamonedas)
+                         Pulsar(h.btnCerrar)
                      End Sub)
         Assert.AreEqual({Secuencia, Secuencia}, Cajon())
     End Sub
@@ -276,16 +276,16 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
     <Test>
     Public Sub BuscarUnProductoPorParteDelNombre()
         Pantalla.AlAbrir(Of frmTecladoAlfabetico)(Sub(t)
-                                                      Clic(t.btnA)
-                                                      Clic(t.btnG)
-                                                      Clic(t.btnEnter)
+                                                      Pulsar(t.btnA)
+                                                      Pulsar(t.btnG)
+                                                      Pulsar(t.btnEnter)
                                                   End Sub)
         Pulsar(f.lbTituloProductos)
         Dim productos = f.pnProductos.Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray()
         Assert.AreEqual({"Grupos", "AGUA"}, productos)
-        Clic(Boton(f.pnProductos, "AGUA"))
+        Pulsar(Boton(f.pnProductos, "AGUA"))
         Assert.AreEqual("Agua", f.lvNota.Items(0).SubItems(2).Text)
-        Clic(f.btnReset)
+        Pulsar(f.btnReset)
     End Sub
 
     ' ---- Lo que hace el usuario en la pantalla principal ----
@@ -294,24 +294,6 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Return panel.Controls.OfType(Of Button).First(Function(b) b.Text = texto)
     End Function
 
-    ' Entre dos clics del usuario la cola de mensajes queda libre y el programa rehabilita ahí las
-    ' ventanas que deja deshabilitadas el Dispose de un diálogo (modEjecuciones.rehabilitarVentanas).
-    ' Las pruebas no dejan correr el bucle de mensajes entre paso y paso: se lanza ese momento.
-    Private Sub Libre()
-        Application.RaiseIdle(EventArgs.Empty)
-    End Sub
-
-    Private Sub Clic(b As Button)
-        Libre()
-        b.PerformClick()
-    End Sub
-
-    ' Clic en un control que no es un botón (etiqueta, lista).
-    Private Sub Pulsar(c As Control)
-        Libre()
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     ' Abre la mesa desde el plano del salón; devuelve el color con que el plano la pintaba.
     Private Function AbrirMesa(mesa As String) As Color
         Dim color As Color
@@ -319,7 +301,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                                           color = EtiquetaMesa(s, mesa).Parent.BackColor
                                           Pulsar(EtiquetaMesa(s, mesa))
                                       End Sub)
-        Clic(Boton(f.pnSalones, Salon))
+        Pulsar(Boton(f.pnSalones, Salon))
         Return color
     End Function
 
@@ -329,19 +311,19 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
 
     ' Las raciones llevan combinaciones: "Calamares+Alioli" la añade con alioli.
     Private Sub Pedir(grupo As String, ParamArray productos As String())
-        Clic(Boton(f.pnProductos, grupo))
+        Pulsar(Boton(f.pnProductos, grupo))
         For Each producto As String In productos
             Dim partes = producto.Split("+"c)
             If grupo = "Raciones" Then
                 Pantalla.AlAbrir(Of frmCombinacionesProductos)(Sub(c)
-                                                                   If partes.Length > 1 Then Clic(Boton(c.pnCombinacion, partes(1)))
-                                                                   Clic(c.btnAñadirProducto)
-                                                                   Clic(c.btnCerrar)
+                                                                   If partes.Length > 1 Then Pulsar(Boton(c.pnCombinacion, partes(1)))
+                                                                   Pulsar(c.btnAñadirProducto)
+                                                                   Pulsar(c.btnCerrar)
                                                                End Sub)
             End If
-            Clic(Boton(f.pnProductos, partes(0)))
+            Pulsar(Boton(f.pnProductos, partes(0)))
         Next
-        Clic(Boton(f.pnProductos, "Grupos"))
+        Pulsar(Boton(f.pnProductos, "Grupos"))
     End Sub
 
     Private Sub PulsarLinea(concepto As String)
@@ -351,12 +333,12 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
     End Sub
 
     Private Sub Personal(nombre As String)
-        Clic(Boton(f.pnPersonal, nombre))
+        Pulsar(Boton(f.pnPersonal, nombre))
     End Sub
 
     Private Sub DejarPendiente(camarero As String)
         Personal(camarero)
-        Clic(Boton(f.pnPersonal, "Hacer pedido"))
+        Pulsar(Boton(f.pnPersonal, "Hacer pedido"))
     End Sub
 
     Private Sub MesaPendiente(mesa As String, camarero As String, ParamArray productos As String())
@@ -369,19 +351,19 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
 
     Private Sub Traspasar(origen As String, destino As String)
         AbrirMesa(origen)
-        Pantalla.AlAbrir(Of frmTraspasoMesa)(Sub(t) Clic(Boton(t.pnSalones, Salon)))
+        Pantalla.AlAbrir(Of frmTraspasoMesa)(Sub(t) Pulsar(Boton(t.pnSalones, Salon)))
         Pantalla.AlAbrir(Of frmSalon)(Sub(s) Pulsar(EtiquetaMesa(s, destino)))
-        Clic(f.btnTraspasoMesa)
+        Pulsar(f.btnTraspasoMesa)
     End Sub
 
     ' Configuración > Herramientas, como la abre el usuario.
     Private Sub Herramientas(accion As Action(Of frmHerramientas))
         Pantalla.AlAbrir(Of frmConfiguracion)(Sub(c)
                                                   Pantalla.AlAbrir(Of frmHerramientas)(accion)
-                                                  Clic(c.btnConfiguracion)
-                                                  Clic(c.btnCerrar)
+                                                  Pulsar(c.btnConfiguracion)
+                                                  Pulsar(c.btnCerrar)
                                               End Sub)
-        Clic(f.btnConfiguracion)
+        Pulsar(f.btnConfiguracion)
     End Sub
 
     ' Líneas guardadas de una factura, por producto.
