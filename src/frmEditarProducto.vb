@@ -26,7 +26,7 @@ Public Class frmEditarProducto
     End Sub
 
     Friend Sub cargarDatos()
-        Dim dr As DataRow = consultar("SELECT * FROM alm_productos WHERE id=" & CInt(lbId.Text) & "", bdEmpresaServer).Rows(0)
+        Dim dr As DataRow = consultar("SELECT * FROM alm_productos WHERE id=@p0", bdEmpresaServer, CInt(lbId.Text)).Rows(0)
         txtNombre.Text = dr.Item("concepto")
         ' Imported products have no abreviado.
         If Not IsDBNull(dr.Item("abreviado")) Then txtAbreviado.Text = dr.Item("abreviado")

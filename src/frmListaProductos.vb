@@ -130,7 +130,7 @@ Public Class frmListaProductos
         If ordenProductos = True Then guardarOrdenProductos()
 
         ' Runs only for the company whose cif matches, after both pending orders are saved.
-        If RWEMPRESA("cif") = "B12345678" Then sincronizarProductos("YOUR_API_KEY", "YOUR_API_SECRET", "YOUR_API_BASIC_AUTH")
+        If RWEMPRESA("cif") = "B12345678" Then sincronizarProductos("YOUR_CLIENT_ID", "YOUR_CLIENT_SECRET", "YOUR_BASIC_AUTH_TOKEN")
         Me.Dispose()
     End Sub
     Private Sub lvGrupos_Click(sender As Object, e As EventArgs) Handles lvGrupos.Click

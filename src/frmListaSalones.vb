@@ -55,7 +55,7 @@ Public Class frmListaSalones
         mesaSeleccionada = Nothing
         If lbSalones.SelectedValue Is Nothing Then Exit Sub
 
-        Dim dt As DataTable = consultar("SELECT * FROM lcl_mesas WHERE idsalon=" & CInt(lbSalones.SelectedValue) & "", bdEmpresaServer)
+        Dim dt As DataTable = consultar("SELECT * FROM lcl_mesas WHERE idsalon=@p0", bdEmpresaServer, CInt(lbSalones.SelectedValue))
         For i As Integer = 0 To dt.Rows.Count - 1
             Dim imagen As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "mesas", dt.Rows(i).Item("idmesa")))
             Dim ancho As Integer = 50 * dt.Rows(i).Item("tamaño") / ESCALA

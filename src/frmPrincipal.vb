@@ -1013,8 +1013,8 @@ WHERE idfactura=" & rwFactura("id") & " ORDER BY tiempo ASC", bdEmpresaServer)
         FROM ing_facturaspartidas WHERE idfactura=" & rwFactura("id") & " 
         GROUP BY iva ORDER BY ing_facturaspartidas.iva ASC", bdEmpresaServer)
 
-        If RWEMPRESA("cif") = "B12345678" Then
-            modHaddock.sincronizarVentas("YOUR_API_KEY", "YOUR_API_SECRET", "YOUR_API_BASIC_AUTH", rwFactura, tbLineas, tbIvas)
+        If RWEMPRESA("cif") = "B00000000" Then
+            modHaddock.sincronizarVentas("<HADDOCK_CLIENT_ID>", "<HADDOCK_CLIENT_SECRET>", "<HADDOCK_BASIC_AUTH>", rwFactura, tbLineas, tbIvas)
         End If
     End Sub
     ''' <summary>

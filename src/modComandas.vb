@@ -365,8 +365,8 @@ GROUP BY iva ORDER BY ing_facturaspartidas.iva ASC", conn)
         report.PrintOptions.PrinterName = impresorapredeterminada.PrinterName
         report.PrintToPrinter(1, False, 0, 0)
         '
-        If RWEMPRESA("cif") = "B12345678" Then
-            sincronizarVentas("YOUR_API_KEY", "YOUR_API_SECRET", "YOUR_API_BASIC_AUTH",
+        If RWEMPRESA("cif") = "B00000000" Then
+            sincronizarVentas("YOUR_HADDOCK_CLIENT_ID", "YOUR_HADDOCK_CLIENT_SECRET", "YOUR_HADDOCK_BASIC_AUTH",
                           rwFactura, tbPartidas, tbIvas)
         End If
     End Sub

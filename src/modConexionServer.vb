@@ -47,7 +47,7 @@ Module modConexionServer
     ''' Each call opens and closes its own connection. On error the message is shown and an empty
     ''' table comes back.
     ''' </summary>
-    Public Function consultar(sql As String, baseDatos As String) As DataTable
+    Public Function consultar(sql As String, baseDatos As String, ParamArray parametros() As Object) As DataTable
         Dim dt As New DataTable
         Dim c As String
 
@@ -62,6 +62,10 @@ Module modConexionServer
             Try
                 conn.Open()
                 Dim adapt As New MySqlDataAdapter(sql, conn)
+                ' Los valores van como @p0, @p1... en el orden en que se pasan.
+                For i As Integer = 0 To parametros.Length - 1
+                    adapt.SelectCommand.Parameters.AddWithValue("@p" & i, parametros(i))
+                Next
                 adapt.Fill(dt)
             Catch ex As Exception
                 MsgBox("Error al consultar: " & ex.Message)

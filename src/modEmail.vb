@@ -10,7 +10,7 @@ Module modEmail
     ''' then keeps a copy in the sender's Sent folder over IMAP. Both servers log in with de and
     ''' clave. A server is written "host" or "host:puerto"; without a port MailKit's default is
     ''' used (SMTP 465 with ssl, 25 without; IMAP 993 with ssl, 143 without). It returns True once
-    ''' the SMTP server accepted the message, and False after showing the error.
+    ''' the SMTP server accepted the message, and False if it could not be sent (the caller tells it).
     ''' </summary>
     Friend Function enviar(de As String, asunto As String, para As String, mensaje As String, rutaAdjunto As String, servidorSmtp As String, servidorImap As String, clave As String, ssl As Boolean) As Boolean
         ' Without ssl the connection is upgraded only if the server offers STARTTLS.
@@ -35,7 +35,6 @@ Module modEmail
                 smtp.Disconnect(True)
             End Using
         Catch ex As Exception
-            MsgBox("No se ha podido enviar el email: " & ex.Message, MsgBoxStyle.Information, "Aviso")
             Return False
         End Try
 

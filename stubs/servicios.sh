@@ -108,13 +108,13 @@ if ! kill -0 "$(cat "$CORREO/run/master.pid" 2> /dev/null)" 2> /dev/null; then
   setsid dovecot -F -c "$CORREO/dovecot.conf" > "$CORREO/dovecot.err" 2>&1 < /dev/null &
 fi
 # Sustituto del servicio Haddock (stubs/Haddock) en 127.0.0.1, puerto MILALIA_PUERTO_HADDOCK (8082):
-# da token solo al valor Basic con que se arranca (MILALIA_HADDOCK_BASIC, por defecto el del programa)
-# y deja cada envío como una línea JSON en $DATOS/haddock/recibido.jsonl.
+# da token solo a los valores Basic que envía el programa (frmCobrar, frmListaProductos, frmPrincipal y
+# modComandas) y deja cada envío como una línea JSON en $DATOS/haddock/recibido.jsonl.
 export MILALIA_PUERTO_HADDOCK=${MILALIA_PUERTO_HADDOCK:-8082}
 if ! kill -0 "$(cat "$DATOS/haddock.pid" 2> /dev/null)" 2> /dev/null; then
   dotnet build "$(dirname "$0")/Haddock" -v q -nologo > "$DATOS/haddock-build.log" 2>&1 || { cat "$DATOS/haddock-build.log"; exit 1; }
-  setsid mono "$(dirname "$0")/Haddock/bin/Debug/net48/Haddock.exe" "${MILALIA_HADDOCK_BASIC:-YOUR_API_BASIC_AUTH}" \
-    "$DATOS/haddock/recibido.jsonl" > "$DATOS/haddock.log" 2>&1 < /dev/null &
+  setsid mono "$(dirname "$0")/Haddock/bin/Debug/net48/Haddock.exe" "$DATOS/haddock/recibido.jsonl" \
+    YOUR_API_BASIC_AUTH YOUR_BASIC_AUTH_TOKEN '<HADDOCK_BASIC_AUTH>' YOUR_HADDOCK_BASIC_AUTH > "$DATOS/haddock.log" 2>&1 < /dev/null &
   echo $! > "$DATOS/haddock.pid"
 fi
 for p in $PUERTO_SMTP $PUERTO_SUBMISSION $PUERTO_IMAP $MILALIA_PUERTO_HADDOCK; do

@@ -1,12 +1,12 @@
 ' Sustituto del servicio Haddock (gestión del restaurante), al que modHaddock manda las ventas y los
 ' productos; el servicio no se puede alcanzar aquí. Sirve en 127.0.0.1, puerto MILALIA_PUERTO_HADDOCK
 ' (8082 si no está), lo que llama modHaddock:
-'   POST /oauth/token  con "Authorization: Basic <valor>": da un token solo para el valor con que se
-'                      arranca (primer argumento); con otro, 401.
+'   POST /oauth/token  con "Authorization: Basic <valor>": da un token solo para los valores con que
+'                      se arranca (los argumentos tras el fichero); con otro, 401.
 '   POST /ventas y POST /productos  con "Authorization: Bearer <token>": guarda el cuerpo como una
-'                      línea JSON {"ruta":..., "datos":...} en el fichero del segundo argumento; sin
+'                      línea JSON {"ruta":..., "datos":...} en el fichero del primer argumento; sin
 '                      un token dado por él, 401.
-' Uso: mono Haddock.exe <valorBasic> <fichero>
+' Uso: mono Haddock.exe <fichero> <valorBasic>...
 Imports System.IO
 Imports System.Net
 Imports System.Text
@@ -15,8 +15,8 @@ Module Haddock
     Private ReadOnly tokens As New HashSet(Of String)
 
     Sub Main(args() As String)
-        Dim basic As String = args(0)
-        Dim fichero As String = args(1)
+        Dim fichero As String = args(0)
+        Dim basicos As New HashSet(Of String)(args.Skip(1))
         Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(fichero)))
         Dim puerto As String = If(Environment.GetEnvironmentVariable("MILALIA_PUERTO_HADDOCK"), "8082")
         Dim servidor As New HttpListener()
@@ -26,7 +26,7 @@ Module Haddock
         Do
             Dim ctx As HttpListenerContext = servidor.GetContext()
             Try
-                atender(ctx, basic, fichero)
+                atender(ctx, basicos, fichero)
             Catch ex As Exception
                 ' Una petición rota (p. ej. un POST sin cuerpo, que Mono ya contesta con 411) no
                 ' para el servidor.
@@ -35,7 +35,7 @@ Module Haddock
         Loop
     End Sub
 
-    Private Sub atender(ctx As HttpListenerContext, basic As String, fichero As String)
+    Private Sub atender(ctx As HttpListenerContext, basicos As HashSet(Of String), fichero As String)
         Dim autorizacion As String = If(ctx.Request.Headers("Authorization"), "")
         Dim cuerpo As String
         Using lector As New StreamReader(ctx.Request.InputStream, Encoding.UTF8)
@@ -47,7 +47,7 @@ Module Haddock
             estado = 405
             respuesta = "{""error"":""method_not_allowed""}"
         ElseIf ctx.Request.Url.AbsolutePath = "/oauth/token" Then
-            If autorizacion = "Basic " & basic Then
+            If autorizacion.StartsWith("Basic ") AndAlso basicos.Contains(autorizacion.Substring(6)) Then
                 Dim token As String = Guid.NewGuid().ToString("N")
                 tokens.Add(token)
                 respuesta = "{""access_token"":""" & token & """,""token_type"":""Bearer"",""expires_in"":3600}"

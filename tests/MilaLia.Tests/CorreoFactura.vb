@@ -34,8 +34,7 @@ Public Class CorreoFactura
         Enviar("otra")
 
         CollectionAssert.IsEmpty(Correos(recibidos).Except(antes))
-        Assert.IsTrue(Pantalla.Mensajes.Any(Function(m) m.StartsWith("No se ha podido enviar el email")))
-        CollectionAssert.Contains(Pantalla.Mensajes, "Error el enviar el email")
+        CollectionAssert.AreEqual({"Error el enviar el email"}, Pantalla.Mensajes)
         Assert.IsTrue(seguiaAbierto)
     End Sub
 

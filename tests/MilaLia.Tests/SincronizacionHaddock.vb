@@ -25,8 +25,13 @@ Public Class SincronizacionHaddock
     End Sub
 
     <Test>
-    Public Sub LaCuentaCobradaLlegaConSusCifras()
+    Public Sub LaCuentaCobradaLlegaUnaVezConSusCifras()
+        ' Con el tique de mostrador, que se imprime al pulsar Cobrar, la venta solo la envía el cobro.
+        modConexionApp.execSql("UPDATE control SET imprimirMostrador=True")
+        RWCONTROL = modConexionApp.consultar("SELECT * FROM control").Rows(0)
         Dim factura = CobrarCañas(f, 2)
+        modConexionApp.execSql("UPDATE control SET imprimirMostrador=False")
+        RWCONTROL = modConexionApp.consultar("SELECT * FROM control").Rows(0)
 
         Dim envios = Recibido().Skip(antes).ToList()
         Assert.AreEqual(1, envios.Count)
