@@ -7,7 +7,7 @@ Public Class Actualizaciones
 
     <Test>
     Public Sub AlArrancarAnunciaLaVersionNuevaYLaDescargaEntera()
-        Dim servidor = Path.Combine(If(Environment.GetEnvironmentVariable("MILALIA_DATOS"), "/tmp/milalia"), "sftp", "actualizaciones", "Setup_MilaLia_2.25")
+        Dim servidor = Path.Combine(Datos, "sftp", "actualizaciones", "Setup_MilaLia_2.25")
         Dim descargado = Path.Combine(Path.GetTempPath(), "actualizacion_MilaLia.msi")
         File.Delete(descargado)
         Pantalla.Vaciar()

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Pantallas de configuración (issue 9), abiertas con el botón Configuración de la pantalla
 ' principal (tras frmLogin cuando algún empleado tiene clave): personal, salones y mesas, grupos y
 ' combinaciones, productos, clientes y modelo de impresora del cajón. Cada prueba comprueba lo que
@@ -20,15 +18,6 @@ Public Class Configuracion
         Consulta("INSERT INTO rrhh_personal (nombre, telefono) VALUES ('Camarero', '')", bd)
         idCamarero = Valor("SELECT MAX(id) FROM rrhh_personal", bd)
         f.limpiarTodo()
-        ' Las facturas toman la hora del reloj de la pantalla, que la escribe en su primer tic.
-        Esperar(Function() f.lbHora.Text Like "##:##:##")
-    End Sub
-
-    ' Sin empleados con clave, las demás pruebas abren Configuración sin pasar por frmLogin.
-    <OneTimeTearDown>
-    Public Sub Terminar()
-        Consulta("UPDATE rrhh_personal SET papelera=True WHERE clave<>''", bd)
-        f.limpiarTodo()
     End Sub
 
     <SetUp>
@@ -43,64 +32,14 @@ Public Class Configuracion
         Application.RaiseIdle(EventArgs.Empty)
     End Sub
 
-    ' Abre Configuración desde la pantalla principal (con la clave del primer empleado que la
-    ' tenga, si alguno la tiene), pulsa el botón elegido (lo que haga la prueba en la pantalla que
-    ' abre va ya en la cola) y cierra Configuración, con lo que la pantalla principal se recarga.
+    ' Abre Configuración desde la pantalla principal, pulsa el botón elegido (lo que haga la prueba
+    ' en la pantalla que abre va ya en la cola) y cierra Configuración, con lo que la pantalla
+    ' principal se recarga.
     Private Sub Configurar(boton As Func(Of frmConfiguracion, Button))
-        Dim clave = Consulta("SELECT id, clave FROM rrhh_personal WHERE clave<>'' AND papelera=False ORDER BY nombre LIMIT 1", bd)
-        If clave.Rows.Count > 0 Then
-            AlAbrir(Of frmLogin)(Sub(l)
-                                     l.txtPersonal.SelectedValue = clave.Rows(0)("id")
-                                     l.txtClave.Text = clave.Rows(0)("clave")
-                                     l.btnAceptar.PerformClick()
-                                 End Sub)
-        End If
-        AlAbrir(Of frmConfiguracion)(Sub(c)
-                                         boton(c).PerformClick()
-                                         Pulsar(c.btnCerrar)
-                                     End Sub)
-        Pulsar(f.btnConfiguracion)
-        Assert.AreEqual(0, Pendientes, "quedaron pantallas sin abrir")
-    End Sub
-
-    ' Pulsa un botón de una pantalla que puede acabar de volver de un diálogo: Mono la rehabilita
-    ' cuando la interfaz queda libre (Application.Idle), que aquí no llega mientras corre la acción.
-    Private Sub Pulsar(b As Button)
-        Esperar(Function()
-                    Application.RaiseIdle(EventArgs.Empty)
-                    Return b.CanSelect
-                End Function, 10)
-        b.PerformClick()
-    End Sub
-
-    ' Lo que hace el usuario con el ratón donde no hay PerformClick (filas, imágenes, etiquetas).
-    Private Sub Raton(control As Control, evento As String, Optional e As EventArgs = Nothing)
-        GetType(Control).GetMethod("On" & evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {If(e, EventArgs.Empty)})
-    End Sub
-
-    Private Sub ElegirFila(lista As ListView, columna As Integer, texto As String, Optional doble As Boolean = False)
-        lista.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(columna).Text.Trim() = texto).Selected = True
-        Raton(lista, "Click")
-        If doble Then Raton(lista, "DoubleClick")
-    End Sub
-
-    Private Function Boton(panel As Control, texto As String) As Button
-        Dim botones = panel.Controls.OfType(Of Button).Where(Function(b) b.Text = texto).ToList()
-        Assert.AreEqual(1, botones.Count, texto & " entre " & String.Join(", ", panel.Controls.OfType(Of Button).Select(Function(b) b.Text)))
-        Return botones(0)
-    End Function
-
-    ' La mesa de la barra, libre, con lo pedido desde la pantalla principal y el camarero elegido:
-    ' quedan a la vista sus botones de cuenta y cobro.
-    Private Sub Pedir(grupo As String, ParamArray productos() As String)
-        Consulta("UPDATE lcl_mesas SET estado='', idFactura=0 WHERE id=" & idMesa, bd)
-        f.limpiarTodo()
-        f.cargarMesaSalon(idMesa)
-        Pulsar(Boton(f.pnProductos, grupo))
-        For Each producto As String In productos
-            Pulsar(Boton(f.pnProductos, producto))
-        Next
-        Pulsar(CType(f.pnPersonal.Controls(CStr(idCamarero)), Button))
+        AbrirConfiguracion(Sub(c)
+                               Pulsar(boton(c))
+                               Pulsar(c.btnCerrar)
+                           End Sub)
     End Sub
 
     <Test>
@@ -122,13 +61,13 @@ Public Class Configuracion
                                                   p.BackColor = Color.Plum
                                                   p.btnAceptar.PerformClick()
                                               End Sub)
-                ElegirFila(l.lvListado, 1, "Pedro")
+                Elegir(l.lvListado, "Pedro", 1)
                 Pulsar(l.btnModificar)
                 AlAbrir(Of frmEditarPersonal)(Sub(p) p.btnEliminar.PerformClick())
                 AlAbrir(Of frmMensaje)(Sub(m) m.btnSi.PerformClick())
-                ElegirFila(l.lvListado, 1, "Marta", True)
+                Elegir(l.lvListado, "Marta", 1, True)
                 ' Pedro sube por encima del de arriba; el orden se guarda al cerrar.
-                ElegirFila(l.lvListado, 1, "Pedro")
+                Elegir(l.lvListado, "Pedro", 1)
                 arriba = l.lvListado.Items(l.lvListado.SelectedIndices(0) - 1).SubItems(1).Text
                 Pulsar(l.btnSubirOrden)
                 Pulsar(l.btnCerrar)
@@ -143,28 +82,6 @@ Public Class Configuracion
         Assert.That(botones, Has.Member("Pedro").And.No.Member("Marta"))
         Assert.Less(botones.IndexOf("Pedro"), botones.IndexOf(arriba))
         Assert.AreEqual(Color.Plum.ToArgb(), Boton(f.pnPersonal, "Pedro").BackColor.ToArgb())
-    End Sub
-
-    <Test>
-    Public Sub LaClaveEquivocadaSeRechazaYConLaBuenaSeEntraEnConfiguracion()
-        Consulta("INSERT INTO rrhh_personal (nombre, telefono, clave) VALUES ('Encargada', '', '4321')", bd)
-        Dim id As Integer = Valor("SELECT MAX(id) FROM rrhh_personal", bd)
-        Dim usuario As String = ""
-        AlAbrir(Of frmLogin)(Sub(l)
-                                 l.txtPersonal.SelectedValue = id
-                                 l.txtClave.Text = "1111"
-                                 l.btnAceptar.PerformClick()
-                                 l.txtClave.Text = "4321"
-                                 l.btnAceptar.PerformClick()
-                             End Sub)
-        AlAbrir(Of frmConfiguracion)(Sub(c)
-                                         usuario = c.lbIdUsuario.Text
-                                         c.btnCerrar.PerformClick()
-                                     End Sub)
-        Pulsar(f.btnConfiguracion)
-
-        Assert.That(Mensajes, Has.Member("La clave no es correcta"))
-        Assert.AreEqual(CStr(id), usuario)
     End Sub
 
     <Test>
@@ -253,7 +170,7 @@ Public Class Configuracion
                                                combinaciones.AddRange(g.lvCombinaciones.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
                                                g.btnCerrar.PerformClick()
                                            End Sub)
-                ElegirFila(l.lvGrupos, 1, "Tapas")
+                Elegir(l.lvGrupos, "Tapas", 1)
                 Pulsar(l.btnModificarGrupo)
                 Pulsar(l.btnCerrar)
             End Sub)
@@ -273,7 +190,7 @@ Public Class Configuracion
         Dim idGrupo As Integer = Valor("SELECT MAX(id) FROM alm_grupos", bd)
         AlAbrir(Of frmListaProductos)(
             Sub(l)
-                ElegirFila(l.lvGrupos, 1, "Raciones")
+                Elegir(l.lvGrupos, "Raciones", 1)
                 For Each producto As String In {"Croquetas|6,50", "Bravas|4,00", "Borrar|1,00"}
                     AlAbrir(Of frmEditarProducto)(Sub(p)
                                                       p.txtNombre.Text = producto.Split("|")(0)
@@ -286,11 +203,11 @@ Public Class Configuracion
                                                   p.txtPrecio.Text = "4,50"
                                                   p.btnAceptar.PerformClick()
                                               End Sub)
-                ElegirFila(l.lvProductos, 1, "Bravas")
+                Elegir(l.lvProductos, "Bravas", 1)
                 Pulsar(l.btnModificarProducto)
                 AlAbrir(Of frmEditarProducto)(Sub(p) p.btnEliminar.PerformClick())
                 AlAbrir(Of frmMensaje)(Sub(m) m.btnSi.PerformClick())
-                ElegirFila(l.lvProductos, 1, "Borrar", True)
+                Elegir(l.lvProductos, "Borrar", 1, True)
                 Pulsar(l.btnCerrar)
             End Sub)
         Configurar(Function(c) c.btnProductos)
@@ -300,7 +217,8 @@ Public Class Configuracion
                         productos.Rows.Cast(Of DataRow).Select(Function(p) p("concepto") & " " & p("precio_venta") & " " & p("papelera")).ToArray())
         Assert.IsTrue(productos.Rows.Cast(Of DataRow).All(Function(p) p("tipoiva") = RWEMPRESA("iva")))
 
-        Pedir("Raciones", "Croquetas", "Bravas")
+        f.limpiarTodo()
+        Pedir(f, idMesa, idCamarero, Valor("SELECT id FROM alm_productos WHERE concepto='Croquetas'", bd), Valor("SELECT id FROM alm_productos WHERE concepto='Bravas'", bd))
         Assert.That(f.pnProductos.Controls.OfType(Of Button).Select(Function(b) b.Text), Has.No.Member("Borrar"))
         Pulsar(Boton(f.pnPersonal, "Cuenta"))
         Dim factura = Consulta("SELECT * FROM ing_facturas ORDER BY id DESC LIMIT 1", bd).Rows(0)
@@ -361,11 +279,11 @@ Public Class Configuracion
                                                                                        r.txtNumero.Text = "9"
                                                                                        r.btnAceptar.PerformClick()
                                                                                    End Sub)
-                                                 ElegirFila(c.lvReparto, 1, "Almacén", True)
+                                                 Elegir(c.lvReparto, "Almacén", 1, True)
                                                  c.txtTelefono.Text = "912345678"
                                                  Pulsar(c.btnAceptar)
                                              End Sub)
-                ElegirFila(l.lvListado, 1, "Hostal Sol", True)
+                Elegir(l.lvListado, "Hostal Sol", 1, True)
                 Pulsar(l.btnCerrar)
             End Sub)
         Configurar(Function(c) c.btnClientes)
@@ -379,49 +297,16 @@ Public Class Configuracion
     End Sub
 
     <Test>
-    Public Sub ElClienteElegidoEnLaVistaDeUnaFacturaQuedaEnEllaYSuEmailPasaAlEnvio()
-        Consulta("INSERT INTO ing_clientes (nombrecomercial, nombre, cif, email) VALUES ('Hostal Luna', 'Hostal Luna SL', 'B22222222', 'luna@example.com'), ('Catering Mar', 'Catering Mar SL', 'B33333333', 'mar@example.com')", bd)
-        Dim idCliente As Integer = Valor("SELECT id FROM ing_clientes WHERE cif='B22222222'", bd)
-        Consulta("INSERT INTO alm_grupos (concepto, impresora, visible) VALUES ('Refrescos', '', 1)", bd)
-        Consulta("INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta) SELECT MAX(id), 'Cola', 'Cola', 2.00 FROM alm_grupos", bd)
-        Dim cliente As String = "", email As String = ""
-        AlAbrir(Of frmVentaVista)(
-            Sub(v)
-                AlAbrir(Of frmListadoClientes)(Sub(l) ElegirFila(l.lvListado, 1, "Hostal Luna", True))
-                Pulsar(v.btnFactura)
-                cliente = v.lbNombreCliente.Text
-                AlAbrir(Of frmEnviarEmail)(Sub(e)
-                                               AlAbrir(Of frmListadoClientes)(Sub(l) ElegirFila(l.lvListado, 1, "Catering Mar", True))
-                                               Pulsar(e.btnBuscar)
-                                               email = e.txtEmail.Text
-                                               Pulsar(e.btnCerrar)
-                                           End Sub)
-                Pulsar(v.btnEmail)
-                Pulsar(v.btnCerrar)
-            End Sub)
-        Pedir("Refrescos", "Cola")
-        Dim cuenta = Boton(f.pnPersonal, "Cuenta")
-        Pulsar(f.pnPersonal.Controls.OfType(Of Button).Single(Function(b) b.Top = cuenta.Top AndAlso b.Image IsNot Nothing))
-
-        Assert.AreEqual(0, Pendientes)
-        Assert.AreEqual(idCliente, CInt(Valor("SELECT idcliente FROM ing_facturas ORDER BY id DESC LIMIT 1", bd)))
-        Assert.AreEqual("Hostal Luna SL", cliente)
-        Assert.AreEqual("mar@example.com", email)
-    End Sub
-
-    <Test>
     Public Sub ElModeloDeImpresoraElegidoDaLaSecuenciaQueAbreElCajon()
         BorrarImpresos()
         Dim secuencia As String = ""
-        AlAbrir(Of frmHerramientas)(
-            Sub(h)
-                AlAbrir(Of frmListaImpresoras)(Sub(i) ElegirFila(i.lvListado, 1, "TSP100", True))
-                Raton(h.txtSecuenciaCajon, "Click")
-                secuencia = h.txtSecuenciaCajon.Text
-                Pulsar(h.btnProbarPortamonedas)
-                Pulsar(h.btnAceptar)
-            End Sub)
-        Configurar(Function(c) c.btnConfiguracion)
+        EnHerramientas(Sub(h)
+                           AlAbrir(Of frmListaImpresoras)(Sub(i) Elegir(i.lvListado, "TSP100", 1, True))
+                           Raton(h.txtSecuenciaCajon, "Click")
+                           secuencia = h.txtSecuenciaCajon.Text
+                           Pulsar(h.btnProbarPortamonedas)
+                           Pulsar(h.btnAceptar)
+                       End Sub)
 
         Assert.AreEqual("27,7,11,55,7", secuencia)
         Assert.AreEqual(secuencia, modConexionApp.consultar("SELECT portamonedas FROM control").Rows(0)(0))

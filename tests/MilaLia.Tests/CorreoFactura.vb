@@ -53,19 +53,15 @@ Public Class CorreoFactura
         Pantalla.Vaciar()
         Pantalla.AlAbrir(Of frmVentaVista)(
             Sub(v)
-                v.btnEmail.PerformClick()
-                Reposo()
-                v.btnCerrar.PerformClick()
+                Pulsar(v.btnEmail)
+                Pulsar(v.btnCerrar)
             End Sub)
         Pantalla.AlAbrir(Of frmEnviarEmail)(
             Sub(e)
                 e.txtEmail.Text = "cliente@ejemplo.test"
                 e.btnAceptar.PerformClick()
                 seguiaAbierto = Not e.IsDisposed
-                If seguiaAbierto Then
-                    Reposo()
-                    e.btnCerrar.PerformClick()
-                End If
+                If seguiaAbierto Then Pulsar(e.btnCerrar)
             End Sub)
         With Formularios.frmVentaVista
             .lbId.Text = factura("id")

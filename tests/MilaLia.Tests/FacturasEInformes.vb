@@ -14,7 +14,7 @@ Public Class FacturasEInformes
         f = Preparar()
         If Directory.Exists(carpetaPdf) Then Directory.Delete(carpetaPdf, True)
         Directory.CreateDirectory(carpetaPdf)
-        idCliente = Insertar("INSERT INTO ing_clientes (nombrecomercial, nombre, apellido1, cif) VALUES ('Talleres Ruiz', 'Pedro', 'Ruiz', 'B11111111')")
+        idCliente = Insertar("INSERT INTO ing_clientes (nombrecomercial, nombre, apellido1, cif, email) VALUES ('Talleres Ruiz', 'Pedro', 'Ruiz', 'B11111111', '')")
         ' La fecha de trabajo es la que la pantalla principal toma al arrancar el programa ese día.
         Try
             f.lbFecha.Text = "28/02/2024"
@@ -115,10 +115,10 @@ Public Class FacturasEInformes
                                                   Pulsar(l.btnCerrar)
                                               End Sub)
         Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Pulsar(m.btnSi))
-        AbrirConfiguracion(f, Sub(c)
+        AbrirConfiguracion(Sub(c)
                                   Pulsar(c.btnFacturas)
                                   Pulsar(c.btnCerrar)
-                              End Sub)
+                           End Sub)
 
         CollectionAssert.DoesNotContain(quedan, id.ToString)
         Assert.AreEqual(0, Valor("SELECT COUNT(*) FROM ing_facturas WHERE id=" & id, Bd))
@@ -126,17 +126,26 @@ Public Class FacturasEInformes
     End Sub
 
     <Test>
-    Public Sub VistaDeFacturaPoneElClienteYReimprimeDosCopias()
-        Dim vista = ""
+    Public Sub VistaDeFacturaPoneElClienteReimprimeDosCopiasYEnviaAlEmailDelClienteBuscado()
+        Dim idMar = Insertar("INSERT INTO ing_clientes (nombrecomercial, nombre, cif, email) VALUES ('Catering Mar', 'Catering Mar SL', 'B33333333', 'mar@example.com')")
+        Dim vista = "", email = ""
         Pantalla.AlAbrir(Of frmVentaVista)(Sub(v)
                                                Pulsar(v.btnFactura)
                                                vista = v.lbTotal.Text & " " & v.lbNombreCliente.Text
+                                               Pantalla.AlAbrir(Of frmEnviarEmail)(Sub(e)
+                                                                                       Pantalla.AlAbrir(Of frmListadoClientes)(Sub(c) Elegir(c.lvListado, idMar, doble:=True))
+                                                                                       Pulsar(e.btnBuscar)
+                                                                                       email = e.txtEmail.Text
+                                                                                       Pulsar(e.btnCerrar)
+                                                                                   End Sub)
+                                               Pulsar(v.btnEmail)
                                                Pulsar(v.btnImprimir)
                                            End Sub)
-        Pantalla.AlAbrir(Of frmListadoClientes)(Sub(c) Elegir(c.lvListado, idCliente, True))
-        ConListado(Sub(l) Elegir(l.lvListado, idBarra, True))
+        Pantalla.AlAbrir(Of frmListadoClientes)(Sub(c) Elegir(c.lvListado, idCliente, doble:=True))
+        ConListado(Sub(l) Elegir(l.lvListado, idBarra, doble:=True))
 
         Assert.AreEqual("2,50 Pedro Ruiz", vista)
+        Assert.AreEqual("mar@example.com", email)
         Assert.AreEqual(idCliente, Valor("SELECT idcliente FROM ing_facturas WHERE id=" & idBarra, Bd))
         Dim copias = Impresos()
         Assert.AreEqual(2, copias.Count)
@@ -151,7 +160,7 @@ Public Class FacturasEInformes
                                                Elegir(d.lvNota, Producto(0))
                                                Pulsar(d.btnDevolver)
                                            End Sub)
-        ConListado(Sub(l) Elegir(l.lvListado, id28, True))
+        ConListado(Sub(l) Elegir(l.lvListado, id28, doble:=True))
         Pulsar(Boton(f.pnPersonal, Personal(0)))
         Cobrar(f)
 
@@ -182,24 +191,18 @@ Public Class FacturasEInformes
     End Sub
 
     <Test>
-    Public Sub HistoricoSumaPorDiaImprimeExportaYAbreLaZDelDia()
+    Public Sub HistoricoSumaPorDiaImprimeYExporta()
         Dim pdf = Path.Combine(carpetaPdf, "historico.pdf")
-        Dim dias As String() = Nothing, totales = "", z = ""
-        Pantalla.AlAbrir(Of frmZ)(Sub(v)
-                                      z = v.txtFecha.Text & " " & v.txtTipo.Text & " " & v.lbTotal.Text
-                                      Pulsar(v.btnCerrar)
-                                  End Sub)
+        Dim dias As String() = Nothing, totales = ""
         ConHistorico(Sub(h)
                          dias = h.lvHistorico.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & " " & i.SubItems(5).Text).ToArray()
                          totales = h.lbEfectivo.Text & " " & h.lbTarjeta.Text & " " & h.lbTotal.Text
                          Pulsar(h.btnImprimirHistorial)
                          GuardarComo(h.btnFacturasPdf, h.sfdPdf, pdf)
-                         Elegir(h.lvHistorico, 1, True)
                      End Sub)
 
         CollectionAssert.AreEqual({"28/02/2024 9,00", "29/02/2024 10,50", "01/03/2024 2,50"}, dias)
         Assert.AreEqual("14,00 8,00 22,00", totales)
-        Assert.AreEqual("29/02/2024 Ventas por factura 10,50", z)
         Dim impreso = Impresos().Single()
         StringAssert.Contains("Informe: rptListadoHistorico", impreso)
         StringAssert.Contains("prmTotal = 22,00", impreso)
@@ -221,7 +224,7 @@ Public Class FacturasEInformes
                                           Pulsar(v.btnCerrar)
                                       End Try
                                   End Sub)
-        ConHistorico(Sub(h) Elegir(h.lvHistorico, 1, True))
+        ConHistorico(Sub(h) Elegir(h.lvHistorico, 1, doble:=True))
 
         ' Por persona y por productos cuentan también la mesa pendiente, que no tiene número.
         CollectionAssert.AreEqual({"2: 2,50 8,00 10,50", "2: 2,50 8,00 14,50", "2: 2,50 8,00 10,50", "2: 6,50 8,00 14,50"}, totales)

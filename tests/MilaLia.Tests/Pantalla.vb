@@ -1,11 +1,14 @@
 ' Maneja los diálogos modales del programa durante las pruebas, como lo haría el usuario: un
 ' temporizador en el hilo de la interfaz da a cada diálogo que se abre la acción que le toca en la
-' cola, y contesta los MsgBox (guardando su texto) con RespuestaMensaje o Aceptar.
+' cola, y contesta los MsgBox (guardando su texto) con RespuestaMensaje o Aceptar. Si una acción
+' falla (una comprobación), el diálogo se cierra y el fallo sale en el Pulsar que lo abrió, en lugar
+' de dejar la prueba parada.
 Public Module Pantalla
     Private ReadOnly acciones As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Public ReadOnly Mensajes As New List(Of String)
     Public RespuestaMensaje As DialogResult = DialogResult.Yes
     Private WithEvents reloj As Timer
+    Private fallo As Exception
 
     ''' <summary>La próxima vez que se abra un diálogo de tipo T se le aplica accion.</summary>
     Public Sub AlAbrir(Of T As Form)(accion As Action(Of T))
@@ -33,6 +36,13 @@ Public Module Pantalla
         acciones.Clear()
         Mensajes.Clear()
         RespuestaMensaje = DialogResult.Yes
+        fallo = Nothing
+    End Sub
+
+    Public Sub RelanzarFallo()
+        Dim ex = fallo
+        fallo = Nothing
+        If ex IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex).Throw()
     End Sub
 
     Public ReadOnly Property Pendientes As Integer
@@ -86,6 +96,8 @@ Public Module Pantalla
                                       accion(f)
                                   Catch ex As Exception
                                       Anotar(f.GetType().Name & ": " & ex.ToString())
+                                      If fallo Is Nothing Then fallo = ex
+                                      If Not f.IsDisposed Then f.Dispose()
                                   End Try
                               End Sub)
             End If

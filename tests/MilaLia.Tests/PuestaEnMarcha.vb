@@ -4,15 +4,19 @@ Imports Microsoft.Win32
 ' el teclado numérico, la identificación del personal, el cierre del día y las opciones del terminal.
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class PuestaEnMarcha
-    Inherits PruebaConPantallas
+
+    <SetUp>
+    Public Sub Empezar()
+        Pantalla.Vaciar()
+    End Sub
 
     ' Configuración > Empresa desde la pantalla principal; accion trabaja en la ficha de la empresa.
     Private Shared Sub EditarEmpresa(accion As Action(Of frmEditarEmpresa))
-        Dialogo(Of frmConfiguracion)(Sub(c) Clic(c.btnEmpresa))
-        Dialogo(Of frmEditarEmpresa)(accion)
-        Dialogo(Of frmConfiguracion)(Sub(c) c.btnCerrar.PerformClick())
-        Clic(Inicio().btnConfiguracion)
-        Assert.AreEqual(0, Pantalla.Pendientes, "quedaron pantallas sin abrir")
+        AbrirConfiguracion(Sub(c)
+                               AlAbrir(Of frmEditarEmpresa)(accion)
+                               Pulsar(c.btnEmpresa)
+                               Pulsar(c.btnCerrar)
+                           End Sub)
     End Sub
 
     <Test>
@@ -26,31 +30,31 @@ Public Class PuestaEnMarcha
             EditarEmpresa(
                 Sub(f)
                     ' Cuenta: los veinte dígitos en el teclado numérico; el IBAN y el banco salen solos.
-                    Clic(f.btnAñadirCuenta)
-                    Dialogo(Of frmTecladoNumerico)(Sub(t)
+                    Pulsar(f.btnAñadirCuenta)
+                    AlAbrir(Of frmTecladoNumerico)(Sub(t)
                         t.txtTexto.Text = "21000418450200051332"
                         t.btnEnter.PerformClick()
                     End Sub)
-                    Clic(f.txtCcc2)
+                    Pulsar(f.txtCcc2)
                     Assert.AreEqual("ES91", f.txtCcc1.Text)
                     Assert.AreEqual("CaixaBank, S.A.", f.txtNombreBanco.Text)
-                    Clic(f.btnAceptarCuenta)
+                    Pulsar(f.btnAceptarCuenta)
                     ' Local
                     f.tcEmpresa.SelectedTab = f.tpLocales
-                    Dialogo(Of frmEditarLocalEmpresa)(Sub(l)
+                    AlAbrir(Of frmEditarLocalEmpresa)(Sub(l)
                         l.txtNombreComercial.Text = "La Plaza Centro"
                         l.txtDireccion.Text = "Mayor"
                         l.txtNumero.Text = "3"
                         l.btnAceptar.PerformClick()
                     End Sub)
-                    Clic(f.btnAñadirReparto)
+                    Pulsar(f.btnAñadirReparto)
                     ' Logo, elegido en el diálogo de abrir fichero.
                     f.tcEmpresa.SelectedTab = f.tpIdentificacion
-                    Dialogo(Of Form)(Sub(d)
+                    AlAbrir(Of Form)(Sub(d)
                         d.Controls.OfType(Of ComboBox)().First(Function(c) c.TabIndex = 1).Text = logo
                         CType(d.AcceptButton, Button).PerformClick()
                     End Sub)
-                    Clic(f.btnBuscarLogo)
+                    Pulsar(f.btnBuscarLogo)
                     f.txtTelefono.Text = "911111111"
                     f.btnAceptar.PerformClick()
                 End Sub)
@@ -73,18 +77,18 @@ Public Class PuestaEnMarcha
                     Assert.IsNotNull(f.pbLogo.Image)
                     Assert.AreEqual(1, f.lvCuentas.Items.Count)
                     f.lvCuentas.Items(0).Selected = True
-                    Clic(f.btnModificarCuenta)
+                    Pulsar(f.btnModificarCuenta)
                     f.txtSufijo.Text = "002"
-                    Clic(f.btnAceptarCuenta)
+                    Pulsar(f.btnAceptarCuenta)
                     f.tcEmpresa.SelectedTab = f.tpLocales
                     Assert.AreEqual(1, f.lvLocal.Items.Count)
                     f.lvLocal.Items(0).Selected = True
-                    Dialogo(Of frmEditarLocalEmpresa)(Sub(l)
+                    AlAbrir(Of frmEditarLocalEmpresa)(Sub(l)
                         Assert.AreEqual("Mayor", l.txtDireccion.Text)
                         l.txtNombreComercial.Text = "La Plaza Norte"
                         l.btnAceptar.PerformClick()
                     End Sub)
-                    Clic(f.btnModificarReparto)
+                    Pulsar(f.btnModificarReparto)
                     f.txtTelefono.Text = "922222222"
                     f.btnAceptar.PerformClick()
                 End Sub)
@@ -110,7 +114,7 @@ Public Class PuestaEnMarcha
         EditarEmpresa(
             Sub(f)
                 f.txtTelefono.Text = "91"
-                Dialogo(Of frmTecladoNumerico)(Sub(t)
+                AlAbrir(Of frmTecladoNumerico)(Sub(t)
                     Assert.AreEqual("Telefono 1", t.gbDestino.Text)
                     t.btn5.PerformClick()
                     t.btn7.PerformClick()
@@ -118,9 +122,9 @@ Public Class PuestaEnMarcha
                     t.btn3.PerformClick()
                     t.btnEnter.PerformClick()
                 End Sub)
-                Clic(f.txtTelefono)
+                Pulsar(f.txtTelefono)
                 Assert.AreEqual("9153", f.txtTelefono.Text)
-                Dialogo(Of frmTecladoNumerico)(Sub(t)
+                AlAbrir(Of frmTecladoNumerico)(Sub(t)
                     t.btnEliminar.PerformClick()
                     t.btn2.PerformClick()
                     t.btnDecimal.PerformClick()
@@ -128,7 +132,7 @@ Public Class PuestaEnMarcha
                     Assert.AreEqual("2,5", f.txtTelefono.Text)
                     t.btnCancelar.PerformClick()
                 End Sub)
-                Clic(f.txtTelefono)
+                Pulsar(f.txtTelefono)
                 Assert.AreEqual("9153", f.txtTelefono.Text)
                 f.btnCerrar.PerformClick()
             End Sub)
@@ -139,19 +143,19 @@ Public Class PuestaEnMarcha
         Consulta("DELETE FROM rrhh_personal WHERE clave<>''", "gtd_emp" & RWEMPRESA("id"))
         Consulta("INSERT INTO rrhh_personal (nombre, clave) VALUES ('Luis', '1234'), ('Marta', '')", "gtd_emp" & RWEMPRESA("id"))
         Try
-            Dim ventana = Inicio()
+            Dim ventana = Principal()
             Dim idLuis = CInt(Valor("SELECT id FROM rrhh_personal WHERE nombre='Luis' AND clave='1234'", "gtd_emp" & RWEMPRESA("id")))
 
             ' Clave mala: lo dice, sigue pidiéndola; al cerrar no se abre Configuración.
-            Dialogo(Of frmLogin)(Sub(l)
+            AlAbrir(Of frmLogin)(Sub(l)
                 Assert.AreEqual(1, l.txtPersonal.Items.Count)
                 l.txtClave.Text = "9999"
-                Clic(l.btnAceptar)
+                Pulsar(l.btnAceptar)
                 Assert.AreEqual("", l.txtClave.Text)
                 l.btnCerrar.PerformClick()
             End Sub)
-            Dialogo(Of frmConfiguracion)(Sub(c) c.btnCerrar.PerformClick())
-            Clic(ventana.btnConfiguracion)
+            AlAbrir(Of frmConfiguracion)(Sub(c) c.btnCerrar.PerformClick())
+            Pulsar(ventana.btnConfiguracion)
             CollectionAssert.Contains(Pantalla.Mensajes, "La clave no es correcta")
             Assert.AreEqual(0, ventana.idUsuario)
             Assert.AreEqual(1, Pantalla.Pendientes, "se abrió Configuración sin identificarse")
@@ -159,16 +163,16 @@ Public Class PuestaEnMarcha
 
             ' Clave buena: Configuración se abre con ese usuario.
             Dim usuario As String = ""
-            Dialogo(Of frmLogin)(Sub(l)
+            AlAbrir(Of frmLogin)(Sub(l)
                 l.txtPersonal.SelectedValue = idLuis
                 l.txtClave.Text = "1234"
                 l.btnAceptar.PerformClick()
             End Sub)
-            Dialogo(Of frmConfiguracion)(Sub(c)
+            AlAbrir(Of frmConfiguracion)(Sub(c)
                 usuario = c.lbIdUsuario.Text
                 c.btnCerrar.PerformClick()
             End Sub)
-            Clic(ventana.btnConfiguracion)
+            Pulsar(ventana.btnConfiguracion)
             Assert.AreEqual(CStr(idLuis), usuario)
             Assert.AreEqual(0, Pantalla.Mensajes.Count)
         Finally
@@ -178,9 +182,9 @@ Public Class PuestaEnMarcha
 
     <Test>
     Public Sub CancelarElCierreDelDiaVuelveALaPantallaPrincipal()
-        Dim ventana = Inicio()
-        Dialogo(Of FrmApagar)(Sub(a) a.btnCancelar.PerformClick())
-        Clic(ventana.btnCerrar)
+        Dim ventana = Principal()
+        AlAbrir(Of FrmApagar)(Sub(a) a.btnCancelar.PerformClick())
+        Pulsar(ventana.btnCerrar)
         Assert.AreEqual(0, Pantalla.Pendientes)
         Assert.IsTrue(ventana.Visible)
 
@@ -191,8 +195,8 @@ Public Class PuestaEnMarcha
         Try
             Pantalla.Vaciar()
             Pantalla.RespuestaMensaje = DialogResult.No
-            Dialogo(Of FrmApagar)(Sub(a) a.btnCancelar.PerformClick())
-            Clic(ventana.btnCerrar)
+            AlAbrir(Of FrmApagar)(Sub(a) a.btnCancelar.PerformClick())
+            Pulsar(ventana.btnCerrar)
             Assert.AreEqual(1, Pantalla.Mensajes.Count)
             Assert.AreEqual(1, Pantalla.Pendientes, "se abrió el cierre del día tras decir que no")
         Finally
@@ -201,20 +205,11 @@ Public Class PuestaEnMarcha
         End Try
     End Sub
 
-    ' Las opciones del terminal en Configuración > Configuración.
-    Private Shared Sub Opciones(accion As Action(Of frmHerramientas))
-        Dialogo(Of frmConfiguracion)(Sub(c) Clic(c.btnConfiguracion))
-        Dialogo(Of frmHerramientas)(accion)
-        Dialogo(Of frmConfiguracion)(Sub(c) c.btnCerrar.PerformClick())
-        Clic(Inicio().btnConfiguracion)
-        Assert.AreEqual(0, Pantalla.Pendientes, "quedaron pantallas sin abrir")
-    End Sub
-
     ' Cierra la pantalla principal y la vuelve a abrir, como en el siguiente arranque.
     Private Shared Function Rearrancar() As frmPrincipal
-        Inicio().Close()
+        Principal().Close()
         Application.DoEvents()
-        Return Inicio()
+        Return Principal()
     End Function
 
     <Test>
@@ -222,7 +217,7 @@ Public Class PuestaEnMarcha
         Dim run = "Software\Microsoft\Windows\CurrentVersion\Run"
         Dim antes = modConexionApp.consultar("SELECT * FROM control").Rows(0)
         Try
-            Opciones(Sub(h)
+            EnHerramientas(Sub(h)
                          h.udTamañoLetra.Value = 14
                          h.chTecladoAlfanumerico.Checked = False
                          h.chTecladoNumerico.Checked = False
@@ -253,7 +248,7 @@ Public Class PuestaEnMarcha
             Assert.IsTrue(CBool(modComunes.RWEMPRESA("pedidos_llevar")))
 
             ' La pantalla muestra lo guardado; al quitar "Iniciar con Windows" se borra del registro.
-            Opciones(Sub(h)
+            EnHerramientas(Sub(h)
                          Assert.AreEqual(14, h.udTamañoLetra.Value)
                          Assert.IsTrue(h.chPedidosMostrador.Checked)
                          Assert.IsTrue(h.chIdentificacionInformes.Checked)

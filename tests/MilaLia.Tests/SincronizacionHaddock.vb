@@ -13,7 +13,6 @@ Public Class SincronizacionHaddock
         f = Principal()
         Consulta("UPDATE empresas SET cif='B12345678'", "gtd_comun")
         f.cargarEmpresa()
-        Libre(f)
         antes = Recibido().Count
         Pantalla.Vaciar()
     End Sub
@@ -51,15 +50,13 @@ Public Class SincronizacionHaddock
     Public Sub AlCerrarLaListaLlegaElProductoNuevoYQuedaMarcado()
         Pantalla.AlAbrir(Of frmConfiguracion)(
             Sub(c)
-                c.btnProductos.PerformClick()
-                Reposo()
-                c.btnCerrar.PerformClick()
+                Pulsar(c.btnProductos)
+                Pulsar(c.btnCerrar)
             End Sub)
         Pantalla.AlAbrir(Of frmListaProductos)(
             Sub(l)
-                l.btnAñadirProducto.PerformClick()
-                Reposo()
-                l.btnCerrar.PerformClick()
+                Pulsar(l.btnAñadirProducto)
+                Pulsar(l.btnCerrar)
             End Sub)
         Pantalla.AlAbrir(Of frmEditarProducto)(
             Sub(p)
@@ -74,19 +71,19 @@ Public Class SincronizacionHaddock
         Assert.AreEqual("/productos", envios(0).Element("ruta").Value)
         Dim producto = envios(0).Element("datos").Element("productos").Elements().Single(Function(p) p.Element("concepto").Value = "Tinto de verano")
         Assert.AreEqual(3.2D, Numero(producto.Element("precio")))
-        Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM alm_productos WHERE sincronizadoHaddock=False", BaseEmpresa())))
+        Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM alm_productos WHERE sincronizadoHaddock=False", Bd)))
     End Sub
 
     ' El valor Basic lo fija el programa: el de otra cuenta solo puede llegar llamando al módulo.
     <Test>
     Public Sub UnValorBasicAjenoSeRechazaSeAvisaYNoMarcaNada()
-        Consulta("INSERT INTO alm_productos (concepto, abreviado, precio_venta) VALUES ('Agua', 'Agua', 1.50)", BaseEmpresa())
+        Consulta("INSERT INTO alm_productos (concepto, abreviado, precio_venta) VALUES ('Agua', 'Agua', 1.50)", Bd)
 
         modHaddock.sincronizarProductos("YOUR_API_KEY", "YOUR_API_SECRET", "OTRA_CUENTA")
 
         Assert.AreEqual(antes, Recibido().Count)
         Assert.IsTrue(Pantalla.Mensajes.Any(Function(m) m.StartsWith("Error al sincronizar con Haddock") AndAlso m.Contains("401")))
-        Assert.AreEqual(1, CInt(Valor("SELECT COUNT(*) FROM alm_productos WHERE concepto='Agua' AND sincronizadoHaddock=False", BaseEmpresa())))
+        Assert.AreEqual(1, CInt(Valor("SELECT COUNT(*) FROM alm_productos WHERE concepto='Agua' AND sincronizadoHaddock=False", Bd)))
     End Sub
 
     ' Cada línea del fichero, leída como XML (JsonReaderWriterFactory): un elemento por campo.

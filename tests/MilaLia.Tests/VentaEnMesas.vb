@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ' Venta en las mesas desde la pantalla principal: abrir mesa, pedir (con combinación y media
 ' ración), dejarla pendiente y que la escucha de comandas la imprima en cocina, cuenta, cobro,
 ' cobro fraccionado, traspaso, eliminar, cajón y búsqueda de productos.
@@ -9,6 +7,7 @@ Public Class VentaEnMesas
     Private bd As String
     Private Const Salon As String = "Terraza"
     Private Const Secuencia As String = "27,112,0,25,250"
+    Private ids As Dictionary(Of String, Integer)
 
     ' Carta, sala y personal mínimos; el primer plato se borró y se volvió a crear, así que su id
     ' (6) ya no es su orden (2). Después, en Herramientas: pedidos al mostrador (comandas a cocina),
@@ -16,17 +15,12 @@ Public Class VentaEnMesas
     <OneTimeSetUp>
     Public Sub Preparar()
         Pantalla.Vaciar()
-        Dim mostrada = Formularios.frmPrincipal.Visible
         f = Principal()
-        ' Al mostrarse busca actualizaciones en otro hilo; sin servidor lo avisa con un MsgBox que
-        ' deja la pantalla deshabilitada hasta contestarlo.
-        If Not mostrada Then Esperar(Function() Pantalla.Mensajes.Count > 0, 3)
-        Esperar(Function() f.Enabled)
         bd = modConexionServer.bdEmpresaServer
         VaciarCarta(bd)
         Dim sql = "DELETE FROM alm_tiempos WHERE orden=2;
 INSERT INTO alm_tiempos (concepto, color, orden) VALUES ('PRIMER PLATO', '-60', 2);
-INSERT INTO lcl_salones (nombre, orden) VALUES (@salon, 1);
+INSERT INTO lcl_salones (nombre, orden) VALUES (@p0, 1);
 INSERT INTO alm_grupos (concepto, idTiempo, impresora, orden, visible) VALUES ('Bebidas', 1, 'barra', 1, 1);
 INSERT INTO alm_grupos (concepto, idTiempo, impresora, orden, visible) VALUES ('Raciones', (SELECT id FROM alm_tiempos WHERE orden=2), 'cocina', 2, 1);
 INSERT INTO alm_grupos (concepto, impresora, orden, visible) VALUES ('Salsas', '', 3, 0);
@@ -36,23 +30,14 @@ INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, 
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Calamares', 'CALAM', 12, 'REDUCIDO', 'freidora', 1 FROM alm_grupos WHERE concepto='Raciones';
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Tortilla', 'TORT', 9, 'REDUCIDO', '', 2 FROM alm_grupos WHERE concepto='Raciones';
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, incremento_combinacion, tipoiva, impresora) SELECT id, 'Alioli', 'ALI', 0, 0.5, 'REDUCIDO', '' FROM alm_grupos WHERE concepto='Salsas';
-INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
-        Using conexion As New MySqlConnection($"Server=127.0.0.1;Port={PuertoDb};Uid={UsuarioDb};Pwd={UsuarioDb};Database={bd}")
-            conexion.Open()
-            Dim orden As New MySqlCommand(sql, conexion)
-            orden.Parameters.AddWithValue("@salon", Salon)
-            orden.ExecuteNonQuery()
-            Dim idSalon = CInt(New MySqlCommand("SELECT MAX(id) FROM lcl_salones", conexion).ExecuteScalar())
-            For i = 1 To 8
-                Dim mesa As New MySqlCommand("INSERT INTO lcl_mesas (idsalon, idmesa, nombre, x, y) VALUES (@salon, 1, @nombre, @x, @y)", conexion)
-                mesa.Parameters.AddWithValue("@salon", idSalon)
-                mesa.Parameters.AddWithValue("@nombre", "Mesa " & i)
-                mesa.Parameters.AddWithValue("@x", 20 + 90 * ((i - 1) Mod 4))
-                mesa.Parameters.AddWithValue("@y", 20 + 90 * ((i - 1) \ 4))
-                mesa.ExecuteNonQuery()
-            Next
-        End Using
-        Herramientas(Sub(h)
+INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2)"
+        Insertar(sql, Salon)
+        ids = Consulta("SELECT concepto, id FROM alm_productos", bd).Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r(0)), Function(r) CInt(r(1)))
+        Dim idSalon = Valor("SELECT MAX(id) FROM lcl_salones", bd)
+        For i = 1 To 8
+            Insertar("INSERT INTO lcl_mesas (idsalon, idmesa, nombre, x, y) VALUES (@p0, 1, @p1, @p2, @p3)", idSalon, "Mesa " & i, 20 + 90 * ((i - 1) Mod 4), 20 + 90 * ((i - 1) \ 4))
+        Next
+        EnHerramientas(Sub(h)
                          h.chPedidosMostrador.Checked = True
                          h.txtSecuenciaCajon.Text = Secuencia
                          h.chImprimirPagoFraccionado.Checked = True
@@ -63,7 +48,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
     ' Las demás pruebas encuentran los ajustes de Herramientas como estaban.
     <OneTimeTearDown>
     Public Sub Restaurar()
-        Herramientas(Sub(h)
+        EnHerramientas(Sub(h)
                          h.chPedidosMostrador.Checked = False
                          h.txtSecuenciaCajon.Text = ""
                          h.chImprimirPagoFraccionado.Checked = False
@@ -82,8 +67,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Assert.AreEqual(Color.Transparent, AbrirMesa("Mesa 1"))
         Assert.AreEqual("Salon: " & Salon & " - Mesa: Mesa 1", f.lbMesa.Text)
         Assert.AreEqual(Color.Green, f.lbMesa.BackColor)
-        Pedir("Bebidas", "Caña", "Caña", "Agua")
-        Pedir("Raciones", "Calamares+Alioli")
+        PedirPorNombre("Caña", "Caña", "Agua", "Calamares+Alioli")
         ' Media ración de calamares con alioli; el agua se quita.
         Pantalla.AlAbrir(Of frmCantidadProducto)(Sub(c)
                                                      c.txtCantidad.Text = "0,5"
@@ -262,14 +246,8 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
     End Sub
 
     <Test>
-    Public Sub AbrirElCajonDesdeLaPantallaYDesdeHerramientas()
+    Public Sub AbrirElCajonDesdeLaPantalla()
         Pulsar(f.btnCajon)
-        Assert.AreEqual({Secuencia, Secuencia}, Cajon())
-        BorrarImpresos()
-        Herramientas(Sub(h)
-                         Pulsar(h.btnProbarPortamonedas)
-                         Pulsar(h.btnCerrar)
-                     End Sub)
         Assert.AreEqual({Secuencia, Secuencia}, Cajon())
     End Sub
 
@@ -290,10 +268,6 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
 
     ' ---- Lo que hace el usuario en la pantalla principal ----
 
-    Private Function Boton(panel As Control, texto As String) As Button
-        Return panel.Controls.OfType(Of Button).First(Function(b) b.Text = texto)
-    End Function
-
     ' Abre la mesa desde el plano del salón; devuelve el color con que el plano la pintaba.
     Private Function AbrirMesa(mesa As String) As Color
         Dim color As Color
@@ -309,21 +283,20 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Return s.pbPlano.Controls.Cast(Of Control).SelectMany(Function(p) p.Controls.OfType(Of Label)).First(Function(l) l.Text = mesa)
     End Function
 
-    ' Las raciones llevan combinaciones: "Calamares+Alioli" la añade con alioli.
-    Private Sub Pedir(grupo As String, ParamArray productos As String())
-        Pulsar(Boton(f.pnProductos, grupo))
+    ' Pide en la mesa abierta los productos por su nombre. Las raciones llevan combinaciones:
+    ' "Calamares+Alioli" la añade con alioli.
+    Private Sub PedirPorNombre(ParamArray productos As String())
         For Each producto As String In productos
             Dim partes = producto.Split("+"c)
-            If grupo = "Raciones" Then
+            If {"Calamares", "Tortilla"}.Contains(partes(0)) Then
                 Pantalla.AlAbrir(Of frmCombinacionesProductos)(Sub(c)
                                                                    If partes.Length > 1 Then Pulsar(Boton(c.pnCombinacion, partes(1)))
                                                                    Pulsar(c.btnAñadirProducto)
                                                                    Pulsar(c.btnCerrar)
                                                                End Sub)
             End If
-            Pulsar(Boton(f.pnProductos, partes(0)))
+            Pedir(f, 0, 0, ids(partes(0)))
         Next
-        Pulsar(Boton(f.pnProductos, "Grupos"))
     End Sub
 
     Private Sub PulsarLinea(concepto As String)
@@ -343,9 +316,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
 
     Private Sub MesaPendiente(mesa As String, camarero As String, ParamArray productos As String())
         AbrirMesa(mesa)
-        For Each producto As String In productos
-            Pedir(If(producto = "Tortilla", "Raciones", "Bebidas"), producto)
-        Next
+        PedirPorNombre(productos)
         DejarPendiente(camarero)
     End Sub
 
@@ -354,16 +325,6 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Pantalla.AlAbrir(Of frmTraspasoMesa)(Sub(t) Pulsar(Boton(t.pnSalones, Salon)))
         Pantalla.AlAbrir(Of frmSalon)(Sub(s) Pulsar(EtiquetaMesa(s, destino)))
         Pulsar(f.btnTraspasoMesa)
-    End Sub
-
-    ' Configuración > Herramientas, como la abre el usuario.
-    Private Sub Herramientas(accion As Action(Of frmHerramientas))
-        Pantalla.AlAbrir(Of frmConfiguracion)(Sub(c)
-                                                  Pantalla.AlAbrir(Of frmHerramientas)(accion)
-                                                  Pulsar(c.btnConfiguracion)
-                                                  Pulsar(c.btnCerrar)
-                                              End Sub)
-        Pulsar(f.btnConfiguracion)
     End Sub
 
     ' Líneas guardadas de una factura, por producto.

@@ -7,7 +7,7 @@ Imports System.Xml.Linq
 Public Class Verifactu
     Private f As frmPrincipal
     Private bd As String
-    Private idMesa, idGrupo, idProducto, idPersonal As Integer
+    Private idMesa, idProducto, idPersonal As Integer
 
     <OneTimeSetUp>
     Public Sub Preparar()
@@ -18,8 +18,7 @@ Public Class Verifactu
         Consulta("INSERT INTO lcl_mesas (idsalon, idmesa, nombre, x, y) SELECT MAX(id), 1, 'T1', 10, 10 FROM lcl_salones", bd)
         idMesa = Valor("SELECT MAX(id) FROM lcl_mesas", bd)
         Consulta("INSERT INTO alm_grupos (concepto, impresora, visible) VALUES ('Bebidas', '', 1)", bd)
-        idGrupo = Valor("SELECT MAX(id) FROM alm_grupos", bd)
-        Consulta("INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta) VALUES (" & idGrupo & ", 'Caña', 'Caña', 2.50)", bd)
+        Consulta("INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta) SELECT MAX(id), 'Caña', 'Caña', 2.50 FROM alm_grupos", bd)
         idProducto = Valor("SELECT MAX(id) FROM alm_productos", bd)
         Consulta("INSERT INTO rrhh_personal (nombre, telefono) VALUES ('Luis', '')", bd)
         idPersonal = Valor("SELECT MAX(id) FROM rrhh_personal", bd)
@@ -35,17 +34,9 @@ Public Class Verifactu
 
     ' Una caña en la mesa libre y "Cuenta" del camarero; devuelve la factura como quedó guardada.
     Private Function Cuenta() As DataRow
-        ' El programa distingue cada cuenta nueva y cada registro por el segundo en que los graba.
-        Dim siguiente = Now.AddSeconds(1.1)
-        Esperar(Function() Now > siguiente)
         Consulta("UPDATE lcl_mesas SET estado='', idFactura=0 WHERE id=" & idMesa, bd)
-        ' La mesa del plano del salón (una etiqueta, sin PerformClick) carga así la mesa.
-        f.cargarMesaSalon(idMesa)
-        Reposo()
-        CType(f.pnProductos.Controls(CStr(idGrupo)), Button).PerformClick()
-        CType(f.pnProductos.Controls(CStr(idProducto)), Button).PerformClick()
-        CType(f.pnPersonal.Controls(CStr(idPersonal)), Button).PerformClick()
-        f.pnPersonal.Controls.OfType(Of Button).First(Function(b) b.Text = "Cuenta").PerformClick()
+        Pedir(f, idMesa, idPersonal, idProducto)
+        Pulsar(Boton(f.pnPersonal, "Cuenta"))
         Return Consulta("SELECT * FROM ing_facturas ORDER BY id DESC LIMIT 1", bd).Rows(0)
     End Function
 

@@ -3,7 +3,11 @@
 ' última (por nombre) porque rehace el primer arranque; al terminar deja el de siempre.
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class ZImportacionTaberdic
-    Inherits PruebaConPantallas
+
+    <SetUp>
+    Public Sub Empezar()
+        Pantalla.Vaciar()
+    End Sub
 
     ' OleDbConnection y OleDbCommand del sustituto de Jet, que van dentro de MilaLia.exe: el nombre
     ' choca con los de System.Data, así que se crean por su tipo.
@@ -94,38 +98,38 @@ Public Class ZImportacionTaberdic
             modComunes.RWEMPRESA = Nothing
             CerrarPrincipal()
             Dim salones, grupos, personal As New List(Of String)
-            Dialogo(Of frmEditarConexion)(Sub(f)
+            AlAbrir(Of frmEditarConexion)(Sub(f)
                 f.txtServidor.Text = "127.0.0.1"
                 f.txtPuerto.Text = PuertoDb
                 f.txtUsuario.Text = UsuarioDb
                 f.txtContraseña.Text = UsuarioDb
                 f.btnAceptar.PerformClick()
             End Sub)
-            Dialogo(Of frmEditarEmpresa)(Sub(f)
+            AlAbrir(Of frmEditarEmpresa)(Sub(f)
                 f.tcEmpresa.SelectedTab = f.tpConfiguracion
-                Clic(f.btnImportarDatosTaberdic)
+                Pulsar(f.btnImportarDatosTaberdic)
             End Sub)
-            Dialogo(Of frmImportarTaberdic)(Sub(f)
+            AlAbrir(Of frmImportarTaberdic)(Sub(f)
                 f.txtRuta.Text = origen
                 f.chHistorico.Checked = True
                 f.btnAceptar.PerformClick()
             End Sub)
             Dim productos, mesas, clientes, historico As New List(Of String)
             Dim total As String = ""
-            Dialogo(Of frmSalon)(Sub(f)
+            AlAbrir(Of frmSalon)(Sub(f)
                 mesas = f.pbPlano.Controls.Cast(Of Control).SelectMany(Function(m) Textos(m)).ToList()
                 f.btnCerrar.PerformClick()
             End Sub)
-            Dialogo(Of frmImformes)(Sub(f)
-                Clic(f.btnClientes)
-                Clic(f.btnHistorico)
+            AlAbrir(Of frmImformes)(Sub(f)
+                Pulsar(f.btnClientes)
+                Pulsar(f.btnHistorico)
                 f.btnCerrar.PerformClick()
             End Sub)
-            Dialogo(Of frmListadoClientes)(Sub(f)
+            AlAbrir(Of frmListadoClientes)(Sub(f)
                 clientes = f.lvListado.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToList()
                 f.btnCerrar.PerformClick()
             End Sub)
-            Dialogo(Of frmListadoHistoricos)(Sub(f)
+            AlAbrir(Of frmListadoHistoricos)(Sub(f)
                 historico = f.lvHistorico.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToList()
                 total = f.lbTotal.Text
                 f.btnCerrar.PerformClick()
@@ -133,7 +137,7 @@ Public Class ZImportacionTaberdic
             ' En la pantalla principal del primer arranque, en cuanto se puede usar (aunque una
             ' importación fallida deje encima la ventana de progreso): los salones, grupos y personal,
             ' los productos de un grupo, las mesas del salón, el cliente y el histórico.
-            ' Como en Inicio, antes se espera el aviso de la búsqueda de actualizaciones.
+            ' Como en Principal, antes se espera el aviso de la búsqueda de actualizaciones.
             Dim fallo As Exception = Nothing
             Dim antes = Pantalla.Mensajes.Count
             Dim abierta = Date.MaxValue
@@ -148,10 +152,10 @@ Public Class ZImportacionTaberdic
                                            salones = Textos(f.pnSalones)
                                            grupos = Textos(f.pnProductos)
                                            personal = Textos(f.pnPersonal)
-                                           Clic(f.pnProductos.Controls.Cast(Of Control).First(Function(b) b.Text = "Bebidas"))
+                                           Pulsar(f.pnProductos.Controls.Cast(Of Control).First(Function(b) b.Text = "Bebidas"))
                                            productos = Textos(f.pnProductos)
-                                           Clic(f.pnSalones.Controls(0))
-                                           Clic(f.btnInformes)
+                                           Pulsar(f.pnSalones.Controls(0))
+                                           Pulsar(f.btnInformes)
                                        Catch ex As Exception
                                            fallo = ex
                                        End Try
