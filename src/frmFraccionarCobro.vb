@@ -27,13 +27,14 @@ Public Class frmFraccionarCobro
         ' subitems 1 to 4 hold quantity, concept, unit price and line total.
         Dim r As Integer = lvNota.SelectedIndices(0)
         Dim id As Integer = lvNota.Items(r).Text
-        Dim cantidad As Integer = 1
+        Dim cantidad As Double = Math.Min(1, CDbl(lvNota.Items(r).SubItems(1).Text()))
         Dim producto As String = lvNota.Items(r).SubItems(2).Text()
         Dim precio As Double = lvNota.Items(r).SubItems(3).Text()
         Dim cant1 As Integer = lvNota.Items(r).SubItems(1).Text()
 
-        ' One unit moves per click. The row stays with its total recomputed from the unit price (3
-        ' at 12.50 becomes 2 at 25.00), or is removed when its last unit leaves.
+        ' One unit moves per click, or all a row of less than one unit has (a half portion). The row
+        ' stays with its total recomputed from the unit price (3 at 12.50 becomes 2 at 25.00), or
+        ' is removed when its last unit leaves.
         Dim c1 As Integer = cant1 - cantidad
         If c1 > 0 Then
             Dim t1 As Double = c1 * precio
@@ -73,13 +74,14 @@ Public Class frmFraccionarCobro
     Private Sub lvDevolucion_Click(sender As Object, e As EventArgs) Handles lvDevolucion.Click
         Dim r As Integer = lvDevolucion.SelectedIndices(0)
         Dim id As Integer = lvDevolucion.Items(r).Text
-        Dim cantidad As Integer = 1
+        Dim cantidad As Double = Math.Min(1, CDbl(lvDevolucion.Items(r).SubItems(1).Text()))
         Dim producto As String = lvDevolucion.Items(r).SubItems(2).Text()
         Dim precio As Double = lvDevolucion.Items(r).SubItems(3).Text()
         Dim t3 As Double = lvDevolucion.Items(r).SubItems(4).Text()
         Dim cant1 As Integer = lvDevolucion.Items(r).SubItems(1).Text()
 
-        ' Mirror of lvNota_Click: one unit goes back from the charge side to the account side.
+        ' Mirror of lvNota_Click: one unit (or less, as there) goes back from the charge side to
+        ' the account side.
         Dim c1 As Integer = cant1 - cantidad
         If c1 > 0 Then
             Dim t1 As Double = c1 * precio

@@ -907,6 +907,8 @@ WHERE idfactura=" & rwFactura("id") & " ORDER BY tiempo ASC", bdEmpresaServer)
         'creamos los datos que no existen y los que han sido modificados
         Dim numero = numeroFactura()
         gravarFactura(numero)
+        'releemos la factura con el numero y la hora que acaba de tomar
+        rwFactura = consultar("SELECT * FROM ing_facturas WHERE id=" & rwFactura("id") & "", bdEmpresaServer).Rows(0)
         'comprobamos si se imprime el tiket de venta
         If RWCONTROL("imprimirMostrador") Then
             'imprimir la cuenta
@@ -1514,7 +1516,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
         End With
         pnProductos.Controls.Add(Boton)
 
-        Dim tbProductos As DataTable = consultar("SELECT * FROM alm_productos WHERE concepto Like '%" & Replace(Replace(concepto, "\", "\\"), "'", "''") & "%' ORDER BY concepto", bdEmpresaServer)
+        Dim tbProductos As DataTable = consultar("SELECT * FROM alm_productos WHERE concepto Like '%" & Replace(Replace(concepto, "\", "\\"), "'", "''") & "%' AND papelera=False ORDER BY concepto", bdEmpresaServer)
 
         Dim horizontal As Double = 5
         Dim vertical As Double = 40

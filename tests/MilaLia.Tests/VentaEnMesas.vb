@@ -33,6 +33,7 @@ INSERT INTO alm_grupos (concepto, impresora, orden, visible) VALUES ('Salsas', '
 INSERT INTO alm_grupos_combinaciones (idCombinacion, idGrupo) SELECT s.id, r.id FROM alm_grupos s, alm_grupos r WHERE s.concepto='Salsas' AND r.concepto='Raciones';
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Caña', 'CAÑA', 2, 'REDUCIDO', '', 1 FROM alm_grupos WHERE concepto='Bebidas';
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Agua', 'AGUA', 1.5, 'REDUCIDO', '', 2 FROM alm_grupos WHERE concepto='Bebidas';
+INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden, papelera) SELECT id, 'Agua con gas', 'GAS', 1.8, 'REDUCIDO', '', 3, 1 FROM alm_grupos WHERE concepto='Bebidas';
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Calamares', 'CALAM', 12, 'REDUCIDO', 'freidora', 1 FROM alm_grupos WHERE concepto='Raciones';
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, tipoiva, impresora, orden) SELECT id, 'Tortilla', 'TORT', 9, 'REDUCIDO', '', 2 FROM alm_grupos WHERE concepto='Raciones';
 INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, incremento_combinacion, tipoiva, impresora) SELECT id, 'Alioli', 'ALI', 0, 0.5, 'REDUCIDO', '' FROM alm_grupos WHERE concepto='Salsas';
@@ -56,6 +57,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                          h.chPedidosMostrador.Checked = True
                          h.txtSecuenciaCajon.Text = Secuencia
                          h.chImprimirPagoFraccionado.Checked = True
+                         h.chImprimirMostardor.Checked = True
                          Pulsar(h.btnAceptar)
                      End Sub)
     End Sub
@@ -67,6 +69,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                          h.chPedidosMostrador.Checked = False
                          h.txtSecuenciaCajon.Text = ""
                          h.chImprimirPagoFraccionado.Checked = False
+                         h.chImprimirMostardor.Checked = False
                          Pulsar(h.btnAceptar)
                      End Sub)
     End Sub
@@ -166,6 +169,9 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         Dim cobro = Consulta("SELECT cobrado, formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura, bd).Rows(0)
         Assert.AreEqual(11D, cobro("cobrado"))
         Assert.AreEqual("EFECTIVO", cobro("formaCobro"))
+        ' El tique de venta de la mesa pendiente sale con el número y la hora que la factura toma al cobrarla.
+        Dim factura = Consulta("SELECT numero, hora FROM ing_facturas WHERE id=" & idFactura, bd).Rows(0)
+        StringAssert.Contains("prmNumero = " & factura("numero") & vbLf & "prmFechaHora = " & factura("hora") & "  ", Impresos().Single(Function(t) t.StartsWith("Informe: rptFactura")).Replace(vbCr, ""))
         Assert.AreEqual("", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 3'", bd))
         Assert.That(Cajon(), Has.Some.EqualTo(Secuencia))
 
@@ -187,6 +193,12 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
         MesaPendiente("Mesa 4", "Luis", "Caña", "Caña", "Tortilla")
         Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 4'", bd)
         AbrirMesa("Mesa 4")
+        ' Media tortilla: la línea de menos de una unidad pasa de un lado a otro con lo que tiene.
+        Pantalla.AlAbrir(Of frmCantidadProducto)(Sub(c)
+                                                     c.txtCantidad.Text = "0,5"
+                                                     Pulsar(c.btnAceptar)
+                                                 End Sub)
+        PulsarLinea("Tortilla")
         Personal("Luis")
         Dim partes As New List(Of String)
         Pantalla.AlAbrir(Of frmFraccionarCobro)(
@@ -200,9 +212,14 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                                                    Pulsar(c.btn5e)
                                                    Pulsar(c.btnAceptar)
                                                End Sub)
-                Dim tortilla = fr.lvNota.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = "Tortilla")
-                tortilla.Selected = True
-                Pulsar(fr.lvNota)
+                Dim tortilla = Sub(lista As ListView)
+                                   lista.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = "Tortilla").Selected = True
+                                   Pulsar(lista)
+                               End Sub
+                tortilla(fr.lvNota)
+                tortilla(fr.lvDevolucion)
+                partes.Add(fr.lbCuenta.Text)
+                tortilla(fr.lvNota)
                 partes.Add(fr.lbCobro.Text)
                 Pulsar(fr.btnDevolver)
                 partes.Add(fr.lbCuenta.Text)
@@ -211,17 +228,17 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
             End Sub)
         Dim fraccionar = f.pnPersonal.Controls.OfType(Of Button).Single(Function(b) b.Text = "" AndAlso b.Top = Boton(f.pnPersonal, "Cobrar").Top)
         Pulsar(fraccionar)
-        Assert.AreEqual({"9,00", "4,00"}, partes)
+        Assert.AreEqual({"8,50", "4,50", "4,00"}, partes)
         Assert.AreEqual(0, Pantalla.Pendientes)
 
         Dim cobros = Consulta("SELECT cobrado, formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura & " ORDER BY id", bd)
-        Assert.AreEqual({9D, 4D}, cobros.Rows.Cast(Of DataRow).Select(Function(r) r("cobrado")).ToArray())
+        Assert.AreEqual({4.5D, 4D}, cobros.Rows.Cast(Of DataRow).Select(Function(r) r("cobrado")).ToArray())
         Assert.AreEqual({"TARJETA", "EFECTIVO"}, cobros.Rows.Cast(Of DataRow).Select(Function(r) r("formaCobro")).ToArray())
         Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
         Assert.AreEqual("", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 4'", bd))
         Dim recibos = Impresos().Where(Function(t) t.Contains("Informe: rptRecibo")).ToList()
         Assert.AreEqual(2, recibos.Count)
-        StringAssert.Contains("| Tortilla | 9,00 |", recibos(0))
+        StringAssert.Contains("0,50 | Tortilla | 9,00 | 4,50", recibos(0))
         StringAssert.Contains("| Caña | 2,00 | 4,00", recibos(1))
     End Sub
 
@@ -281,6 +298,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2);"
                                                       Pulsar(t.btnEnter)
                                                   End Sub)
         Pulsar(f.lbTituloProductos)
+        ' El agua con gas está en la papelera: no sale.
         Dim productos = f.pnProductos.Controls.OfType(Of Button).Select(Function(b) b.Text).ToArray()
         Assert.AreEqual({"Grupos", "AGUA"}, productos)
         Pulsar(Boton(f.pnProductos, "AGUA"))

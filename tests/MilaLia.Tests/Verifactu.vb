@@ -77,10 +77,29 @@ Public Class Verifactu
         Try
             Assert.AreEqual("Incorrecto", segunda("estadoVerifactu"))
             StringAssert.IsMatch("^\(2000\) Huella correcta: [0-9A-F]{64}$", segunda("errorVerifactu"))
-        Finally
-            ' La cadena vuelve a quedar como la tiene la AEAT: la primera con su huella y la segunda sin registrar.
+            ' Con la huella de la primera como la tiene la AEAT, VERIFACTU en la vista de la factura
+            ' (Informes > Facturas) reenvía la segunda encadenada a la primera, no a sí misma.
             Consulta("UPDATE ing_facturas SET huellaVerifactu='" & primera("huellaVerifactu") & "' WHERE id=" & primera("id"), bd)
-            Consulta("UPDATE ing_facturas SET fechaHoraGenRegistro=DEFAULT WHERE id=" & segunda("id"), bd)
+            Pantalla.AlAbrir(Of frmImformes)(Sub(i)
+                                                 Pulsar(i.btnFacturas)
+                                                 If Not i.IsDisposed Then Pulsar(i.btnCerrar)
+                                             End Sub)
+            Pantalla.AlAbrir(Of frmListadoVentas)(Sub(l)
+                                                      Elegir(l.lvListado, segunda("id"), True)
+                                                      Pulsar(l.btnCerrar)
+                                                  End Sub)
+            Pantalla.AlAbrir(Of frmVentaVista)(Sub(v)
+                                                   Pulsar(v.btnVerifactu)
+                                                   Pulsar(v.btnCerrar)
+                                               End Sub)
+            Pulsar(f.btnInformes)
+            ' Libre la pantalla, la principal, inactiva tras cerrarse la vista con Dispose, se habilita.
+            Reposo()
+            Assert.AreEqual({"Correcto", ""}, Consulta("SELECT estadoVerifactu, errorVerifactu FROM ing_facturas WHERE id=" & segunda("id"), bd).Rows(0).ItemArray)
+        Finally
+            ' La cadena vuelve a quedar como la tiene la AEAT: la primera con su huella y la segunda, si no se aceptó, sin registrar.
+            Consulta("UPDATE ing_facturas SET huellaVerifactu='" & primera("huellaVerifactu") & "' WHERE id=" & primera("id"), bd)
+            Consulta("UPDATE ing_facturas SET fechaHoraGenRegistro=DEFAULT WHERE estadoVerifactu<>'Correcto' AND id=" & segunda("id"), bd)
         End Try
     End Sub
 
