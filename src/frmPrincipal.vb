@@ -908,7 +908,7 @@ WHERE idfactura=" & rwFactura("id") & " ORDER BY tiempo ASC", bdEmpresaServer)
         Dim numero = numeroFactura()
         gravarFactura(numero)
         'releemos la factura con el numero y la hora que acaba de tomar
-        rwFactura = consultar("SELECT * FROM ing_facturas WHERE id=" & rwFactura("id") & "", bdEmpresaServer).Rows(0)
+        rwFactura = consultar("SELECT * FROM ing_facturas WHERE id=@p0", bdEmpresaServer, rwFactura("id")).Rows(0)
         'comprobamos si se imprime el tiket de venta
         If RWCONTROL("imprimirMostrador") Then
             'imprimir la cuenta

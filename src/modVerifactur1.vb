@@ -147,7 +147,7 @@ Module modVerifactur1
         Dim HuellaAnterior As String
 
         ' Hacemos consulta para ver si existe factura previa
-        Dim reCon As DataTable = modConexionServer.consultar("SELECT * FROM ing_facturas WHERE id<>" & rwFactura("id") & " ORDER BY fechaHoraGenRegistro DESC LIMIT 1", modConexionServer.bdEmpresaServer)
+        Dim reCon As DataTable = modConexionServer.consultar("SELECT * FROM ing_facturas WHERE id<>@p0 ORDER BY fechaHoraGenRegistro DESC LIMIT 1", modConexionServer.bdEmpresaServer, rwFactura("id"))
 
         Dim primerRegistro As String = ""
         If reCon.Rows.Count <> 0 Then ' Ya existe factura previa, anterior

@@ -76,7 +76,7 @@ Public Class Verifactu
                                                  If Not i.IsDisposed Then Pulsar(i.btnCerrar)
                                              End Sub)
             Pantalla.AlAbrir(Of frmListadoVentas)(Sub(l)
-                                                      Elegir(l.lvListado, segunda("id"), True)
+                                                      Elegir(l.lvListado, segunda("id"), doble:=True)
                                                       Pulsar(l.btnCerrar)
                                                   End Sub)
             Pantalla.AlAbrir(Of frmVentaVista)(Sub(v)
@@ -84,8 +84,6 @@ Public Class Verifactu
                                                    Pulsar(v.btnCerrar)
                                                End Sub)
             Pulsar(f.btnInformes)
-            ' Libre la pantalla, la principal, inactiva tras cerrarse la vista con Dispose, se habilita.
-            Reposo()
             Assert.AreEqual({"Correcto", ""}, Consulta("SELECT estadoVerifactu, errorVerifactu FROM ing_facturas WHERE id=" & segunda("id"), bd).Rows(0).ItemArray)
         Finally
             ' La cadena vuelve a quedar como la tiene la AEAT: la primera con su huella y la segunda, si no se aceptó, sin registrar.
