@@ -4,6 +4,8 @@ cd "$(dirname "$0")"
 dotnet build src -v q -nologo || exit 1
 bash stubs/servicios.sh || exit 1
 cd src/bin/Debug/net48
+# El programa usa la carpeta del servidor web como C:\wamp64\www, relativa a la suya: es la de servicios.sh.
+mkdir -p C:/wamp64 && ln -sfn "${MILALIA_DATOS:-/tmp/milalia}/www" C:/wamp64/www
 # Verifactu va al sustituto de la AEAT de stubs/ en esta máquina.
 sed -i '/name="urlVerifactu"/{n;s|<value>.*</value>|<value>http://127.0.0.1:'"${MILALIA_PUERTO_AEAT:-8081}"'/wlpl/TIKE-CONT/ws/SistemaFacturacion/VerifactuSOAP</value>|}' MilaLia.exe.config
 sed -i '/name="urlHaddock"/{n;s|<value>.*</value>|<value>http://127.0.0.1:'"${MILALIA_PUERTO_HADDOCK:-8082}"'</value>|}' MilaLia.exe.config

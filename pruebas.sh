@@ -9,6 +9,8 @@ export MILALIA_PUERTO_SUBMISSION=${MILALIA_PUERTO_SUBMISSION:-2588} MILALIA_PUER
 dotnet build tests/MilaLia.Tests -v q -nologo || exit 1
 bash stubs/servicios.sh || exit 1
 cd tests/MilaLia.Tests/bin/Debug/net48
+# El programa usa la carpeta del servidor web como C:\wamp64\www, relativa a la suya: es la de servicios.sh.
+mkdir -p C:/wamp64 && ln -sfn "$MILALIA_DATOS/www" C:/wamp64/www
 rm -f resultado.xml
 LANG=es_ES.UTF-8 MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" \
   mono nunit3-console.exe MilaLia.Tests.dll --inprocess --domain=None --noheader --result=resultado.xml "$@"

@@ -139,5 +139,14 @@ if ! kill -0 "$(cat "$SFTP/sshd.pid" 2> /dev/null)" 2> /dev/null; then
   setsid /usr/sbin/sshd -D -f "$SFTP/sshd_config" -E "$SFTP/sshd.log" < /dev/null > /dev/null 2>&1 &
   for i in $(seq 20); do [ -f "$SFTP/sshd.pid" ] && break; sleep 0.2; done
 fi
+# Carpeta del servidor web de la caja (C:\wamp64\www en el servidor Windows, con el servicio web de los
+# terminales en MilaLia/api): $DATOS/www, que iniciar.sh y pruebas.sh enlazan como C:/wamp64/www junto
+# al programa. Con el servidor "localhost" el programa copia ahí la carpeta api y las imágenes de las
+# mesas; bajo MONO_IOMAP, Directory.CreateDirectory("C:\wamp64\www\...") crea una carpeta de nombre
+# literal y solo File.Copy sigue las barras, así que esas dos carpetas ya existen, como en el servidor.
+mkdir -p "$DATOS/www/MilaLia/api" "$DATOS/www/MilaLia/archivo/mesas"
+# Al arrancar, la caja ("localhost") envía las ventas a la asesoría solo si www.google.com contesta al
+# ping: aquí contesta este equipo.
+grep -qw 'www\.google\.com' /etc/hosts || echo '127.0.0.1 www.google.com' >> /etc/hosts
 # Servidor de la asesoría (despacho): sus bases asesoria_god_* en el mismo MariaDB (stubs/despacho.sql).
 mariadb --socket="$DATOS/db.sock" < "$(dirname "$0")/despacho.sql"

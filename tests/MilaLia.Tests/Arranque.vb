@@ -5,17 +5,21 @@ Public Class Arranque
 
     <Test>
     Public Sub PrimerArranqueCreaLaBaseLocalLaConexionYLaEmpresa()
+        ' La caja copia la carpeta api en la del servidor web (C:\wamp64\www, la de servicios.sh).
+        Dim api = Path.Combine(Carpeta, "C:/wamp64/www/MilaLia/api/LEEME.txt")
+        File.Delete(api)
         PrimerArranque()
 
         Assert.IsTrue(File.Exists(Path.Combine(Carpeta, "base_app")))
         Dim control = modConexionApp.consultar("SELECT * FROM control").Rows(0)
-        Assert.AreEqual("127.0.0.1", control("servidor"))
+        Assert.AreEqual("localhost", control("servidor"))
         Assert.AreEqual(CInt(PuertoDb), CInt(control("puertoservidor")))
         Assert.AreEqual("2.24", control("version"))
         Assert.AreEqual("Bar La Plaza", Valor("SELECT nombrecomercial FROM empresas", "gtd_comun"))
         Dim id = Valor("SELECT id FROM empresas", "gtd_comun")
         Assert.Greater(CInt(Valor("SELECT COUNT(*) FROM ivas", "gtd_comun")), 0)
         Assert.Greater(CInt(Valor("SELECT COUNT(*) FROM alm_mesas", "gtd_emp" & id)), 0)
+        Assert.AreEqual(File.ReadAllText(Path.Combine(Carpeta, "api", "LEEME.txt")), File.ReadAllText(api))
         Assert.AreEqual(0, Pantalla.Pendientes)
     End Sub
 

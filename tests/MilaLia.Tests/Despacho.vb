@@ -58,29 +58,13 @@ Public Class Despacho
         Assert.IsFalse(CBool(modConexionApp.consultar("SELECT sincronizaDespacho FROM control").Rows(0)(0)))
     End Sub
 
-    ' cargarEmpresa envía las ventas al arrancar solo si el servidor es "localhost" y www.google.com
-    ' contesta al ping; aquí no hay red, así que la prueba hace lo que hace cargarEmpresa entonces:
-    ' su consulta de facturas cobradas sin enviar y modDespacho.compartirDatos.
-    Private Function EnviarVentas() As Integer
-        Dim pendientes = consultar("SELECT ing_facturas . * , ing_clientes.cif
-FROM ing_facturas LEFT JOIN ing_clientes ON ing_facturas.idcliente = ing_clientes.id
-WHERE ing_facturas.sincronizadoDespacho=False AND ing_facturas.estado='COBRADO'
-ORDER BY ing_facturas.fecha, ing_facturas.numero", bdEmpresaServer)
-        Formularios.frmProgreso.pbProceso.Maximum = pendientes.Rows.Count
-        If pendientes.Rows.Count > 0 Then
-            Formularios.frmProgreso.Show()
-            modDespacho.compartirDatos(pendientes)
-            Formularios.frmProgreso.Close()
-        End If
-        Return pendientes.Rows.Count
-    End Function
-
     <Test>
     Public Sub LasVentasCobradasLleganALaAsesoriaConSuBaseSuIvaYSuClienteUnaSolaVez()
         For Each tabla In {"ing_facturaspartidas", "ing_facturas", "ing_clientes_locales", "ing_clientes"}
             Consulta("DELETE FROM " & tabla, Asesoria)
         Next
         Consulta("UPDATE empresas SET iddespacho=7, idActividadDespacho=22, idUsuarioDespacho=32", "gtd_comun")
+        modConexionApp.execSql("UPDATE control SET sincronizaDespacho=True")
         Dim id = Function(sql As String) CInt(Valor(sql & "; SELECT LAST_INSERT_ID()", bdEmpresaServer))
         Dim producto = id("INSERT INTO alm_productos (concepto, precio_venta) VALUES ('Caña', 6.05)")
         Dim cliente = id("INSERT INTO ing_clientes (nombre, apellido1, cif, poblacion) VALUES ('Hostal', 'Sol', 'B11111111', 'Madrid')")
@@ -91,7 +75,9 @@ ORDER BY ing_facturas.fecha, ing_facturas.numero", bdEmpresaServer)
             Consulta("INSERT INTO ing_facturaspartidas (idfactura, idProducto, cantidad, precio, total, iva) VALUES (" & factura & ", " & producto & ", " & venta.Item3 & ", 6.05, " & venta.Item4 & ", 21)", bdEmpresaServer)
         Next
 
-        Assert.GreaterOrEqual(EnviarVentas(), 2)
+        ' La caja ("localhost") las envía al arrancar la pantalla principal: www.google.com contesta
+        ' al ping en esta máquina (servicios.sh).
+        Recargar(Programa.Principal())
 
         Dim enviada = Consulta("SELECT * FROM ing_facturas WHERE numero=9002", Asesoria).Rows(0)
         Assert.AreEqual({20D, 4.2D, 24.2D}, {enviada("base"), enviada("iva"), enviada("total")})
@@ -102,7 +88,7 @@ ORDER BY ing_facturas.fecha, ing_facturas.numero", bdEmpresaServer)
         Assert.AreEqual(enviada("id"), Valor("SELECT iddespacho FROM ing_facturas WHERE numero=9002 AND sincronizadoDespacho", bdEmpresaServer))
         StringAssert.StartsWith(Format(Today, "yyyy-MM-dd"), CStr(modConexionApp.consultar("SELECT sincronizacionDespacho FROM control").Rows(0)(0)))
 
-        Assert.AreEqual(0, EnviarVentas())
+        Recargar(Programa.Principal())
         Assert.AreEqual(2, CInt(Valor("SELECT COUNT(*) FROM ing_facturas WHERE numero IN (9001, 9002)", Asesoria)))
     End Sub
 End Class

@@ -119,17 +119,9 @@ Public Class PedidosYCuentas
         Pulsar(Boton(f.pnPersonal, "Hacer pedido"))
         Dim id = Valor("SELECT idFactura FROM lcl_mesas WHERE id=" & Mesa(1), Bd)
         Dim siguiente = Valor("SELECT MAX(numero)+1 FROM ing_facturas WHERE YEAR(fecha)=YEAR(CURDATE()) AND serie=''", Bd)
-        ' La cuenta la numera e imprime la caja: el terminal cuyo servidor de datos es él mismo.
-        Dim servidor = RWCONTROL("servidor")
-        modConexionApp.execSql("UPDATE control SET servidor='localhost'")
-        Try
-            modConexionServer.conectar()
-            Consulta("UPDATE ing_facturas SET imprimir=TRUE WHERE id=" & id, Bd)
-            Assert.IsTrue(Esperar(Function() Impresos().Any(Function(t) t.Contains("Mesa: M2"))))
-        Finally
-            modConexionApp.execSql("UPDATE control SET servidor='" & servidor & "'")
-            modConexionServer.conectar()
-        End Try
+        ' La cuenta la numera e imprime la caja: este terminal, cuyo servidor de datos es "localhost".
+        Consulta("UPDATE ing_facturas SET imprimir=TRUE WHERE id=" & id, Bd)
+        Assert.IsTrue(Esperar(Function() Impresos().Any(Function(t) t.Contains("Mesa: M2"))))
 
         Assert.AreEqual({siguiente, False}, Consulta("SELECT numero, imprimir FROM ing_facturas WHERE id=" & id, Bd).Rows(0).ItemArray)
         Assert.AreEqual("CUENTA", Valor("SELECT estado FROM lcl_mesas WHERE id=" & Mesa(1), Bd))

@@ -15,8 +15,9 @@ Public Module Programa
 
     ''' <summary>
     ''' Primer arranque desde Sub main sobre una carpeta y un servidor vacíos, contestando como el
-    ''' usuario: conexión al MariaDB de las pruebas y una primera empresa. Cierra la pantalla
-    ''' principal al mostrarse; devuelve cuántos salones y grupos mostraba.
+    ''' usuario: conexión al MariaDB de las pruebas con el servidor que ofrece la ventana ("localhost",
+    ''' la caja) y una primera empresa. Cierra la pantalla principal al mostrarse; devuelve cuántos
+    ''' salones y grupos mostraba.
     ''' </summary>
     Public Function PrimerArranque() As Integer()
         File.Delete(Path.Combine(Carpeta, "base_app"))
@@ -27,7 +28,6 @@ Public Module Programa
         Pantalla.Vaciar()
         Pantalla.AlAbrir(Of frmEditarConexion)(
             Sub(f)
-                f.txtServidor.Text = "127.0.0.1"
                 f.txtPuerto.Text = PuertoDb
                 f.txtUsuario.Text = UsuarioDb
                 f.txtContraseña.Text = UsuarioDb

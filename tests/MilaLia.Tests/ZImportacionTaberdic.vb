@@ -95,7 +95,6 @@ Public Class ZImportacionTaberdic
             CerrarPrincipal()
             Dim salones, grupos, personal As New List(Of String)
             Dialogo(Of frmEditarConexion)(Sub(f)
-                f.txtServidor.Text = "127.0.0.1"
                 f.txtPuerto.Text = PuertoDb
                 f.txtUsuario.Text = UsuarioDb
                 f.txtContraseña.Text = UsuarioDb
