@@ -13,8 +13,7 @@ Public Class Actualizaciones
         Pantalla.Vaciar()
         ' Un arranque nuevo de la pantalla principal: su Load lanza la búsqueda en otro hilo.
         Dim anterior = Programa.Principal()
-        anterior.Close()
-        Dim principal = Programa.Principal()
+        Dim principal = Rearrancar()
         Assert.AreNotSame(anterior, principal)
 
         Assert.IsTrue(Esperar(Function() principal.pnActualizacion.Visible, 30), String.Join(" | ", Pantalla.Mensajes))

@@ -28,25 +28,38 @@ Public Module Programa
     End Property
 
     ''' <summary>
-    ''' Primer arranque desde Sub main sobre una carpeta y un servidor vacíos, contestando como el
-    ''' usuario: conexión al MariaDB de las pruebas y una primera empresa. Cierra la pantalla
-    ''' principal al mostrarse; devuelve cuántos salones y grupos mostraba.
+    ''' Lo que encuentra el primer arranque, como un proceso nuevo: sin base local, sin bases en el
+    ''' servidor, sin empresa cargada ni pantalla principal abierta. En la conexión el usuario deja el
+    ''' servidor que ofrece la ventana ("localhost", la caja) y pone el MariaDB de las pruebas.
     ''' </summary>
-    Public Function PrimerArranque() As Integer()
+    Public Sub EmpezarDeCero()
         File.Delete(Path.Combine(Carpeta, "base_app"))
         For Each fila As DataRow In Consulta("SHOW DATABASES LIKE 'gtd\_%'").Rows
             Consulta("DROP DATABASE `" & fila(0) & "`")
         Next
+        modComunes.RWEMPRESA = Nothing
+        For Each f In Application.OpenForms.OfType(Of frmPrincipal)().ToList()
+            f.Close()
+        Next
+        Application.DoEvents()
         BorrarImpresos()
         Pantalla.Vaciar()
         Pantalla.AlAbrir(Of frmEditarConexion)(
             Sub(f)
-                f.txtServidor.Text = "127.0.0.1"
                 f.txtPuerto.Text = PuertoDb
                 f.txtUsuario.Text = UsuarioDb
                 f.txtContraseña.Text = UsuarioDb
                 f.btnAceptar.PerformClick()
             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Primer arranque desde Sub main sobre una carpeta y un servidor vacíos, contestando como el
+    ''' usuario: la conexión y una primera empresa. Cierra la pantalla principal al mostrarse; devuelve
+    ''' cuántos salones y grupos mostraba.
+    ''' </summary>
+    Public Function PrimerArranque() As Integer()
+        EmpezarDeCero()
         Pantalla.AlAbrir(Of frmEditarEmpresa)(
             Sub(f)
                 f.txtNombreComercial.Text = "Bar La Plaza"
@@ -91,6 +104,13 @@ Public Module Programa
                     Return f.Enabled AndAlso f.lbHora.Text.Length = 8 AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal)
                 End Function)
         Return f
+    End Function
+
+    ''' <summary>Cierra la pantalla principal y la vuelve a abrir, como en el siguiente arranque.</summary>
+    Public Function Rearrancar() As frmPrincipal
+        Principal().Close()
+        Application.DoEvents()
+        Return Principal()
     End Function
 
     ''' <summary>

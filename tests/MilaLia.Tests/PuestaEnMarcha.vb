@@ -205,13 +205,6 @@ Public Class PuestaEnMarcha
         End Try
     End Sub
 
-    ' Cierra la pantalla principal y la vuelve a abrir, como en el siguiente arranque.
-    Private Shared Function Rearrancar() As frmPrincipal
-        Principal().Close()
-        Application.DoEvents()
-        Return Principal()
-    End Function
-
     <Test>
     Public Sub OpcionesDelTerminalSeGuardanYSeLeenAlArrancar()
         Dim run = "Software\Microsoft\Windows\CurrentVersion\Run"

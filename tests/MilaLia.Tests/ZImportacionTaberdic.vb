@@ -72,15 +72,6 @@ Public Class ZImportacionTaberdic
         Return carpetaTaberdic
     End Function
 
-    ' Un primer arranque espera no tener ya abierta una pantalla principal (sería la de arriba al
-    ' cerrarse la conexión y le tocaría la acción de la nueva).
-    Private Shared Sub CerrarPrincipal()
-        For Each f In Application.OpenForms.OfType(Of frmPrincipal)().ToList()
-            f.Close()
-        Next
-        Application.DoEvents()
-    End Sub
-
     Private Shared Function Textos(c As Control) As List(Of String)
         Return c.Controls.Cast(Of Control).Select(Function(b) b.Text).ToList()
     End Function
@@ -89,22 +80,8 @@ Public Class ZImportacionTaberdic
     Public Sub PrimerArranqueConServidorVacioImportaTaberdicYSeVeEnElPrograma()
         Dim origen = CrearTaberdic(Path.Combine(Path.GetTempPath(), "taberdic_milalia"))
         Try
-            ' Primer arranque, como un proceso nuevo: sin base local, sin bases en el servidor y sin
-            ' empresa cargada.
-            File.Delete(Path.Combine(Carpeta, "base_app"))
-            For Each fila As DataRow In Consulta("SHOW DATABASES LIKE 'gtd\_%'").Rows
-                Consulta("DROP DATABASE `" & fila(0) & "`")
-            Next
-            modComunes.RWEMPRESA = Nothing
-            CerrarPrincipal()
+            EmpezarDeCero()
             Dim salones, grupos, personal As New List(Of String)
-            AlAbrir(Of frmEditarConexion)(Sub(f)
-                f.txtServidor.Text = "127.0.0.1"
-                f.txtPuerto.Text = PuertoDb
-                f.txtUsuario.Text = UsuarioDb
-                f.txtContraseña.Text = UsuarioDb
-                f.btnAceptar.PerformClick()
-            End Sub)
             AlAbrir(Of frmEditarEmpresa)(Sub(f)
                 f.tcEmpresa.SelectedTab = f.tpConfiguracion
                 Pulsar(f.btnImportarDatosTaberdic)
@@ -184,7 +161,6 @@ Public Class ZImportacionTaberdic
             ' Sin avisos de otra pantalla principal aún abiertos al empezar el siguiente arranque.
             Esperar(Function() False, 1)
             Esperar(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal))
-            CerrarPrincipal()
             PrimerArranque()
         End Try
     End Sub
