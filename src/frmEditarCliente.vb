@@ -322,23 +322,23 @@ Public Class frmEditarCliente
         fila = consultar("SELECT * FROM ing_clientes WHERE id= " & lbid.Text & "", bdEmpresaServer).Rows(0)
         If Not IsDBNull(fila.Item("nombrecomercial")) Then txtNombreComercial.Text = fila.Item("nombrecomercial")
         txtNombre.Text = fila.Item("nombre")
-        txtApellido1.Text = fila.Item("apellido1")
-        txtApellido2.Text = fila.Item("apellido2")
-        txtVia.Text = fila.Item("via")
-        txtDireccion.Text = fila.Item("direccion")
-        txtNumero.Text = fila.Item("numero")
-        txtEsc.Text = fila.Item("escalera")
-        txtPiso.Text = fila.Item("piso")
-        txtPuerta.Text = fila.Item("puerta")
-        txtCp.Text = fila.Item("codigopostal")
-        txtMunicipio.Text = fila.Item("poblacion")
-        txtProvincia.Text = fila.Item("provincia")
-        txtPais.Text = fila.Item("pais")
+        txtApellido1.Text = fila.Item("apellido1").ToString
+        txtApellido2.Text = fila.Item("apellido2").ToString
+        txtVia.Text = fila.Item("via").ToString
+        txtDireccion.Text = fila.Item("direccion").ToString
+        txtNumero.Text = fila.Item("numero").ToString
+        txtEsc.Text = fila.Item("escalera").ToString
+        txtPiso.Text = fila.Item("piso").ToString
+        txtPuerta.Text = fila.Item("puerta").ToString
+        txtCp.Text = fila.Item("codigopostal").ToString
+        txtMunicipio.Text = fila.Item("poblacion").ToString
+        txtProvincia.Text = fila.Item("provincia").ToString
+        txtPais.Text = fila.Item("pais").ToString
         txtCif.Text = fila.Item("cif")
-        txtTelefono.Text = fila.Item("telefono")
-        txtTelefono2.Text = fila.Item("telefono2")
-        txtFax.Text = fila.Item("fax")
-        txtEmail.Text = fila.Item("email")
+        txtTelefono.Text = fila.Item("telefono").ToString
+        txtTelefono2.Text = fila.Item("telefono2").ToString
+        txtFax.Text = fila.Item("fax").ToString
+        txtEmail.Text = fila.Item("email").ToString
 
         If TipoCif(txtCif.Text) <> "Persona fisica" Then
             Label2.Text = "Denominación:"
@@ -356,14 +356,14 @@ Public Class frmEditarCliente
             txtNombre.Width = 165
         End If
 
-        txtFormaPago.Text = fila.Item("formapago")
-        txtPlazos.Value = fila.Item("numpagos")
-        txtCcc1.Text = Mid(fila.Item("iban"), 1, 4)
-        txtCcc2.Text = Mid(fila.Item("iban"), 5, 4)
-        txtCcc3.Text = Mid(fila.Item("iban"), 9, 4)
-        txtCcc4.Text = Mid(fila.Item("iban"), 13, 4)
-        txtCcc5.Text = Mid(fila.Item("iban"), 17, 4)
-        txtCcc6.Text = Mid(fila.Item("iban"), 21, 4)
+        txtFormaPago.Text = fila.Item("formapago").ToString
+        If Not IsDBNull(fila.Item("numpagos")) Then txtPlazos.Value = fila.Item("numpagos")
+        txtCcc1.Text = Mid(fila.Item("iban").ToString, 1, 4)
+        txtCcc2.Text = Mid(fila.Item("iban").ToString, 5, 4)
+        txtCcc3.Text = Mid(fila.Item("iban").ToString, 9, 4)
+        txtCcc4.Text = Mid(fila.Item("iban").ToString, 13, 4)
+        txtCcc5.Text = Mid(fila.Item("iban").ToString, 17, 4)
+        txtCcc6.Text = Mid(fila.Item("iban").ToString, 21, 4)
         chImprIbam.Checked = fila.Item("imprimircuentaempresa")
 
         Try
@@ -377,20 +377,20 @@ Public Class frmEditarCliente
             Dim cNombreCom, cLineal, cvia, cdireccion, cnumero, cescalera, cpiso, cpuerta, cCp, cpoblacion, cProvincia, cpais, ctelefono1, ctelefono2, cfax, cemail As String
             '// RECOGER LOS DATOS
             If Not IsDBNull(rw.Rows(i).Item("nombrecomercial")) Then cNombreCom = rw.Rows(i).Item("nombrecomercial")
-            cvia = rw.Rows(i).Item("via")
-            cdireccion = rw.Rows(i).Item("direccion")
-            cnumero = rw.Rows(i).Item("numero")
-            cescalera = rw.Rows(i).Item("escalera")
-            cpiso = rw.Rows(i).Item("piso")
-            cpuerta = rw.Rows(i).Item("puerta")
-            cCp = rw.Rows(i).Item("codigopostal")
-            cpoblacion = rw.Rows(i).Item("poblacion")
-            cProvincia = rw.Rows(i).Item("provincia")
-            cpais = rw.Rows(i).Item("pais")
-            ctelefono1 = rw.Rows(i).Item("telefono")
-            ctelefono2 = rw.Rows(i).Item("telefono2")
-            cfax = rw.Rows(i).Item("fax")
-            cemail = rw.Rows(i).Item("email")
+            cvia = rw.Rows(i).Item("via").ToString
+            cdireccion = rw.Rows(i).Item("direccion").ToString
+            cnumero = rw.Rows(i).Item("numero").ToString
+            cescalera = rw.Rows(i).Item("escalera").ToString
+            cpiso = rw.Rows(i).Item("piso").ToString
+            cpuerta = rw.Rows(i).Item("puerta").ToString
+            cCp = rw.Rows(i).Item("codigopostal").ToString
+            cpoblacion = rw.Rows(i).Item("poblacion").ToString
+            cProvincia = rw.Rows(i).Item("provincia").ToString
+            cpais = rw.Rows(i).Item("pais").ToString
+            ctelefono1 = rw.Rows(i).Item("telefono").ToString
+            ctelefono2 = rw.Rows(i).Item("telefono2").ToString
+            cfax = rw.Rows(i).Item("fax").ToString
+            cemail = rw.Rows(i).Item("email").ToString
 
             '// FORMATEAR DIRECCION
             cLineal = formatoDireccionLarga(cvia, cdireccion, cnumero, cescalera, cpiso, cpuerta, cCp, cpoblacion, cProvincia)

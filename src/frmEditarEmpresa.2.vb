@@ -18,6 +18,7 @@ Partial Public Class frmEditarEmpresa
         ' Only the first row of empresas is read, so the table must hold at least one row or
         ' Rows(0) throws. Columns assigned without an IsDBNull check must not be NULL.
         Dim rw1 As DataRow = consultar("SELECT * FROM empresas", bdComunServer).Rows(0)
+        lbid.Text = rw1("id")
         txtNombreComercial.Text = rw1("nombrecomercial")
         txtNombre.Text = rw1("nombre")
         txtApellido1.Text = rw1("apellido1")
@@ -250,8 +251,7 @@ Partial Public Class frmEditarEmpresa
         With ofdBuscarLogo
             .Filter = "Imagen PNG (*.png)|*.png"
             .Title = "Seleccionar logotipo de empresa"
-            .ShowDialog()
-            If .FileName <> "" Then
+            If .ShowDialog() = DialogResult.OK Then
                 lbRutaLogo.Text = ofdBuscarLogo.FileName
                 Try
                     ' If loading fails, the previous image stays shown.

@@ -5,7 +5,7 @@ Public Class frmEditarLocalEmpresa
     ''' directly. The keyboard form gets the field in .txt and the current text, and the caption
     ''' names the field being edited.
     ''' </summary>
-    Private Sub txt_texto(sender As Object, e As EventArgs) Handles txtNombreComercial.Click, txtVia.Click, txtDireccion.Click, txtNumero.Click, txtEsc.Click, txtPiso.Click, txtPuerta.Click, txtMunicipio.Click, txtProvincia.Click, txtpais.Click, txtEmail.Click
+    Private Sub txt_texto(sender As Object, e As EventArgs) Handles txtNombreComercial.Click, txtDireccion.Click, txtNumero.Click, txtEsc.Click, txtPiso.Click, txtPuerta.Click, txtMunicipio.Click, txtProvincia.Click, txtEmail.Click
         If TECLADOALFABETICO = False Then Exit Sub
         Dim txt As TextBox = CType(sender, TextBox)
         With frmTecladoAlfabetico
@@ -46,7 +46,7 @@ Public Class frmEditarLocalEmpresa
     ''' Handles the phone, postal-code and fax fields with the numeric keyboard. txtNumero itself is
     ''' routed to the alphabetic keyboard above.
     ''' </summary>
-    Private Sub txtNumero_Click(sender As Object, e As EventArgs) Handles txtTelefono.Click, txtCp.Click, txtTelefono2.Click, txtFax.Click, txtEmail.Click
+    Private Sub txtNumero_Click(sender As Object, e As EventArgs) Handles txtTelefono.Click, txtCp.Click, txtTelefono2.Click, txtFax.Click
         If TECLADONUMERICO = False Then Exit Sub
         Dim txt As TextBox = CType(sender, TextBox)
         With frmTecladoNumerico

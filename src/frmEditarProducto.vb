@@ -51,7 +51,7 @@ Public Class frmEditarProducto
             sql = "INSERT INTO alm_productos (idgrupo, concepto, abreviado, precio_venta, incremento_combinacion, tipoiva, color, impresora, orden, modificacion) " &
                   "SELECT @idgrupo, @concepto, @abreviado, @precio, @incremento, @tipoiva, @color, @impresora, IFNULL(MAX(orden), 0) + 1, @modificacion FROM alm_productos WHERE idgrupo=@idgrupo"
         Else
-            sql = "UPDATE alm_productos SET idgrupo=@idgrupo, concepto=@concepto, abreviado=@abreviado, precio_venta=@precio, incremento_combinacion=@incremento, tipoiva=@tipoiva, color=@color, impresora=@impresora, modificacion=@modificacion WHERE id=@id"
+            sql = "UPDATE alm_productos SET idgrupo=@idgrupo, concepto=@concepto, abreviado=@abreviado, precio_venta=@precio, incremento_combinacion=@incremento, tipoiva=@tipoiva, color=@color, impresora=@impresora, modificacion=@modificacion, sincronizadoHaddock=False WHERE id=@id"
         End If
 
         conectar()

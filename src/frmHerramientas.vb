@@ -110,6 +110,8 @@ Public Class frmHerramientas
         chIdentificacionInformes.Checked = rwEmpresa.Item("idenficicacionInformes")
         ' This can show a message and reset iddespacho while the form is still loading.
         sincronizarDespacho(rwEmpresa.Item("cif"))
+        txtActividades.SelectedValue = rwEmpresa.Item("idActividadDespacho")
+        txtUsuarios.SelectedValue = rwEmpresa.Item("idUsuarioDespacho")
 
         chPedidosLlevar.Checked = rwEmpresa.Item("pedidos_llevar")
         chImprimirPagoFraccionado.Checked = rwEmpresa.Item("reciboEnFraccionado")

@@ -336,6 +336,7 @@ Public Class Configuracion
     <Test>
     Public Sub UnClienteSeAñadeConSuDireccionDeRepartoYSeModifica()
         Dim repartos As Integer
+        Dim porDefecto As String = ""
         AlAbrir(Of frmListadoClientes)(
             Sub(l)
                 AlAbrir(Of frmEditarCliente)(Sub(c)
@@ -366,7 +367,16 @@ Public Class Configuracion
                                                  Pulsar(c.btnAceptar)
                                              End Sub)
                 ElegirFila(l.lvListado, 1, "Hostal Sol", True)
-                Pulsar(l.btnCerrar)
+                ' El cliente CLIENTES del primer arranque se abre como los demás.
+                AlAbrir(Of frmEditarCliente)(Sub(c)
+                                                 porDefecto = c.txtNombre.Text & " " & c.lvReparto.Items.Count
+                                                 Pulsar(c.btnCerrar)
+                                             End Sub)
+                Try
+                    ElegirFila(l.lvListado, 1, "CLIENTES", True)
+                Finally
+                    Pulsar(l.btnCerrar)
+                End Try
             End Sub)
         Configurar(Function(c) c.btnClientes)
 
@@ -376,6 +386,7 @@ Public Class Configuracion
         Dim locales = Consulta("SELECT nombrecomercial, direccion, numero FROM ing_clientes_locales WHERE idcliente=" & cliente("id") & " ORDER BY id", bd)
         Assert.AreEqual({"Hostal Sol Mayor 3", "Almacén Sol 9"}, locales.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2)).ToArray())
         Assert.AreEqual(2, repartos)
+        Assert.AreEqual("CLIENTES 1", porDefecto)
     End Sub
 
     <Test>

@@ -35,8 +35,15 @@ Public Class Despacho
                            f.txtUsuarios.SelectedIndex = 1
                            f.btnAceptar.PerformClick()
                        End Sub)
+        ' Al volver a abrir Herramientas se ven los elegidos, y Aceptar los deja como estaban.
+        Dim elegidos As String = ""
+        EnHerramientas(Sub(f)
+                           elegidos = f.txtActividades.SelectedValue & "/" & f.txtUsuarios.SelectedValue
+                           f.btnAceptar.PerformClick()
+                       End Sub)
 
         Assert.AreEqual("2/2", listas)
+        Assert.AreEqual("22/32", elegidos)
         Dim empresa = Consulta("SELECT iddespacho, idActividadDespacho, idUsuarioDespacho FROM empresas", "gtd_comun").Rows(0)
         Assert.AreEqual({7, 22, 32}, empresa.ItemArray.Select(Function(v) CInt(v)).ToArray())
         Assert.IsTrue(CBool(modConexionApp.consultar("SELECT sincronizaDespacho FROM control").Rows(0)(0)))

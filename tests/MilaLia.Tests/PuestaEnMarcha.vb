@@ -41,6 +41,16 @@ Public Class PuestaEnMarcha
                         l.txtNombreComercial.Text = "La Plaza Centro"
                         l.txtDireccion.Text = "Mayor"
                         l.txtNumero.Text = "3"
+                        ' Vía y País son listas: un clic no abre teclado; el email abre solo el alfabético.
+                        Clic(l.txtVia)
+                        Clic(l.txtpais)
+                        Dialogo(Of frmTecladoAlfabetico)(Sub(t) t.btnEnter.PerformClick())
+                        Dialogo(Of frmTecladoNumerico)(Sub(t)
+                            Assert.AreSame(l.txtTelefono, t.txt, "el email abrió el teclado numérico")
+                            t.btnEnter.PerformClick()
+                        End Sub)
+                        Clic(l.txtEmail)
+                        Clic(l.txtTelefono)
                         l.btnAceptar.PerformClick()
                     End Sub)
                     Clic(f.btnAñadirReparto)
@@ -71,6 +81,12 @@ Public Class PuestaEnMarcha
                     Assert.AreEqual("Bar La Plaza", f.txtNombreComercial.Text)
                     Assert.AreEqual("911111111", f.txtTelefono.Text)
                     Assert.IsNotNull(f.pbLogo.Image)
+                    ' Salir del CIF no la toma por otra empresa con el mismo; cancelar el logo no lo cambia.
+                    f.txtCif.Focus()
+                    f.txtTelefono.Focus()
+                    Assert.AreEqual("12345678Z", f.txtCif.Text)
+                    Dialogo(Of Form)(Sub(d) d.Close())
+                    Clic(f.btnBuscarLogo)
                     Assert.AreEqual(1, f.lvCuentas.Items.Count)
                     f.lvCuentas.Items(0).Selected = True
                     Clic(f.btnModificarCuenta)

@@ -70,6 +70,30 @@ Public Class SincronizacionHaddock
         Dim producto = envios(0).Element("datos").Element("productos").Elements().Single(Function(p) p.Element("concepto").Value = "Tinto de verano")
         Assert.AreEqual(3.2D, Numero(producto.Element("precio")))
         Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM alm_productos WHERE sincronizadoHaddock=False", BaseEmpresa())))
+
+        ' Cambiado su precio, vuelve a llegar al cerrar la lista.
+        Pantalla.AlAbrir(Of frmConfiguracion)(
+            Sub(c)
+                c.btnProductos.PerformClick()
+                Reposo()
+                c.btnCerrar.PerformClick()
+            End Sub)
+        Pantalla.AlAbrir(Of frmListaProductos)(
+            Sub(l)
+                l.lvProductos.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Tinto de verano").Selected = True
+                l.btnModificarProducto.PerformClick()
+                Reposo()
+                l.btnCerrar.PerformClick()
+            End Sub)
+        Pantalla.AlAbrir(Of frmEditarProducto)(
+            Sub(p)
+                p.txtPrecio.Text = "3,50"
+                p.btnAceptar.PerformClick()
+            End Sub)
+        Reposo()
+        f.btnConfiguracion.PerformClick()
+        producto = Recibido().Last().Element("datos").Element("productos").Elements().Single(Function(p) p.Element("concepto").Value = "Tinto de verano")
+        Assert.AreEqual(3.5D, Numero(producto.Element("precio")))
     End Sub
 
     ' El valor Basic lo fija el programa: el de otra cuenta solo puede llegar llamando al módulo.
