@@ -47,24 +47,24 @@ Public Class SincronizacionHaddock
     End Sub
 
     <Test>
-    Public Sub AlCerrarLaListaLlegaElProductoNuevoYQuedaMarcado()
-        Pantalla.AlAbrir(Of frmConfiguracion)(
-            Sub(c)
-                Pulsar(c.btnProductos)
-                Pulsar(c.btnCerrar)
-            End Sub)
-        Pantalla.AlAbrir(Of frmListaProductos)(
-            Sub(l)
-                Pulsar(l.btnAñadirProducto)
-                Pulsar(l.btnCerrar)
-            End Sub)
-        Pantalla.AlAbrir(Of frmEditarProducto)(
-            Sub(p)
-                p.txtNombre.Text = "Tinto de verano"
-                p.txtPrecio.Text = "3,20"
-                p.btnAceptar.PerformClick()
-            End Sub)
-        f.btnConfiguracion.PerformClick()
+    Public Sub AlCerrarLaListaLleganElProductoNuevoYElModificadoYQuedanMarcados()
+        ' Configuración > Productos: accion trabaja en la lista, que luego se cierra.
+        Dim enLaLista = Sub(accion As Action(Of frmListaProductos))
+                            AlAbrir(Of frmListaProductos)(Sub(l)
+                                                              accion(l)
+                                                              Pulsar(l.btnCerrar)
+                                                          End Sub)
+                            AbrirConfiguracion(Sub(c)
+                                                   Pulsar(c.btnProductos)
+                                                   Pulsar(c.btnCerrar)
+                                               End Sub)
+                        End Sub
+        AlAbrir(Of frmEditarProducto)(Sub(p)
+                                          p.txtNombre.Text = "Tinto de verano"
+                                          p.txtPrecio.Text = "3,20"
+                                          p.btnAceptar.PerformClick()
+                                      End Sub)
+        enLaLista(Sub(l) Pulsar(l.btnAñadirProducto))
 
         Dim envios = Recibido().Skip(antes).ToList()
         Assert.AreEqual(1, envios.Count)
@@ -72,6 +72,18 @@ Public Class SincronizacionHaddock
         Dim producto = envios(0).Element("datos").Element("productos").Elements().Single(Function(p) p.Element("concepto").Value = "Tinto de verano")
         Assert.AreEqual(3.2D, Numero(producto.Element("precio")))
         Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM alm_productos WHERE sincronizadoHaddock=False", Bd)))
+
+        ' Cambiado su precio, vuelve a llegar al cerrar la lista.
+        AlAbrir(Of frmEditarProducto)(Sub(p)
+                                          p.txtPrecio.Text = "3,50"
+                                          p.btnAceptar.PerformClick()
+                                      End Sub)
+        enLaLista(Sub(l)
+                      Elegir(l.lvProductos, "Tinto de verano", 1)
+                      Pulsar(l.btnModificarProducto)
+                  End Sub)
+        producto = Recibido().Last().Element("datos").Element("productos").Elements().Single(Function(p) p.Element("concepto").Value = "Tinto de verano")
+        Assert.AreEqual(3.5D, Numero(producto.Element("precio")))
     End Sub
 
     ' El valor Basic lo fija el programa: el de otra cuenta solo puede llegar llamando al módulo.
