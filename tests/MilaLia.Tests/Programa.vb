@@ -1,5 +1,4 @@
 Imports MySql.Data.MySqlClient
-Imports System.Reflection
 
 ' Los ayudantes de todas las pruebas: el entorno en que corre el programa (su carpeta, la del ejecutor
 ' copiado junto a MilaLia.exe; la carpeta de datos y el MariaDB de las pruebas que arranca
@@ -188,7 +187,7 @@ DELETE FROM alm_productos; DELETE FROM alm_grupos; DELETE FROM rrhh_personal", b
 
     ''' <summary>Lo que hace el usuario con el ratón donde no hay PerformClick (filas, imágenes, etiquetas).</summary>
     Public Sub Raton(control As Control, evento As String, Optional e As EventArgs = Nothing)
-        GetType(Control).GetMethod("On" & evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {If(e, EventArgs.Empty)})
+        GetType(Control).GetMethod("On" & evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {If(e, EventArgs.Empty)})
     End Sub
 
     ''' <summary>Elige en la lista la fila con el texto dado en la columna (0, el id), con un clic o con doble clic.</summary>
@@ -293,7 +292,7 @@ DELETE FROM alm_productos; DELETE FROM alm_grupos; DELETE FROM rrhh_personal", b
     ''' Pulsa un botón que abre el diálogo de guardar y escribe en él la ruta, como el usuario.
     ''' </summary>
     Public Sub GuardarComo(boton As Button, dialogo As SaveFileDialog, ruta As String)
-        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)
+        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialogo)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                Dim ventana As Form = campo("form")
