@@ -32,16 +32,6 @@ Public Class Configuracion
         Application.RaiseIdle(EventArgs.Empty)
     End Sub
 
-    ' Abre Configuración desde la pantalla principal, pulsa el botón elegido (lo que haga la prueba
-    ' en la pantalla que abre va ya en la cola) y cierra Configuración, con lo que la pantalla
-    ' principal se recarga.
-    Private Sub Configurar(boton As Func(Of frmConfiguracion, Button))
-        AbrirConfiguracion(Sub(c)
-                               Pulsar(boton(c))
-                               Pulsar(c.btnCerrar)
-                           End Sub)
-    End Sub
-
     <Test>
     Public Sub PersonalSeAñadeModificaOrdenaYBorraYLaPantallaPrincipalLoSigue()
         Dim arriba As String = ""
@@ -72,7 +62,7 @@ Public Class Configuracion
                 Pulsar(l.btnSubirOrden)
                 Pulsar(l.btnCerrar)
             End Sub)
-        Configurar(Function(c) c.btnPersonal)
+        AbrirConfiguracion(Function(c) c.btnPersonal)
 
         Dim pedro = Consulta("SELECT * FROM rrhh_personal WHERE nombre='Pedro'", bd).Rows(0)
         Assert.AreEqual("611222333", pedro("telefono"))
@@ -116,7 +106,7 @@ Public Class Configuracion
                 Pulsar(l.btnModificarSalon)
                 Pulsar(l.btnCerrar)
             End Sub)
-        Configurar(Function(c) c.btnSalones)
+        AbrirConfiguracion(Function(c) c.btnSalones)
 
         Dim idSalon As Integer = Valor("SELECT id FROM lcl_salones WHERE nombre='Jardín' AND papelera=False", bd)
         Dim mesas = Consulta("SELECT * FROM lcl_mesas WHERE idsalon=" & idSalon & " ORDER BY nombre", bd)
@@ -174,7 +164,7 @@ Public Class Configuracion
                 Pulsar(l.btnModificarGrupo)
                 Pulsar(l.btnCerrar)
             End Sub)
-        Configurar(Function(c) c.btnProductos)
+        AbrirConfiguracion(Function(c) c.btnProductos)
 
         Dim tapas = Consulta("SELECT * FROM alm_grupos WHERE concepto='Tapas'", bd).Rows(0)
         Assert.IsTrue(tapas("visible"))
@@ -210,7 +200,7 @@ Public Class Configuracion
                 Elegir(l.lvProductos, "Borrar", 1, True)
                 Pulsar(l.btnCerrar)
             End Sub)
-        Configurar(Function(c) c.btnProductos)
+        AbrirConfiguracion(Function(c) c.btnProductos)
 
         Dim productos = Consulta("SELECT concepto, precio_venta, tipoiva, papelera FROM alm_productos WHERE idgrupo=" & idGrupo & " ORDER BY orden", bd)
         Assert.AreEqual({"Croquetas 6,50 False", "Bravas 4,50 False", "Borrar 1,00 True"},
@@ -244,7 +234,7 @@ Public Class Configuracion
                 Pulsar(l.btnAñadirProducto)
                 Pulsar(l.btnCerrar)
             End Sub)
-        Configurar(Function(c) c.btnProductos)
+        AbrirConfiguracion(Function(c) c.btnProductos)
 
         Assert.AreEqual(2, Mensajes.Where(Function(m) m = "Es necesario que ponga el nombre y el precio").Count())
         Assert.IsTrue(abierto)
@@ -296,7 +286,7 @@ Public Class Configuracion
                     Pulsar(l.btnCerrar)
                 End Try
             End Sub)
-        Configurar(Function(c) c.btnClientes)
+        AbrirConfiguracion(Function(c) c.btnClientes)
 
         Dim cliente = Consulta("SELECT * FROM ing_clientes WHERE cif='B11111111'", bd).Rows(0)
         Assert.AreEqual("912345678", cliente("telefono"))

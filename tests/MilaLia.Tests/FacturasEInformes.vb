@@ -115,10 +115,7 @@ Public Class FacturasEInformes
                                                   Pulsar(l.btnCerrar)
                                               End Sub)
         Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Pulsar(m.btnSi))
-        AbrirConfiguracion(Sub(c)
-                                  Pulsar(c.btnFacturas)
-                                  Pulsar(c.btnCerrar)
-                           End Sub)
+        AbrirConfiguracion(Function(c) c.btnFacturas)
 
         CollectionAssert.DoesNotContain(quedan, id.ToString)
         Assert.AreEqual(0, Valor("SELECT COUNT(*) FROM ing_facturas WHERE id=" & id, Bd))

@@ -254,10 +254,11 @@ DELETE FROM alm_productos; DELETE FROM alm_grupos; DELETE FROM rrhh_personal", b
 
     ''' <summary>
     ''' Pulsa Configuración en la pantalla principal (si alguien del personal tiene clave, entra con la
-    ''' de quien sale elegido) y aplica accion a Configuración, que debe cerrarla; al volver, cada
+    ''' de quien sale elegido), en ella el botón elegido (lo que haga la prueba en la pantalla que abre
+    ''' va ya en la cola) y la cierra, con lo que la pantalla principal se recarga; al volver, cada
     ''' pantalla puesta en cola se ha abierto.
     ''' </summary>
-    Public Sub AbrirConfiguracion(accion As Action(Of frmConfiguracion))
+    Public Sub AbrirConfiguracion(boton As Func(Of frmConfiguracion, Button))
         Dim f = Principal()
         If CInt(Valor("SELECT COUNT(*) FROM rrhh_personal WHERE clave<>'' AND papelera=False", Bd)) > 0 Then
             Pantalla.AlAbrir(Of frmLogin)(Sub(l)
@@ -265,27 +266,27 @@ DELETE FROM alm_productos; DELETE FROM alm_grupos; DELETE FROM rrhh_personal", b
                                               Pulsar(l.btnAceptar)
                                           End Sub)
         End If
-        Pantalla.AlAbrir(accion)
+        Pantalla.AlAbrir(Of frmConfiguracion)(Sub(c)
+                                                  Pulsar(boton(c))
+                                                  Pulsar(c.btnCerrar)
+                                              End Sub)
         Pulsar(f.btnConfiguracion)
         Assert.AreEqual(0, Pantalla.Pendientes, "quedaron pantallas sin abrir")
     End Sub
 
     ''' <summary>
     ''' Configuración > Herramientas: aplica accion a Herramientas y la cierra (si la acción no lo
-    ''' hizo), y luego Configuración, con lo que la pantalla principal se recarga.
+    ''' hizo), y luego Configuración.
     ''' </summary>
     Public Sub EnHerramientas(accion As Action(Of frmHerramientas))
-        AbrirConfiguracion(Sub(c)
-                               Pantalla.AlAbrir(Of frmHerramientas)(Sub(h)
-                                                                        Try
-                                                                            accion(h)
-                                                                        Finally
-                                                                            If Not h.IsDisposed AndAlso h.Visible Then Pulsar(h.btnCerrar)
-                                                                        End Try
-                                                                    End Sub)
-                               Pulsar(c.btnConfiguracion)
-                               Pulsar(c.btnCerrar)
-                           End Sub)
+        Pantalla.AlAbrir(Of frmHerramientas)(Sub(h)
+                                                 Try
+                                                     accion(h)
+                                                 Finally
+                                                     If Not h.IsDisposed AndAlso h.Visible Then Pulsar(h.btnCerrar)
+                                                 End Try
+                                             End Sub)
+        AbrirConfiguracion(Function(c) c.btnConfiguracion)
     End Sub
 
     ''' <summary>

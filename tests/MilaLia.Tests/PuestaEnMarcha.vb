@@ -12,11 +12,8 @@ Public Class PuestaEnMarcha
 
     ' Configuración > Empresa desde la pantalla principal; accion trabaja en la ficha de la empresa.
     Private Shared Sub EditarEmpresa(accion As Action(Of frmEditarEmpresa))
-        AbrirConfiguracion(Sub(c)
-                               AlAbrir(Of frmEditarEmpresa)(accion)
-                               Pulsar(c.btnEmpresa)
-                               Pulsar(c.btnCerrar)
-                           End Sub)
+        AlAbrir(Of frmEditarEmpresa)(accion)
+        AbrirConfiguracion(Function(c) c.btnEmpresa)
     End Sub
 
     <Test>

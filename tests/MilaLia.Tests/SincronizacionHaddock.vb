@@ -54,10 +54,7 @@ Public Class SincronizacionHaddock
                                                               accion(l)
                                                               Pulsar(l.btnCerrar)
                                                           End Sub)
-                            AbrirConfiguracion(Sub(c)
-                                                   Pulsar(c.btnProductos)
-                                                   Pulsar(c.btnCerrar)
-                                               End Sub)
+                            AbrirConfiguracion(Function(c) c.btnProductos)
                         End Sub
         AlAbrir(Of frmEditarProducto)(Sub(p)
                                           p.txtNombre.Text = "Tinto de verano"
