@@ -5,9 +5,7 @@ Public Class frmEditarLocalCliente
     ''' only when TECLADOALFABETICO is on.
     ''' </summary>
     Private Sub txt_texto(sender As Object, e As EventArgs) Handles txtPuerta.Click,
-                                                                    txtpais.Click,
                                                                     txtNombreComercial.Click,
-                                                                    txtVia.Click,
                                                                     txtDireccion.Click,
                                                                     txtNumero.Click,
                                                                     txtEsc.Click,
@@ -67,12 +65,11 @@ Public Class frmEditarLocalCliente
 
     ''' <summary>
     ''' Despite its name, this handler does not cover txtNumero, which uses the alphabetic keyboard.
-    ''' It serves the postcode, phone, fax and email boxes when TECLADONUMERICO is on.
+    ''' It serves the postcode, phone and fax boxes when TECLADONUMERICO is on.
     ''' </summary>
     Private Sub txtNumero_Click(sender As Object, e As EventArgs) Handles txtTelefono2.Click,
                                                                         txtTelefono.Click,
                                                                         txtFax.Click,
-                                                                        txtEmail.Click,
                                                                         txtCp.Click
 
         If modComunes.TECLADONUMERICO = False Then Exit Sub

@@ -30,12 +30,12 @@ Public Class frmFraccionarCobro
         Dim cantidad As Double = Math.Min(1, CDbl(lvNota.Items(r).SubItems(1).Text()))
         Dim producto As String = lvNota.Items(r).SubItems(2).Text()
         Dim precio As Double = lvNota.Items(r).SubItems(3).Text()
-        Dim cant1 As Integer = lvNota.Items(r).SubItems(1).Text()
+        Dim cant1 As Double = lvNota.Items(r).SubItems(1).Text()
 
         ' One unit moves per click, or all a row of less than one unit has (a half portion). The row
         ' stays with its total recomputed from the unit price (3 at 12.50 becomes 2 at 25.00), or
         ' is removed when its last unit leaves.
-        Dim c1 As Integer = cant1 - cantidad
+        Dim c1 As Double = cant1 - cantidad
         If c1 > 0 Then
             Dim t1 As Double = c1 * precio
             lvNota.Items(r).SubItems(1).Text = FormatNumber(c1)
@@ -49,7 +49,7 @@ Public Class frmFraccionarCobro
         ' early, so the new-row code below only runs for a first unit.
         For r2 As Integer = 0 To lvDevolucion.Items.Count - 1
             If id = CDbl(lvDevolucion.Items(r2).Text) Then
-                Dim c2 As Integer = lvDevolucion.Items(r2).SubItems(1).Text()
+                Dim c2 As Double = lvDevolucion.Items(r2).SubItems(1).Text()
                 c2 = c2 + cantidad
                 Dim t2 As Double = c2 * precio
                 lvDevolucion.Items(r2).SubItems(1).Text = FormatNumber(c2)
@@ -78,11 +78,11 @@ Public Class frmFraccionarCobro
         Dim producto As String = lvDevolucion.Items(r).SubItems(2).Text()
         Dim precio As Double = lvDevolucion.Items(r).SubItems(3).Text()
         Dim t3 As Double = lvDevolucion.Items(r).SubItems(4).Text()
-        Dim cant1 As Integer = lvDevolucion.Items(r).SubItems(1).Text()
+        Dim cant1 As Double = lvDevolucion.Items(r).SubItems(1).Text()
 
         ' Mirror of lvNota_Click: one unit (or less, as there) goes back from the charge side to
         ' the account side.
-        Dim c1 As Integer = cant1 - cantidad
+        Dim c1 As Double = cant1 - cantidad
         If c1 > 0 Then
             Dim t1 As Double = c1 * precio
             lvDevolucion.Items(r).SubItems(1).Text = FormatNumber(c1)
@@ -94,7 +94,7 @@ Public Class frmFraccionarCobro
 
         For r2 As Integer = 0 To lvNota.Items.Count - 1
             If id = CDbl(lvNota.Items(r2).Text) Then
-                Dim c2 As Integer = lvNota.Items(r2).SubItems(1).Text()
+                Dim c2 As Double = lvNota.Items(r2).SubItems(1).Text()
                 c2 = c2 + cantidad
                 Dim t2 As Double = c2 * precio
                 lvNota.Items(r2).SubItems(1).Text = FormatNumber(c2)

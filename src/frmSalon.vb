@@ -6,9 +6,9 @@ Public Class frmSalon
         ' Throws if no salon has this id.
         Dim rwSalon As DataRow = consultar("SELECT * FROM lcl_salones WHERE id=" & idSalon & "", bdEmpresaServer).Rows(0)
         lbTitulo.Text = "  " & rwSalon.Item("nombre") & "  "
-        ' The plan file has no extension. It comes from the local web folder, or from the server
-        ' share when the server is not localhost.
-        Dim rutaPlano As String = "C:\wamp64\www\" & NOMBREAPP & "\archivo\emp_" & RWEMPRESA.Item("id") & "\planos\plano_" & idSalon
+        ' The plan file has no extension. It comes from the local web folder (the same path as in
+        ' modTaberdic.importarSalones), or from the server share when the server is not localhost.
+        Dim rutaPlano As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "C:" & IO.Path.DirectorySeparatorChar, "wamp64", "www", NOMBREAPP, "archivo", "emp_" & RWEMPRESA.Item("id"), "planos", "plano_" & idSalon)
         If RWCONTROL.Item("servidor") <> "localhost" Then
             rutaPlano = "\\" & RWCONTROL.Item("servidor") & "\archivo\emp_" & RWEMPRESA.Item("id") & "\planos\plano_" & idSalon
         End If

@@ -234,8 +234,10 @@ Module modTaberdic
             Dim idSalonCentral As Integer = consultar("SELECT MAX(id) FROM lcl_salones WHERE modificacion='" & modificacion & "'", bdEmpresaServer).Rows(0)(0)
 
             ' Floor plans go into the web folder of the central server. When the server is not
-            ' localhost, that folder is reached through a UNC share named after the server.
-            Dim rutaImagen As String = "C:\wamp64\www\" & NOMBREAPP & "\archivo\emp_" & idEmpresa & "\planos"
+            ' localhost, that folder is reached through a UNC share named after the server. On
+            ' Windows "C:\" is a root and the program folder drops out; under Mono "C:/" is a folder
+            ' beside the program.
+            Dim rutaImagen As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "C:" & IO.Path.DirectorySeparatorChar, "wamp64", "www", NOMBREAPP, "archivo", "emp_" & idEmpresa, "planos")
             If RWCONTROL("servidor") <> "localhost" Then
                 rutaImagen = "\\" & RWCONTROL("servidor") & "\wamp64\www\" & NOMBREAPP & "\archivo\emp_" & idEmpresa & "\planos"
             End If

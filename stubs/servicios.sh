@@ -146,7 +146,7 @@ fi
 # literal y solo File.Copy sigue las barras, así que esas dos carpetas ya existen, como en el servidor.
 mkdir -p "$DATOS/www/MilaLia/api" "$DATOS/www/MilaLia/archivo/mesas"
 # Al arrancar, la caja ("localhost") envía las ventas a la asesoría solo si www.google.com contesta al
-# ping: aquí contesta este equipo.
-grep -qw 'www\.google\.com' /etc/hosts || echo '127.0.0.1 www.google.com' >> /etc/hosts
+# ping: si no contesta (o no hay orden ping), contesta este equipo.
+ping -c 1 -W 2 www.google.com > /dev/null 2>&1 || grep -qw 'www\.google\.com' /etc/hosts || echo '127.0.0.1 www.google.com' >> /etc/hosts
 # Servidor de la asesoría (despacho): sus bases asesoria_god_* en el mismo MariaDB (stubs/despacho.sql).
 mariadb --socket="$DATOS/db.sock" < "$(dirname "$0")/despacho.sql"

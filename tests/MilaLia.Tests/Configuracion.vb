@@ -258,6 +258,19 @@ Public Class Configuracion
                                                                                        r.txtNombreComercial.Text = "Almacén"
                                                                                        r.txtDireccion.Text = "Sol"
                                                                                        r.txtNumero.Text = "7"
+                                                                                       ' Vía y País son listas; el email abre solo el alfabético.
+                                                                                       Pulsar(r.txtVia)
+                                                                                       Pulsar(r.txtpais)
+                                                                                       AlAbrir(Of frmTecladoAlfabetico)(Sub(t)
+                                                                                                                            t.txtTexto.Text = "almacen@example.com"
+                                                                                                                            t.btnEnter.PerformClick()
+                                                                                                                        End Sub)
+                                                                                       AlAbrir(Of frmTecladoNumerico)(Sub(t)
+                                                                                                                          Assert.AreSame(r.txtTelefono, t.txt, "el email abrió el teclado numérico")
+                                                                                                                          t.btnEnter.PerformClick()
+                                                                                                                      End Sub)
+                                                                                       Pulsar(r.txtEmail)
+                                                                                       Pulsar(r.txtTelefono)
                                                                                        r.btnAceptar.PerformClick()
                                                                                    End Sub)
                                                  Pulsar(c.btnAñadirReparto)
@@ -291,8 +304,8 @@ Public Class Configuracion
         Dim cliente = Consulta("SELECT * FROM ing_clientes WHERE cif='B11111111'", bd).Rows(0)
         Assert.AreEqual("912345678", cliente("telefono"))
         Assert.AreEqual("sol@example.com", cliente("email"))
-        Dim locales = Consulta("SELECT nombrecomercial, direccion, numero FROM ing_clientes_locales WHERE idcliente=" & cliente("id") & " ORDER BY id", bd)
-        Assert.AreEqual({"Hostal Sol Mayor 3", "Almacén Sol 9"}, locales.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2)).ToArray())
+        Dim locales = Consulta("SELECT nombrecomercial, direccion, numero, email FROM ing_clientes_locales WHERE idcliente=" & cliente("id") & " ORDER BY id", bd)
+        Assert.AreEqual({"Hostal Sol Mayor 3 sol@example.com", "Almacén Sol 9 almacen@example.com"}, locales.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2) & " " & r(3)).ToArray())
         Assert.AreEqual(2, repartos)
         Assert.AreEqual("CLIENTES 1", porDefecto)
     End Sub

@@ -177,9 +177,9 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2)"
         MesaPendiente("Mesa 4", "Luis", "Caña", "Caña", "Tortilla")
         Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 4'", bd)
         AbrirMesa("Mesa 4")
-        ' Media tortilla: la línea de menos de una unidad pasa de un lado a otro con lo que tiene.
+        ' Tortilla y media: pasa una unidad por clic y la última media con lo que tiene, y vuelve entera.
         Pantalla.AlAbrir(Of frmCantidadProducto)(Sub(c)
-                                                     c.txtCantidad.Text = "0,5"
+                                                     c.txtCantidad.Text = "1,5"
                                                      Pulsar(c.btnAceptar)
                                                  End Sub)
         PulsarLinea("Tortilla")
@@ -204,6 +204,7 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2)"
                 tortilla(fr.lvDevolucion)
                 partes.Add(fr.lbCuenta.Text)
                 tortilla(fr.lvNota)
+                tortilla(fr.lvNota)
                 partes.Add(fr.lbCobro.Text)
                 Pulsar(fr.btnDevolver)
                 partes.Add(fr.lbCuenta.Text)
@@ -212,17 +213,17 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2)"
             End Sub)
         Dim fraccionar = f.pnPersonal.Controls.OfType(Of Button).Single(Function(b) b.Text = "" AndAlso b.Top = Boton(f.pnPersonal, "Cobrar").Top)
         Pulsar(fraccionar)
-        Assert.AreEqual({"8,50", "4,50", "4,00"}, partes)
+        Assert.AreEqual({"17,50", "13,50", "4,00"}, partes)
         Assert.AreEqual(0, Pantalla.Pendientes)
 
         Dim cobros = Consulta("SELECT cobrado, formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura & " ORDER BY id", bd)
-        Assert.AreEqual({4.5D, 4D}, cobros.Rows.Cast(Of DataRow).Select(Function(r) r("cobrado")).ToArray())
+        Assert.AreEqual({13.5D, 4D}, cobros.Rows.Cast(Of DataRow).Select(Function(r) r("cobrado")).ToArray())
         Assert.AreEqual({"TARJETA", "EFECTIVO"}, cobros.Rows.Cast(Of DataRow).Select(Function(r) r("formaCobro")).ToArray())
         Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
         Assert.AreEqual("", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 4'", bd))
         Dim recibos = Impresos().Where(Function(t) t.Contains("Informe: rptRecibo")).ToList()
         Assert.AreEqual(2, recibos.Count)
-        StringAssert.Contains("0,50 | Tortilla | 9,00 | 4,50", recibos(0))
+        StringAssert.Contains("1,50 | Tortilla | 9,00 | 13,50", recibos(0))
         StringAssert.Contains("| Caña | 2,00 | 4,00", recibos(1))
     End Sub
 

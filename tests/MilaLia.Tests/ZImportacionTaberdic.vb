@@ -30,10 +30,14 @@ Public Class ZImportacionTaberdic
     End Sub
 
     ' Carpeta de Taberdic con su base_comun: empresa, tres empleados, dos grupos con productos, un
-    ' salón con dos mesas, un cliente y dos facturas del histórico de este año.
+    ' salón con su plano (plano_1, sin extensión) y dos mesas, un cliente y dos facturas del
+    ' histórico de este año.
     Private Shared Function CrearTaberdic(carpetaTaberdic As String) As String
         If Directory.Exists(carpetaTaberdic) Then Directory.Delete(carpetaTaberdic, True)
         Directory.CreateDirectory(carpetaTaberdic)
+        Using plano As New Bitmap(64, 48)
+            plano.Save(Path.Combine(carpetaTaberdic, "plano_1"), Drawing.Imaging.ImageFormat.Png)
+        End Using
         Dim cadena = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & carpetaTaberdic & "\base_comun;Jet OLEDB:Database Password=taberdic"
         Call New ADOX.Catalog().Create(cadena)
         Dim cn = Jet("OleDbConnection")
@@ -93,8 +97,10 @@ Public Class ZImportacionTaberdic
             End Sub)
             Dim productos, mesas, clientes, historico As New List(Of String)
             Dim total As String = ""
+            Dim plano As Size
             AlAbrir(Of frmSalon)(Sub(f)
                 mesas = f.pbPlano.Controls.Cast(Of Control).SelectMany(Function(m) Textos(m)).ToList()
+                plano = f.pbPlano.Image.Size
                 f.btnCerrar.PerformClick()
             End Sub)
             AlAbrir(Of frmImformes)(Sub(f)
@@ -148,6 +154,7 @@ Public Class ZImportacionTaberdic
             CollectionAssert.IsSubsetOf({"Ana", "Juan", "Rosa"}, personal)
             CollectionAssert.IsSubsetOf({"Caña", "Vino"}, productos)
             CollectionAssert.AreEquivalent({"T1", "T2"}, mesas)
+            Assert.AreEqual(New Size(64, 48), plano)
             Assert.AreEqual(0, Pantalla.Pendientes, "quedaron pantallas sin abrir")
             CollectionAssert.Contains(clientes, "Eventos Sol")
             Assert.AreEqual(FormatNumber(11.75), total)
@@ -158,6 +165,8 @@ Public Class ZImportacionTaberdic
             Assert.AreEqual(11.75, CDbl(Valor("SELECT SUM(cobrado) FROM ing_facturascobros", bd)), 0.001)
         Finally
             Directory.Delete(origen, True)
+            Dim planos = Path.Combine(Datos, "www", "MilaLia", "archivo", "emp_1")
+            If Directory.Exists(planos) Then Directory.Delete(planos, True)
             ' Sin avisos de otra pantalla principal aún abiertos al empezar el siguiente arranque.
             Esperar(Function() False, 1)
             Esperar(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal))
