@@ -258,19 +258,7 @@ Public Class Configuracion
                                                                                        r.txtNombreComercial.Text = "Almacén"
                                                                                        r.txtDireccion.Text = "Sol"
                                                                                        r.txtNumero.Text = "7"
-                                                                                       ' Vía y País son listas; el email abre solo el alfabético.
-                                                                                       Pulsar(r.txtVia)
-                                                                                       Pulsar(r.txtpais)
-                                                                                       AlAbrir(Of frmTecladoAlfabetico)(Sub(t)
-                                                                                                                            t.txtTexto.Text = "almacen@example.com"
-                                                                                                                            t.btnEnter.PerformClick()
-                                                                                                                        End Sub)
-                                                                                       AlAbrir(Of frmTecladoNumerico)(Sub(t)
-                                                                                                                          Assert.AreSame(r.txtTelefono, t.txt, "el email abrió el teclado numérico")
-                                                                                                                          t.btnEnter.PerformClick()
-                                                                                                                      End Sub)
-                                                                                       Pulsar(r.txtEmail)
-                                                                                       Pulsar(r.txtTelefono)
+                                                                                       PulsarDireccion(r.txtVia, r.txtpais, r.txtEmail, r.txtTelefono, "almacen@example.com")
                                                                                        r.btnAceptar.PerformClick()
                                                                                    End Sub)
                                                  Pulsar(c.btnAñadirReparto)

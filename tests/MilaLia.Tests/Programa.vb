@@ -185,6 +185,25 @@ DELETE FROM alm_productos; DELETE FROM alm_grupos; DELETE FROM rrhh_personal", b
         Pantalla.RelanzarFallo()
     End Sub
 
+    ''' <summary>
+    ''' En la ventana de un local (de la empresa o de un cliente): Vía y País son listas y un clic no
+    ''' abre teclado; el email se escribe en el alfabético y no abre el numérico, que es del teléfono.
+    ''' </summary>
+    Public Sub PulsarDireccion(via As Control, pais As Control, email As TextBox, telefono As TextBox, textoEmail As String)
+        Pulsar(via)
+        Pulsar(pais)
+        Pantalla.AlAbrir(Of frmTecladoAlfabetico)(Sub(t)
+                                                      t.txtTexto.Text = textoEmail
+                                                      t.btnEnter.PerformClick()
+                                                  End Sub)
+        Pantalla.AlAbrir(Of frmTecladoNumerico)(Sub(t)
+                                                    Assert.AreSame(telefono, t.txt, "el email abrió el teclado numérico")
+                                                    t.btnEnter.PerformClick()
+                                                End Sub)
+        Pulsar(email)
+        Pulsar(telefono)
+    End Sub
+
     ''' <summary>Lo que hace el usuario con el ratón donde no hay PerformClick (filas, imágenes, etiquetas).</summary>
     Public Sub Raton(control As Control, evento As String, Optional e As EventArgs = Nothing)
         GetType(Control).GetMethod("On" & evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {If(e, EventArgs.Empty)})

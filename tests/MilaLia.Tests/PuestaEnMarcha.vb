@@ -42,16 +42,7 @@ Public Class PuestaEnMarcha
                         l.txtNombreComercial.Text = "La Plaza Centro"
                         l.txtDireccion.Text = "Mayor"
                         l.txtNumero.Text = "3"
-                        ' Vía y País son listas: un clic no abre teclado; el email abre solo el alfabético.
-                        Pulsar(l.txtVia)
-                        Pulsar(l.txtpais)
-                        AlAbrir(Of frmTecladoAlfabetico)(Sub(t) t.btnEnter.PerformClick())
-                        AlAbrir(Of frmTecladoNumerico)(Sub(t)
-                            Assert.AreSame(l.txtTelefono, t.txt, "el email abrió el teclado numérico")
-                            t.btnEnter.PerformClick()
-                        End Sub)
-                        Pulsar(l.txtEmail)
-                        Pulsar(l.txtTelefono)
+                        PulsarDireccion(l.txtVia, l.txtpais, l.txtEmail, l.txtTelefono, "")
                         l.btnAceptar.PerformClick()
                     End Sub)
                     Pulsar(f.btnAñadirReparto)
