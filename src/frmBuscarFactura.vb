@@ -35,6 +35,7 @@ Public Class frmBuscarFactura
             If idSalon = 0 Then
                 lbMesa.Visible = False
                 txtMesa.Visible = False
+                txtMesa.SelectedValue = 0
 
             Else
                 lbMesa.Visible = True
