@@ -283,10 +283,10 @@ Public Class frmCobrar
 
                     'Liberar mesa y vaciar cuando se cobra toda una factura
                     execSql("UPDATE lcl_mesas SET estado = '', idFactura=0 WHERE idFactura =" & lbIdFactura.Text & "", bdEmpresaServer)
-                End If
 
-                'Se ha cobrado toda la factura, se utiliza el campo 'cobrados' para marcar los cobrados de forma fraccionada
-                consultar("UPDATE ing_facturaspartidas SET cobrados=cantidad WHERE idfactura=" & lbIdFactura.Text & "", bdEmpresaServer)
+                    'Se ha cobrado toda la factura, se utiliza el campo 'cobrados' para marcar los cobrados de forma fraccionada
+                    consultar("UPDATE ing_facturaspartidas SET cobrados=cantidad WHERE idfactura=" & lbIdFactura.Text & "", bdEmpresaServer)
+                End If
 
             Case "fraccionado"
                 ' In a split payment the recorded amount is always the full pending total, not
