@@ -1,6 +1,7 @@
 Public Class frmEditarConexion
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
         gravarConexion()
+        If txtServidor.Text = "" OrElse txtPuerto.Text = "" OrElse txtUsuario.Text = "" Then Exit Sub
 
         Me.Dispose()
     End Sub
