@@ -87,9 +87,12 @@ Partial Public Class frmEditarEmpresa
         Dim rutalogo As String = My.Application.Info.DirectoryPath & "\" & "emp_" & rw1("id") & "\logo.jpg"
 
         If My.Computer.FileSystem.FileExists(rutalogo) Then
-            Dim sr As New System.IO.StreamReader(rutalogo)
-            pbLogo.Image = Image.FromStream(sr.BaseStream)
-            sr.Dispose()
+            Using sr As New System.IO.StreamReader(rutalogo)
+                Dim ms As New System.IO.MemoryStream()
+                sr.BaseStream.CopyTo(ms)
+                ms.Position = 0
+                pbLogo.Image = Image.FromStream(ms)
+            End Using
         End If
 
         'Cargar cuentas bancarias
@@ -153,9 +156,11 @@ Partial Public Class frmEditarEmpresa
         ' Registry data applies only to CIFs starting with A or B. For any other CIF the registry
         ' boxes are cleared.
         If Mid(txtCif.Text, 1, 1) = "A" Or Mid(txtCif.Text, 1, 1) = "B" Then
+            Dim prov As String = txtProvinciaRegistro.Text
             Dim rw1 As DataTable = consultar("SELECT provincia FROM codigospostales GROUP BY provincia ORDER BY provincia", bdComunServer)
             txtProvinciaRegistro.DataSource = rw1
             txtProvinciaRegistro.DisplayMember = rw1.Columns(0).ToString
+            If prov <> "" Then txtProvinciaRegistro.Text = prov
         Else
             txtProvinciaRegistro.Text = ""
             txtTomoRegistro.Text = ""
