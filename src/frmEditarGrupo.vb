@@ -39,7 +39,7 @@ Public Class frmEditarGrupo
 
         If lbId.Text = "" Then
             execSql("INSERT INTO alm_grupos (concepto, idTiempo, impresora, color, visible, modificacion) VALUES ('" & textoSql(txtNombre.Text) & "', " & txtiempoPlato.SelectedValue & ", '" & textoSql(txtImpresora.Text) & "', '" & Me.BackColor.ToArgb & "', " & chVisible.Checked & ", '" & fecha & "')", bdEmpresaServer)
-            lbId.Text = consultar("SELECT id FROM alm_grupos WHERE modificacion='" & fecha & "'", bdEmpresaServer).Rows(0).Item(0)
+            lbId.Text = consultar("SELECT MAX(id) FROM alm_grupos WHERE modificacion='" & fecha & "' AND concepto='" & textoSql(txtNombre.Text) & "' AND impresora='" & textoSql(txtImpresora.Text) & "' AND color='" & Me.BackColor.ToArgb & "'", bdEmpresaServer).Rows(0).Item(0)
         Else
             execSql("UPDATE alm_grupos SET concepto='" & textoSql(txtNombre.Text) & "', idTiempo=" & txtiempoPlato.SelectedValue & ", impresora='" & textoSql(txtImpresora.Text) & "', color='" & Me.BackColor.ToArgb & "', visible=" & chVisible.Checked & ", modificacion='" & fecha & "' WHERE id=" & lbId.Text & " ", bdEmpresaServer)
         End If
