@@ -29,14 +29,14 @@ Public Class frmImformes
         End With
     End Sub
     ''' <summary>
-    ''' For each invoice with more than one payment whose total exceeds the invoice amount, deletes
-    ''' every payment except the one returned as idCobro. Invoices with a single payment or not
-    ''' overpaid are left untouched.
+    ''' For each invoice with more than one payment where every payment equals the invoice amount, deletes
+    ''' every payment except the lowest id, returned as idCobro. Invoices with a single payment or
+    ''' any differing payment are left untouched.
     ''' </summary>
     Private Sub eliminarCobrosDuplicados()
-        Dim tabla As DataTable = consultar("SELECT ing_facturas.importe, SUM(ing_facturascobros.cobrado), COUNT(ing_facturascobros.id), ing_facturas.id idFactura, ing_facturascobros.id idCobro
+        Dim tabla As DataTable = consultar("SELECT ing_facturas.importe, SUM(ing_facturascobros.cobrado), COUNT(ing_facturascobros.id), ing_facturas.id idFactura, MIN(ing_facturascobros.id) idCobro
 FROM ing_facturas JOIN ing_facturascobros ON ing_facturas.id=ing_facturascobros.idfactura
-GROUP BY ing_facturas.id HAVING COUNT(ing_facturascobros.id)>1 AND ing_facturas.importe< SUM(ing_facturascobros.cobrado)", bdEmpresaServer)
+GROUP BY ing_facturas.id HAVING COUNT(ing_facturascobros.id)>1 AND ing_facturas.importe< SUM(ing_facturascobros.cobrado) AND MIN(ing_facturascobros.cobrado)=MAX(ing_facturascobros.cobrado) AND MIN(ing_facturascobros.cobrado)=ing_facturas.importe", bdEmpresaServer)
         For i As Integer = 0 To tabla.Rows.Count - 1
             Dim idFactura As Integer = tabla.Rows(i).Item("idFactura")
             Dim idCobro As Integer = tabla.Rows(i).Item("idCobro")
