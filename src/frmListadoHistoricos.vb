@@ -4,7 +4,8 @@ Public Class frmListadoHistoricos
 
     Friend Sub cargarInforme()
 
-        ' CDate throws when the text is empty or not a date.
+        ' CDate throws when the text is empty or not a date, so then the listing stays as it is.
+        If Not IsDate(txtDesde.Text) OrElse Not IsDate(txtHasta.Text) Then Exit Sub
         Dim desde As String = formatoFechaDb(CDate(txtDesde.Text))
         Dim hasta As String = formatoFechaDb(CDate(txtHasta.Text))
         Dim sql As String
@@ -86,8 +87,7 @@ ORDER BY f.fecha"
             .Filter = "Archivos pdf (*.pdf)|*.pdf"
             .Title = "Seleccionar una archivo"
             .FileName = Me.Text
-            .ShowDialog()
-            If .FileName <> "" Then
+            If .ShowDialog() = DialogResult.OK AndAlso .FileName <> "" Then
                 Dim strArchivo As String = sfdPdf.FileName
                 pdfListadoHistorial(tbHistorico, txtDesde.Text, txtHasta.Text, lbTarjeta.Text, lbEfectivo.Text, lbTotal.Text, strArchivo)
             End If
