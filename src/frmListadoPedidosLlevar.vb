@@ -72,14 +72,15 @@ WHERE ing_facturas.idpedido=" & lbId.Text & "", baseDatos:=bdEmpresaServer)
         If tbExiste.Rows.Count > 0 Then
             execSql("DELETE FROM ing_facturas WHERE idpedido=" & lbId.Text & "", baseDatos:=bdEmpresaServer)
             execSql("DELETE FROM ing_facturaspartidas WHERE idfactura=" & tbExiste.Rows(0)("id") & "", baseDatos:=bdEmpresaServer)
-            limpiar()
         End If
+        limpiar()
         cargarDatos()
     End Sub
     Private Sub limpiar()
         lbId.Text = ""
         lbNombre.Text = ""
         lbPersonal.Text = ""
+        lbComentarios.Text = ""
         lvListado.Items.Clear()
     End Sub
 
