@@ -33,7 +33,8 @@ Public Class frmListadoPersonal
             .ShowDialog()
         End With
 
-        ' The reload sorts by the stored orden, so row moves not yet saved are lost.
+        ' The reload sorts by the stored orden, so any row moves are saved first.
+        If ordenPersonal = True Then guardarOrdenPersonal()
         cargarListado()
 
     End Sub
@@ -62,6 +63,7 @@ Public Class frmListadoPersonal
             End Select
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
 
@@ -109,8 +111,11 @@ Public Class frmListadoPersonal
 
     End Sub
 
+    Dim ordenPersonal As Boolean = False
+
     Private Sub MoverSeleccionProducto(ByVal validacion As Func(Of Integer, Boolean), ByVal operacion As Func(Of Integer, Integer))
 
+        ordenPersonal = True
         Try
 
             Dim producto As ListViewItem = lvListado.SelectedItems.Item(0)
@@ -141,8 +146,9 @@ Public Class frmListadoPersonal
 
             For i As Integer = 0 To lonLista - 1
                 ' Order is rewritten from list position, starting at 1: with three rows, the top
-                ' row gets 1 and the bottom gets 3. This is saved only when the window is closed
-                ' with btnCerrar.
+                ' row gets 1 and the bottom gets 3. This is saved when the window is closed
+                ' with btnCerrar and, once rows have been moved, before the list is reloaded
+                ' after an edit or addition.
                 execSql("UPDATE rrhh_personal SET orden=" & orden & "  WHERE id=" & CLng(lvListado.Items(i).Text) & "", bdEmpresaServer)
                 orden += 1
             Next
@@ -158,6 +164,7 @@ Public Class frmListadoPersonal
             .ShowDialog()
         End With
 
+        If ordenPersonal = True Then guardarOrdenPersonal()
         cargarListado()
 
     End Sub
