@@ -83,8 +83,8 @@ Public Class frmPrincipal
         cargarEmpresa()
 
         ' The update check runs on its own thread. Cross-thread checks are switched off before it
-        ' starts because buscarActualizacion writes labels and panel visibility directly from that
-        ' thread.
+        ' starts because buscarActualizacion reads a label from that thread; its writes are passed
+        ' to the UI thread.
         Dim hilo As New Thread(AddressOf buscarActualizacion)
         CheckForIllegalCrossThreadCalls = False
         hilo.Start("Setup_MilaLia")
@@ -97,10 +97,12 @@ Public Class frmPrincipal
         'buscar actualizaciones
         Dim ficheroExe = modActualizaciones.BuscarNuevaActualizacion(lbVersion.Text, ficheroActualizacion)
         If ficheroExe <> "" Then
-            lbNotificaActualizacion.Text = "Existen nuevas actualizaciones para su aplicación."
-            lbFicheroActualizacion.Text = ficheroExe
+            Me.Invoke(New MethodInvoker(Sub()
+                                            lbNotificaActualizacion.Text = "Existen nuevas actualizaciones para su aplicación."
+                                            lbFicheroActualizacion.Text = ficheroExe
 
-            pnActualizacion.Visible = True
+                                            pnActualizacion.Visible = True
+                                        End Sub))
         End If
     End Sub
     ''' <summary>
@@ -118,13 +120,16 @@ Public Class frmPrincipal
         hilo.Start()
     End Sub
     ''' <summary>
-    ''' Runs on a worker thread and touches controls directly, which relies on the cross-thread
-    ''' setting made in Load. The run button is only shown once descargarActualizacion has returned.
+    ''' Runs on a worker thread and reads a label directly, which relies on the cross-thread
+    ''' setting made in Load; its writes are passed to the UI thread. The run button is only shown
+    ''' once descargarActualizacion has returned.
     ''' </summary>
     Public Sub hiloActualizacion()
         modActualizaciones.descargarActualizacion(lbFicheroActualizacion.Text)
-        btnEjecutarActualizacion.Visible = True
-        lbNotificaDescargaActualizacion.Text = "La descarga ha finalizado, ya puede ejecutar la actualización"
+        Me.Invoke(New MethodInvoker(Sub()
+                                        btnEjecutarActualizacion.Visible = True
+                                        lbNotificaDescargaActualizacion.Text = "La descarga ha finalizado, ya puede ejecutar la actualización"
+                                    End Sub))
     End Sub
     Private Sub btnEjecutarActualizacion_Click(sender As Object, e As EventArgs) Handles btnEjecutarActualizacion.Click
         modActualizaciones.ejecutarActualizacion()
@@ -382,6 +387,12 @@ ORDER BY ing_facturas.fecha, ing_facturas.numero", bdEmpresaServer)
         lbIdMesa.Text = idMesa
         lbMesa.Text = "Salon: " & rwMesa("salon") & " - " & "Mesa: " & rwMesa("mesa")
         Dim tbFactura As DataTable
+        If Not IsNothing(rwFactura) Then
+            btnEliminar.Visible = False
+            btnTraspasoMesa.Visible = False
+            lvNota.Items.Clear()
+            rwFactura = Nothing
+        End If
         Select Case rwMesa("estado")
             Case "PENDIENTE"
                 lbMesa.BackColor = Color.Red
@@ -402,12 +413,6 @@ ORDER BY ing_facturas.fecha, ing_facturas.numero", bdEmpresaServer)
                 lbMesa.BackColor = Color.Green
                 lbMesa.ForeColor = Color.White
         End Select
-        If Not IsNothing(rwFactura) Then
-            btnEliminar.Visible = False
-            btnTraspasoMesa.Visible = False
-            lvNota.Items.Clear()
-            rwFactura = Nothing
-        End If
 
         ' An idFactura of 0 means the table has no bill.
         If rwMesa("idFactura") <> 0 Then
