@@ -1,8 +1,8 @@
 Public Class frmProgreso
     Public Sub progreso(ByVal valor As Integer)
         pbProceso.Value = valor
-        ' With Maximum 200 and valor 100 this shows Int(51) = 51%.
-        lbEstado.Text = Int(100 / pbProceso.Maximum * valor + 1) & "% Completado"
+        ' With Maximum 200 and valor 100 this shows Int(50) = 50%.
+        lbEstado.Text = Int(100 / pbProceso.Maximum * valor) & "% Completado"
     End Sub
 
     Private Sub frmProgreso_Load(sender As Object, e As EventArgs) Handles MyBase.Load
