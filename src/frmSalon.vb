@@ -14,7 +14,9 @@ Public Class frmSalon
         End If
         ' A missing plan leaves the floor blank, but the tables still load.
         If IO.File.Exists(rutaPlano) Then
-            pbPlano.Image = Image.FromFile(rutaPlano)
+            Using imgPlano As Image = Image.FromFile(rutaPlano)
+                pbPlano.Image = New Bitmap(imgPlano)
+            End Using
         Else
             pbPlano.Image = Nothing
         End If
@@ -28,7 +30,10 @@ Public Class frmSalon
             ' Width is 50 px per unit of tamaño, and height keeps the image's aspect ratio. For
             ' example, tamaño 1.5 with a 100x200 image gives 75x150.
             Dim mesaTamaño As Double = 50 * dtMesas.Rows(i).Item("tamaño")
-            Dim mesasTamañoHeight As Double = Image.FromFile(pathRotarImagen).Height / Image.FromFile(pathRotarImagen).Width * mesaTamaño
+            Dim mesasTamañoHeight As Double
+            Using imgTamaño As Image = Image.FromFile(pathRotarImagen)
+                mesasTamañoHeight = imgTamaño.Height / imgTamaño.Width * mesaTamaño
+            End Using
 
             Dim mesaPX As Integer = dtMesas.Rows(i).Item("x")
             Dim mesaPY As Integer = dtMesas.Rows(i).Item("y")
@@ -60,7 +65,9 @@ Public Class frmSalon
                     Case Else
                         .BackColor = Color.Transparent
                 End Select
-                .Image = Image.FromFile(pathRotarImagen)
+                Using imgMesa As Image = Image.FromFile(pathRotarImagen)
+                    .Image = New Bitmap(imgMesa)
+                End Using
                 AddHandler newPb.Click, AddressOf ClickPbMesa
             End With
             Dim newImage As Image = newPb.Image
@@ -128,9 +135,9 @@ Public Class frmSalon
     Friend Sub traspasarMesaProductos(idMesaDestino As Integer)
         Dim idMesaOrigen As Integer = lbIdMesaTraspaso.Text
         Dim dtPartidasOrigen As DataTable = consultar("SELECT ing_facturaspartidas.* FROM lcl_mesas JOIN ing_facturaspartidas ON lcl_mesas.idFactura=ing_facturaspartidas.idfactura WHERE lcl_mesas.id=" & idMesaOrigen, bdEmpresaServer)
-        Dim idFacturaOrigen As Integer = dtPartidasOrigen.Rows(0).Item("idfactura")
+        Dim idFacturaOrigen As Integer = consultar("SELECT idFactura FROM lcl_mesas WHERE id=" & idMesaOrigen, bdEmpresaServer).Rows(0).Item("idFactura")
         Dim dtPartidasDestino As DataTable = consultar("SELECT ing_facturaspartidas.* FROM lcl_mesas JOIN ing_facturaspartidas ON lcl_mesas.idFactura=ing_facturaspartidas.idfactura WHERE lcl_mesas.id=" & idMesaDestino, bdEmpresaServer)
-        Dim idFacturaDestino As Integer = dtPartidasDestino.Rows(0).Item("idfactura")
+        Dim idFacturaDestino As Integer = consultar("SELECT idFactura FROM lcl_mesas WHERE id=" & idMesaDestino, bdEmpresaServer).Rows(0).Item("idFactura")
         For i = 0 To dtPartidasOrigen.Rows.Count - 1
             Dim idProducto As Integer = dtPartidasOrigen.Rows(i).Item("idProducto")
             Dim cantidad As Decimal = dtPartidasOrigen.Rows(i).Item("cantidad")
