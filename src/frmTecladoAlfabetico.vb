@@ -281,6 +281,7 @@ Public Class frmTecladoAlfabetico
     Private Sub btnEliminar_Click(sender As Object, e As EventArgs) Handles btnEliminar.Click
         ' Setting Text raises TextChanged, which also clears the linked text box.
         txtTexto.Text = ""
+        If gbDestino.Text = "Buscar Producto" Then frmPrincipal.buscarProductos("")
     End Sub
 
     Private Sub txtTexto_TextChanged(sender As Object, e As EventArgs) Handles txtTexto.TextChanged
