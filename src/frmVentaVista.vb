@@ -200,7 +200,7 @@ Public Class frmVentaVista
         With frmEnviarEmail
             ' rwCliente is only read when idcliente is not 0, because it is Nothing otherwise.
             If rwFactura("idcliente") <> 0 Then
-                If rwCliente("email") <> "" Then
+                If IsDBNull(rwCliente("email")) = False AndAlso rwCliente("email") <> "" Then
                     .txtEmail.Text = rwCliente("email")
                 End If
             End If
