@@ -1,6 +1,7 @@
 Imports System.IO
 Imports Renci.SshNet
 Imports System.ComponentModel
+Imports System.Globalization
 
 Module modActualizaciones
 
@@ -15,21 +16,25 @@ Module modActualizaciones
         Dim cliente As New SftpClient(servidor, puerto, usuario, contraseña)
         Try
             cliente.Connect()
+            Dim versionMayor As Double = Double.Parse(versionActual.Replace("Version: ", ""), CultureInfo.InvariantCulture)
             For Each nombreFichero As Renci.SshNet.Sftp.SftpFile In
                 cliente.ListDirectory(directorio)
                 Dim camposFichero() As String = nombreFichero.Name.Split("_"c)
                 Dim nombreFicheroExacto As String = nombreFichero.Name.Replace("_" & camposFichero(camposFichero.Length - 1), "")
 
                 If nombreFicheroExacto.Trim = fichero.Trim Then
-                    If CDbl(versionActual.Replace("Version: ", "")) < CDbl(camposFichero(camposFichero.Length - 1)) Then
+                    Dim versionFichero As Double = Double.Parse(camposFichero(camposFichero.Length - 1), CultureInfo.InvariantCulture)
+                    If versionMayor < versionFichero Then
+                        versionMayor = versionFichero
                         archivoActualiza = nombreFichero.Name
-                        Exit For
                     End If
                 End If
             Next
             cliente.Disconnect()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            cliente.Dispose()
         End Try
 
         Return archivoActualiza
@@ -53,7 +58,12 @@ Module modActualizaciones
             cliente.Disconnect()
 
         Catch ex As Exception
+            If My.Computer.FileSystem.FileExists(rutaFichero) Then
+                My.Computer.FileSystem.DeleteFile(rutaFichero)
+            End If
             MsgBox(ex.Message)
+        Finally
+            cliente.Dispose()
         End Try
     End Sub
 
