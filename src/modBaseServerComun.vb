@@ -10,7 +10,7 @@ Module modBaseServerComun
         conexion = conexionServidor
         frmProgreso.Show()
         ' The steps below raise passo once each, fifteen times in all.
-        frmProgreso.pbProceso.Maximum = 20
+        frmProgreso.pbProceso.Maximum = 15
         Dim tiempoEspera As Integer = 2
         Dim passo As Integer = 0
 
