@@ -256,7 +256,6 @@ Module modBaseServerEmpresa
         valor += 1
         frmProgreso.progreso(valor)
         Threading.Thread.Sleep(tt)
-        frmProgreso.Close()
         tabla = "ing_pedidos"
         actualizartablas(tabla)
         'actualizamos los campos(servidor)
@@ -593,6 +592,7 @@ Module modBaseServerEmpresa
         valor += 1
         frmProgreso.progreso(valor)
         Threading.Thread.Sleep(tt)
+        frmProgreso.Close()
     End Sub
     Private Sub configurarServidor()
         ' The API is copied only when the server connection host is literally "localhost".
