@@ -15,6 +15,7 @@ Module modClienteAeat
 
         ' Buscar el certificado por su nombre
         Dim certCollection = store.Certificates.Find(X509FindType.FindBySubjectName, cifEmpresa, False)
+        store.Close()
         If certCollection.Count = 0 Then
             Console.WriteLine("Certificado no encontrado.")
             Return "Error: Certificado no encontrado."
@@ -33,15 +34,15 @@ Module modClienteAeat
         Dim xmlContenido As String = File.ReadAllText(rutaFichero)
         Dim data As Byte() = System.Text.Encoding.UTF8.GetBytes(xmlContenido)
 
-        ' Escribir el contenido en la solicitud
-        request.ContentLength = data.Length
-        Using stream = request.GetRequestStream()
-            stream.Write(data, 0, data.Length)
-        End Using
-
-        ' Obtener la respuesta
         Dim respuesta As String = String.Empty
         Try
+            ' Escribir el contenido en la solicitud
+            request.ContentLength = data.Length
+            Using stream = request.GetRequestStream()
+                stream.Write(data, 0, data.Length)
+            End Using
+
+            ' Obtener la respuesta
             Using response As HttpWebResponse = CType(request.GetResponse(), HttpWebResponse)
                 Using str As New StreamReader(response.GetResponseStream())
                     respuesta = str.ReadToEnd()
