@@ -5,15 +5,19 @@ Module modComandas
     '
     Friend Sub comandaRecibida()
         While True
-            If RWCONTROL("maestro") = False Then
-                Exit Sub
-            End If
-            '
-            comprobarComandaRecibida()
-            comprobarSolicitudCuenta()
-            If RWEMPRESA("pedidos_llevar") = True Then
-                comprobarPedidoLlevar()
-            End If
+            Try
+                If RWCONTROL("maestro") = False Then
+                    Exit Sub
+                End If
+                '
+                comprobarComandaRecibida()
+                comprobarSolicitudCuenta()
+                If RWEMPRESA("pedidos_llevar") = True Then
+                    comprobarPedidoLlevar()
+                End If
+            Catch ex As Exception
+                Console.WriteLine("Error en el ciclo de comandas: " & ex.Message)
+            End Try
             '
             System.Threading.Thread.Sleep(5000)
         End While
@@ -108,7 +112,8 @@ Module modComandas
                 Dim imprimir = imprimirPedido2(rwFactura, tbPartidasFiltradas, impresora)
                 If imprimir Then
                     For j As Integer = 0 To tbPartidasFiltradas.Rows.Count - 1
-                        Using cmd As New MySql.Data.MySqlClient.MySqlCommand("UPDATE ing_facturaspartidas SET impresos =cantidad WHERE id = @id", conn)
+                        Using cmd As New MySql.Data.MySqlClient.MySqlCommand("UPDATE ing_facturaspartidas SET impresos = @cantidadOriginal WHERE id = @id", conn)
+                            cmd.Parameters.AddWithValue("@cantidadOriginal", tbPartidasFiltradas.Rows(j)("cantidadOriginal"))
                             cmd.Parameters.AddWithValue("@id", tbPartidasFiltradas.Rows(j)("id"))
                             cmd.ExecuteNonQuery()
                         End Using
@@ -186,7 +191,7 @@ Module modComandas
                 Dim idMesa As Integer = Convert.ToInt32(rwFacturaSolicitada("idmesa"))
                 Dim numero As Integer = numeroFactura(rwFacturaSolicitada)
                 '
-                Using cmd As New MySql.Data.MySqlClient.MySqlCommand("UPDATE ing_facturas SET numero = @numero, imprimir = FALSE WHERE id = @id", conn)
+                Using cmd As New MySql.Data.MySqlClient.MySqlCommand("UPDATE ing_facturas SET numero = @numero WHERE id = @id", conn)
                     cmd.Parameters.AddWithValue("@numero", numero)
                     cmd.Parameters.AddWithValue("@id", idFactura)
                     cmd.ExecuteNonQuery()
@@ -211,6 +216,11 @@ Module modComandas
                     rwFacturaCompleta = tbFacturaCompleta.Rows(0)
                     imprimirTiket(rwFacturaCompleta)
                 End If
+                '
+                Using cmd As New MySql.Data.MySqlClient.MySqlCommand("UPDATE ing_facturas SET imprimir = FALSE WHERE id = @id", conn)
+                    cmd.Parameters.AddWithValue("@id", idFactura)
+                    cmd.ExecuteNonQuery()
+                End Using
             Next
         End Using
     End Sub
@@ -364,6 +374,8 @@ GROUP BY iva ORDER BY ing_facturaspartidas.iva ASC", conn)
         report.SetParameterValue("prmTotal", FormatNumber(rwFactura("importe")), "subTotalesFactura")
         report.PrintOptions.PrinterName = impresorapredeterminada.PrinterName
         report.PrintToPrinter(1, False, 0, 0)
+        report.Close()
+        report.Dispose()
         '
         If RWEMPRESA("cif") = "B00000000" Then
             sincronizarVentas("YOUR_HADDOCK_CLIENT_ID", "YOUR_HADDOCK_CLIENT_SECRET", "YOUR_HADDOCK_BASIC_AUTH",
@@ -517,8 +529,9 @@ ORDER BY id, orden", conn)
                             ' Actualizar el registro normalmente si cantidadOriginal no es 0
                             Using cmd As New MySql.Data.MySqlClient.MySqlCommand("
                                 UPDATE ing_facturaspartidas 
-                                SET impresos = cantidad, impresion_en_proceso = 0 
+                                SET impresos = @cantidadOriginal, impresion_en_proceso = 0 
                                 WHERE id = @id", conn)
+                                cmd.Parameters.AddWithValue("@cantidadOriginal", cantidadOriginal)
                                 cmd.Parameters.AddWithValue("@id", id)
                                 cmd.ExecuteNonQuery()
                             End Using
