@@ -21,9 +21,12 @@ Public NotInheritable Class modConexionApp
             conexion.Open()
         Catch ex As Exception
             ' On any open failure actualizaBaseApp gets the same string and the open is tried
-            ' again, until it succeeds.
+            ' once more; a second failure is raised to the caller.
             modBaseApp.actualizaBaseApp(cadenaConexion)
-            modConexionApp.conexionBdApp()
+            If conexion.State <> ConnectionState.Open Then
+                conexion.ConnectionString = cadenaConexion
+                conexion.Open()
+            End If
         End Try
     End Sub
 
