@@ -115,8 +115,8 @@ Module modConexionServer
             baseDatos = baseDatos.Replace(".sql", "")
 
             modConexionServer.conectar()
-            ' The database must already exist, since DROP has no IF EXISTS.
-            sqlDropDatabase = New MySqlCommand("DROP DATABASE `" & baseDatos.Replace("`", "``") & "`", modConexionServer.conexionServidor)
+            ' The database may or may not exist yet, since DROP uses IF EXISTS.
+            sqlDropDatabase = New MySqlCommand("DROP DATABASE IF EXISTS `" & baseDatos.Replace("`", "``") & "`", modConexionServer.conexionServidor)
             sqlDropDatabase.ExecuteNonQuery()
 
             sqlCreateDatabase = New MySqlCommand("CREATE DATABASE `" & baseDatos.Replace("`", "``") & "`", modConexionServer.conexionServidor)
@@ -144,15 +144,15 @@ Module modConexionServer
 
             Dim imageBinary As Byte() = Nothing
 
-            imageBinary = ms.GetBuffer()
+            imageBinary = ms.ToArray()
 
             Dim sql As New MySqlCommand("UPDATE " & tabla & " SET " & columna & "=@imagen WHERE id=" & id & "", conexionServidor)
 
             sql.Parameters.AddWithValue("@imagen", imageBinary)
             sql.ExecuteNonQuery()
         Catch ex As Exception
-            ' Any exception here shows this same message.
-            MsgBox("Logotipo demasiado grande, reduzca el tamaño")
+            ' Any exception here shows its own message.
+            MsgBox("Error al guardar la imagen: " & ex.Message)
         End Try
 
         conexionServidor.Close()
