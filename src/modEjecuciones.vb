@@ -196,6 +196,7 @@ Module modEjecuciones
         End If
 
         qrImage.Save(carpetaTemporal, System.Drawing.Imaging.ImageFormat.Png)
+        qrImage.Dispose()
         Return carpetaTemporal
 
     End Function
