@@ -94,10 +94,10 @@ Module modFunciones_comunes
     ''' </summary>
     Friend Function programas(nombre As String) As Boolean
         Dim strClaveDesinstala As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"
-        Dim regDesinstalacion As RegistryKey = Registry.LocalMachine.OpenSubKey(strClaveDesinstala)
+        Using regDesinstalacion As RegistryKey = Registry.LocalMachine.OpenSubKey(strClaveDesinstala)
 
         For Each strAplicacion As String In regDesinstalacion.GetSubKeyNames
-            Dim regAplicacion As RegistryKey = regDesinstalacion.OpenSubKey(strAplicacion)
+            Using regAplicacion As RegistryKey = regDesinstalacion.OpenSubKey(strAplicacion)
             If IsNothing(regAplicacion.GetValue("DisplayName")) Then
             Else
                 If regAplicacion.GetValue("DisplayName").ToString.Trim = nombre Then
@@ -106,7 +106,9 @@ Module modFunciones_comunes
                 End If
 
             End If
+            End Using
         Next
+        End Using
         Return True
     End Function
 
@@ -188,7 +190,7 @@ Module modFunciones_comunes
                     fecha = "010" & fecha
 
                 Case 6
-                    fecha = fecha & ejercicio.ToString.Substring(2, 2)
+                    fecha = Mid(fecha, 1, 4) & ejercicio.ToString.Substring(0, 2) & Mid(fecha, 5, 2)
 
             End Select
             ' Lengths not listed keep their digits and only get slashes inserted.
