@@ -660,6 +660,7 @@ FROM lcl_mesas JOIN lcl_salones ON lcl_mesas.idsalon=lcl_salones.id WHERE lcl_me
 
         rpt.PrintOptions.PrinterName = impresorapredeterminada.PrinterName
         rpt.PrintToPrinter(1, False, 0, 0)
+        rpt.Close()
     End Sub
 
     ''' <summary>
