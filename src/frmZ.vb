@@ -329,8 +329,7 @@ Public Class frmZ
             .FileName = Me.lbTitulo.Text.Replace(" ", "_") & "_" & Me.txtFecha.Text.Replace("/", "")
 
             'verifico si se ha seleccionado un documento.
-            .ShowDialog()
-            If Not Me.sfdPdf.FileName = "" Then
+            If .ShowDialog() = DialogResult.OK AndAlso Not Me.sfdPdf.FileName = "" Then
                 Dim NF As String = Me.sfdPdf.FileName
                 Select Case Me.txtTipo.Text
                     Case "Ventas por factura"
