@@ -1083,9 +1083,9 @@ WHERE idfactura=" & rwFactura("id") & " ORDER BY tiempo ASC", bdEmpresaServer)
         'Hay partidos que puedrn no estar impresos y otros si
         If IsNothing(rwFactura) Then
             execSql("INSERT INTO ing_facturas (idpersonal, idmesa, idpedido, fecha, hora, numero,  importe, modificacion) VALUES (" & idPersonal & ", " & idMesa & ", " & idPedido & ", '" & formatoFechaDb(fechaFactura) & "', '" & horaFactura & "', " & numero & ", '" & totalCuenta & "', '" & modificacion & "')", bdEmpresaServer)
-            ' A new header is found again by its modificacion timestamp. Another bill saved in the
-            ' same second has it too, so the newest row (highest id) is the one just inserted.
-            rwFactura = consultar("SELECT * FROM ing_facturas WHERE modificacion='" & modificacion & "'", bdEmpresaServer).Select("", "id DESC")(0)
+            ' A new header is found again by its modificacion timestamp, table and waiter. Of the
+            ' bills saved with all three, the newest row (highest id) is the one just inserted.
+            rwFactura = consultar("SELECT * FROM ing_facturas WHERE modificacion='" & modificacion & "' AND idmesa=@p0 AND idpersonal=@p1", bdEmpresaServer, idMesa, idPersonal).Select("", "id DESC")(0)
         Else
             Dim complemento As String = ""
             ' Number and time are written only while the stored number is 0. Once numbered, a bill
