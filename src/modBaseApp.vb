@@ -5,7 +5,7 @@ Module modBaseApp
     Private cat As New ADOX.Catalog
     Public Sub actualizaBaseApp(ByVal cadenaConexion As String)
         frmProgreso.Show()
-        frmProgreso.pbProceso.Maximum = 5
+        frmProgreso.pbProceso.Maximum = 2
         Dim pausa As Integer = 10
         Dim contarProgreso As Integer = 0
         crearBd(cadenaConexion)

@@ -19,9 +19,9 @@ Module modBaseServerEmpresa
         bdEmpresa = baseEmpresa
         frmProgreso.Show()
 
-        ' valor goes up by 1 once per table block, 22 times in all, so the total stays below this
-        ' maximum. A new block must keep valor at or under 40.
-        frmProgreso.pbProceso.Maximum = 40
+        ' valor goes up by 1 once per table block, 22 times in all, so the bar ends full. A new
+        ' block raises this maximum by one.
+        frmProgreso.pbProceso.Maximum = 22
         Dim tt As Integer = 2
         Dim valor As Integer = 0
 
