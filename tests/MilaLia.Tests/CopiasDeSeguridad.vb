@@ -75,4 +75,22 @@ Public Class CopiasDeSeguridad
         Assert.AreEqual(botones, Programa.Principal().pnSalones.Controls.Count)
         Assert.AreEqual(0, Pantalla.Pendientes)
     End Sub
+
+    ' En la copia va también la base de una empresa que este servidor no tiene: se crea al restaurar.
+    <Test>
+    Public Sub RestaurarCreaLaBaseDeUnaEmpresaQueElServidorNoTiene()
+        Dim copia = HacerCopia()
+        Dim empresa = "gtd_emp" & Valor("SELECT id FROM empresas", "gtd_comun")
+        File.Copy(Path.Combine(copia, empresa & ".sql"), Path.Combine(copia, "gtd_emp999.sql"))
+
+        Try
+            EnHerramientas(Sub(f)
+                               ElegirCarpeta(copia)
+                               f.btnRestauraCopia.PerformClick()
+                           End Sub)
+            Assert.AreEqual(Valor("SELECT COUNT(*) FROM lcl_salones", empresa), Valor("SELECT COUNT(*) FROM lcl_salones", "gtd_emp999"))
+        Finally
+            Consulta("DROP DATABASE IF EXISTS gtd_emp999", "gtd_comun")
+        End Try
+    End Sub
 End Class

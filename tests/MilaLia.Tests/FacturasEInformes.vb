@@ -14,7 +14,8 @@ Public Class FacturasEInformes
         f = Preparar()
         If Directory.Exists(carpetaPdf) Then Directory.Delete(carpetaPdf, True)
         Directory.CreateDirectory(carpetaPdf)
-        idCliente = Insertar("INSERT INTO ing_clientes (nombrecomercial, nombre, apellido1, cif, email) VALUES ('Talleres Ruiz', 'Pedro', 'Ruiz', 'B11111111', '')")
+        ' Sin email (NULL), como el cliente CLIENTES del primer arranque.
+        idCliente = Insertar("INSERT INTO ing_clientes (nombrecomercial, nombre, apellido1, cif) VALUES ('Talleres Ruiz', 'Pedro', 'Ruiz', 'B11111111')")
         ' La fecha de trabajo es la que la pantalla principal toma al arrancar el programa ese día.
         Try
             f.lbFecha.Text = "28/02/2024"
@@ -190,16 +191,25 @@ Public Class FacturasEInformes
     <Test>
     Public Sub HistoricoSumaPorDiaImprimeYExporta()
         Dim pdf = Path.Combine(carpetaPdf, "historico.pdf")
-        Dim dias As String() = Nothing, totales = ""
+        Dim dias As String() = Nothing, totales = "", desde = ""
+        ' Una factura de 2023 con dos cobros que pasan de su importe: abrir el histórico no los borra.
+        Dim id2023 = Insertar("INSERT INTO ing_facturas (fecha, numero, importe, estado) VALUES ('2023-06-01', 1, 10, 'COBRADO')")
+        Insertar("INSERT INTO ing_facturascobros (idfactura, fecha, cobrado, formaCobro) VALUES (@p0, '2023-06-01', 6, 'EFECTIVO'), (@p0, '2023-06-01', 6, 'TARJETA')", id2023)
         ConHistorico(Sub(h)
                          dias = h.lvHistorico.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & " " & i.SubItems(5).Text).ToArray()
                          totales = h.lbEfectivo.Text & " " & h.lbTarjeta.Text & " " & h.lbTotal.Text
                          Pulsar(h.btnImprimirHistorial)
                          GuardarComo(h.btnFacturasPdf, h.sfdPdf, pdf)
+                         ' Desde "280224" (día, mes y año con dos cifras) es el 28/02/2024.
+                         h.txtDesde.Text = "280224"
+                         Raton(h.txtDesde, "LostFocus")
+                         desde = h.txtDesde.Text & " " & h.lvHistorico.Items.Count
                      End Sub)
 
         CollectionAssert.AreEqual({"28/02/2024 9,00", "29/02/2024 10,50", "01/03/2024 2,50"}, dias)
         Assert.AreEqual("14,00 8,00 22,00", totales)
+        Assert.AreEqual("28/02/2024 3", desde)
+        Assert.AreEqual(2, Valor("SELECT COUNT(*) FROM ing_facturascobros WHERE idfactura=" & id2023, Bd))
         Dim impreso = Impresos().Single()
         StringAssert.Contains("Informe: rptListadoHistorico", impreso)
         StringAssert.Contains("prmTotal = 22,00", impreso)

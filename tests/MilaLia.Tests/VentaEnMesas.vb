@@ -170,6 +170,20 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2)"
         Pulsar(Boton(f.pnPersonal, "Cobrar"))
         Assert.AreEqual("COBRADO", Valor("SELECT estado FROM ing_facturas WHERE id=" & idFactura, bd))
         Assert.AreEqual("TARJETA", Valor("SELECT formaCobro FROM ing_facturascobros WHERE idfactura=" & idFactura, bd))
+
+        ' Un pago a cuenta (5 € e Intro) deja la mesa pendiente y sus líneas sin cobrar.
+        MesaPendiente("Mesa 3", "Luis", "Tortilla")
+        idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 3'", bd)
+        AbrirMesa("Mesa 3")
+        Personal("Luis")
+        Pantalla.AlAbrir(Of frmCobrar)(Sub(c)
+                                           c.txtCobro.Text = "5"
+                                           Raton(c.txtCobro, "KeyPress", New KeyPressEventArgs(ChrW(13)))
+                                       End Sub)
+        Pulsar(Boton(f.pnPersonal, "Cobrar"))
+        Assert.AreEqual(5D, Valor("SELECT cobrado FROM ing_facturascobros WHERE idfactura=" & idFactura, bd))
+        Assert.AreEqual("PENDIENTE", Valor("SELECT estado FROM lcl_mesas WHERE nombre='Mesa 3'", bd))
+        Assert.AreEqual(0D, Valor("SELECT SUM(cobrados) FROM ing_facturaspartidas WHERE idfactura=" & idFactura, bd))
     End Sub
 
     <Test>
@@ -254,6 +268,9 @@ INSERT INTO rrhh_personal (nombre, orden) VALUES ('Luis', 1), ('Marta', 2)"
         MesaPendiente("Mesa 8", "Luis", "Agua")
         Dim idFactura = Valor("SELECT idFactura FROM lcl_mesas WHERE nombre='Mesa 8'", bd)
         AbrirMesa("Mesa 8")
+        ' Abierta otra vez con su cuenta ya en pantalla, se sigue pudiendo eliminar y traspasar.
+        AbrirMesa("Mesa 8")
+        Assert.IsTrue(f.btnEliminar.Visible AndAlso f.btnTraspasoMesa.Visible)
         Pantalla.AlAbrir(Of frmMensaje)(Sub(m) Pulsar(m.btnSi))
         Pulsar(f.btnEliminar)
         Assert.AreEqual(0, CInt(Valor("SELECT COUNT(*) FROM ing_facturas WHERE id=" & idFactura, bd)))
