@@ -1,4 +1,4 @@
-' Actualizaciones (issue 10): al arrancar, el programa busca en el servidor SFTP de servicios.sh un
+' Actualizaciones: al arrancar, el programa busca en el servidor SFTP de servicios.sh un
 ' Setup_MilaLia_<versión> más nuevo que el suyo (Version: 2.24), lo anuncia en la pantalla principal y
 ' lo descarga a la carpeta temporal. Ejecutar lo entrega al sistema y termina el programa (End), así
 ' que no se pulsa aquí.

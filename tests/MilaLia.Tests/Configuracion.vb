@@ -1,4 +1,4 @@
-' Pantallas de configuración (issue 9), abiertas con el botón Configuración de la pantalla
+' Pantallas de configuración, abiertas con el botón Configuración de la pantalla
 ' principal (tras frmLogin cuando algún empleado tiene clave): personal, salones y mesas, grupos y
 ' combinaciones, productos, clientes y modelo de impresora del cajón. Cada prueba comprueba lo que
 ' queda escrito y cómo lo usa después la pantalla principal.

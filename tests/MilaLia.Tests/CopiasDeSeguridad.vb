@@ -1,4 +1,4 @@
-' Copia de seguridad y restauración desde Configuración > Herramientas (issue 10). La carpeta se
+' Copia de seguridad y restauración desde Configuración > Herramientas. La carpeta se
 ' elige en el diálogo de carpetas, que en Mono es un formulario con el árbol de carpetas y OK.
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class CopiasDeSeguridad

@@ -1,6 +1,6 @@
 Imports MimeKit
 
-' Envío de una factura por email (issue 7): frmVentaVista → frmEnviarEmail → Aceptar exporta la
+' Envío de una factura por email: frmVentaVista → frmEnviarEmail → Aceptar exporta la
 ' factura en PDF y la manda por SMTP a los servidores de correo que arranca stubs/servicios.sh
 ' (dovecot con el buzón bar@laplaza.test, clave milalia; aiosmtpd guarda lo recibido en
 ' $DATOS/correo/recibidos), con copia en la carpeta Sent del buzón IMAP.

@@ -1,4 +1,4 @@
-' Enlace con la asesoría (issue 11) sobre su sustituto, las bases asesoria_god_* de stubs/despacho.sql
+' Enlace con la asesoría sobre su sustituto, las bases asesoria_god_* de stubs/despacho.sql
 ' en el MariaDB de las pruebas: la empresa 7 (CIF 12345678Z), actividades 21 y 22, usuarios 31 y 32.
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class Despacho

@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-' Puesta en marcha (issue 3) sobre el programa ya arrancado: la empresa con su cuenta, local y logo,
+' Puesta en marcha sobre el programa ya arrancado: la empresa con su cuenta, local y logo,
 ' el teclado numérico, la identificación del personal, el cierre del día y las opciones del terminal.
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
 Public Class PuestaEnMarcha

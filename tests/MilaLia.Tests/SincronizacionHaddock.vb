@@ -1,4 +1,4 @@
-' Envío de ventas y productos a Haddock (issue 12) para la empresa con el CIF B12345678: al cobrar
+' Envío de ventas y productos a Haddock para la empresa con el CIF B12345678: al cobrar
 ' una cuenta (frmCobrar) y al cerrar la lista de productos (frmListaProductos). El sustituto de
 ' stubs/Haddock que arranca servicios.sh deja cada envío aceptado como una línea JSON en
 ' $DATOS/haddock/recibido.jsonl.

@@ -1,6 +1,6 @@
 Imports System.Xml.Linq
 
-' Verifactu (issue 8): con la fecha de Verifactu de la empresa alcanzada, la "Cuenta" de la pantalla
+' Verifactu: con la fecha de Verifactu de la empresa alcanzada, la "Cuenta" de la pantalla
 ' principal imprime el tique con el QR de la factura y envía su registro, encadenado al anterior,
 ' al sustituto de la AEAT (stubs/Aeat) con el certificado de la empresa que crea servicios.sh.
 <TestFixture, Apartment(Threading.ApartmentState.STA)>

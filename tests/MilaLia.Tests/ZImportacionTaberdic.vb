@@ -1,4 +1,4 @@
-' Importación de Taberdic (issue 13): un primer arranque sobre un servidor vacío importa desde la
+' Importación de Taberdic: un primer arranque sobre un servidor vacío importa desde la
 ' ficha de la nueva empresa la base base_comun de Taberdic, hecha con el sustituto de Jet. Va la
 ' última (por nombre) porque rehace el primer arranque; al terminar deja el de siempre.
 <TestFixture, Apartment(Threading.ApartmentState.STA)>
