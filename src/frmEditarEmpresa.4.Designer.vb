@@ -1,4 +1,0 @@
-Partial Public Class frmEditarEmpresa
-    Inherits System.Windows.Forms.Form
-
-End Class
