@@ -93,7 +93,7 @@ Public Class frmCantidadProducto
         ' shown, e.g. 0,75 × 12 is stored as 9,00.
         Dim total As Double = CDbl(txtTotal.Text)
         Dim comentarios As String = txtComentarios.Text
-        Dim iempo As Integer = CInt(txtiempoPlato.SelectedValue)
+        Dim tiempo As Integer = CInt(txtiempoPlato.SelectedValue)
 
         ' An empty lbFila means a new line; otherwise it holds the lvNota index of the line being
         ' edited.
@@ -106,7 +106,7 @@ Public Class frmCantidadProducto
                 .Items(.Items.Count - 1).SubItems.Add(FormatNumber(precio))
                 .Items(.Items.Count - 1).SubItems.Add(FormatNumber(total))
                 .Items(.Items.Count - 1).SubItems.Add(comentarios)
-                .Items(.Items.Count - 1).SubItems.Add(CStr(iempo))
+                .Items(.Items.Count - 1).SubItems.Add(CStr(tiempo))
 
                 ' Zero-price lines are shown in red so they stand out in the order.
                 If precio = 0 Then
@@ -124,7 +124,7 @@ Public Class frmCantidadProducto
                 .Items(idx).SubItems(3).Text = FormatNumber(precio)
                 .Items(idx).SubItems(4).Text = FormatNumber(total)
                 .Items(idx).SubItems(7).Text = comentarios
-                .Items(idx).SubItems(8).Text = CStr(iempo)
+                .Items(idx).SubItems(8).Text = CStr(tiempo)
 
                 If precio = 0 Then
                     .Items(idx).BackColor = Color.Red
