@@ -69,7 +69,7 @@ Public Class frmListadoPersonal
 
     End Sub
 
-    Private Sub frmListaProductos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmListadoPersonal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargarListado()
     End Sub
 
@@ -90,7 +90,7 @@ Public Class frmListadoPersonal
         End If
 
         If lvListado.Items.Count > 1 Then
-            MoverSeleccionProducto(Function(index As Integer) index = 0, Function(index As Integer) index - 1)
+            MoverSeleccionPersonal(Function(index As Integer) index = 0, Function(index As Integer) index - 1)
         End If
 
     End Sub
@@ -106,26 +106,26 @@ Public Class frmListadoPersonal
         End If
 
         If lvListado.Items.Count > 1 Then
-            MoverSeleccionProducto(Function(index As Integer) index = 0, Function(index As Integer) index + 1)
+            MoverSeleccionPersonal(Function(index As Integer) index = 0, Function(index As Integer) index + 1)
         End If
 
     End Sub
 
     Dim ordenPersonal As Boolean = False
 
-    Private Sub MoverSeleccionProducto(ByVal validacion As Func(Of Integer, Boolean), ByVal operacion As Func(Of Integer, Integer))
+    Private Sub MoverSeleccionPersonal(ByVal validacion As Func(Of Integer, Boolean), ByVal operacion As Func(Of Integer, Integer))
 
         ordenPersonal = True
         Try
 
-            Dim producto As ListViewItem = lvListado.SelectedItems.Item(0)
+            Dim persona As ListViewItem = lvListado.SelectedItems.Item(0)
 
             ' The target index is taken before RemoveAt. Moving row 2 down gives 3, and after the
             ' removal the row below has shifted to 2, so inserting at 3 puts the moved row just
             ' below it.
-            Dim idx As Integer = operacion(producto.Index)
-            lvListado.Items.RemoveAt(producto.Index)
-            lvListado.Items.Insert(idx, CType(producto, ListViewItem))
+            Dim idx As Integer = operacion(persona.Index)
+            lvListado.Items.RemoveAt(persona.Index)
+            lvListado.Items.Insert(idx, persona)
 
             lvListado.Focus()
             lvListado.Items(idx).Selected = True
