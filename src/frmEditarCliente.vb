@@ -137,7 +137,7 @@ Public Class frmEditarCliente
         End If
     End Sub
 
-    Private Sub frmEditarEmpresa_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmEditarCliente_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Me.Dispose()
     End Sub
 
