@@ -1555,7 +1555,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
     ''' <summary>
     ''' A login is only required when the company flag is set and some staff member has a password.
     ''' </summary>
-    Private Sub btnFacturasHoy_Click(sender As Object, e As EventArgs) Handles btnInformes.Click
+    Private Sub btnInformes_Click(sender As Object, e As EventArgs) Handles btnInformes.Click
         limpiarTodo()
         If RWEMPRESA("idenficicacionInformes") Then
 
