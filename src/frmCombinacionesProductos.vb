@@ -155,7 +155,7 @@ WHERE alm_grupos_combinaciones.idGrupo =" & rwProducto.Item("idgrupo") & "", mod
                 frmPrincipal.colorPlato(lbOrdenTiempo.Text, indice)
             End If
             If ordenTiempo > 0 Then
-                frmPrincipal.ReordenarTiempo2()
+                frmPrincipal.ReordenarTiempo()
             End If
         End With
 

@@ -1198,7 +1198,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
 
                 ' Keeps new lines sorted by course. Merging into an existing line does not change
                 ' the order, so that path needs no resort.
-                ReordenarTiempo2()
+                ReordenarTiempo()
             End With
             calcularTotal()
         End If
@@ -1402,7 +1402,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
     End Sub
 
     ''' <summary>
-    ''' The row index is passed to the edit form. After the form closes, ReordenarTiempo2 rebuilds
+    ''' The row index is passed to the edit form. After the form closes, ReordenarTiempo rebuilds
     ''' the list, so that index is valid only while the dialog is open.
     ''' </summary>
     Private Sub lvNota_Click(sender As Object, e As EventArgs) Handles lvNota.Click
@@ -1434,7 +1434,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
             .ShowDialog()
         End With
 
-        ReordenarTiempo2()
+        ReordenarTiempo()
         calcularTotal()
     End Sub
 
@@ -1443,7 +1443,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
     ''' precio and total are reformatted with FormatNumber, colours are applied again, and any
     ''' selection is lost.
     ''' </summary>
-    Friend Sub ReordenarTiempo2()
+    Friend Sub ReordenarTiempo()
         ' Crear tabla temporal y añadir filas de forma estándar
         Dim dt As New DataTable("nota")
         dt.Columns.Add("id", GetType(Integer))
