@@ -90,7 +90,7 @@ WHERE ing_facturas.idpedido=" & lbId.Text & "", baseDatos:=bdEmpresaServer)
     Private Sub recuperar()
         If lbId.Text = "" Then Exit Sub
         ' This form is disposed once the order has been handed to the main screen.
-        frmPrincipal.cargarPedidoLlvar(CInt(lbId.Text))
+        frmPrincipal.cargarPedidoLlevar(CInt(lbId.Text))
         Me.Dispose()
     End Sub
 

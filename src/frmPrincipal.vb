@@ -379,7 +379,7 @@ ORDER BY ing_facturas.fecha, ing_facturas.numero", bdEmpresaServer)
 
     ''' <summary>
     ''' The table state is shown as a colour, and other methods later test that colour instead of
-    ''' the state: red PENDIENTE, yellow CUENTA, blue OCUPADO, green free. cargarPedidoLlvar uses
+    ''' the state: red PENDIENTE, yellow CUENTA, blue OCUPADO, green free. cargarPedidoLlevar uses
     ''' cyan for takeaway orders. Changing a colour here breaks those checks.
     ''' </summary>
     Friend Sub cargarMesaSalon(idMesa As Integer)
@@ -1652,7 +1652,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
     ''' The cyan title marks a takeaway order, and clicBtnCobrar tests for it. The bill is looked up
     ''' by idpedido.
     ''' </summary>
-    Friend Sub cargarPedidoLlvar(id As Integer)
+    Friend Sub cargarPedidoLlevar(id As Integer)
         'cargar el titulo y la facctura
         Dim rwPedido As DataRow = consultar("SELECT * FROM ing_pedidos WHERE id=" & id & "", bdEmpresaServer).Rows(0)
         lbIdPedido.Text = id
