@@ -1153,16 +1153,16 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
             For i As Integer = 0 To lvNota.Items.Count - 1
                 If lvNota.Items(i).Text = idProducto AndAlso lvNota.Items(i).SubItems(7).Text = comentarios Then
                     With lvNota
-                        Dim udades As Double = lvNota.Items(i).SubItems(1).Text
-                        udades += 1
+                        Dim unidades As Double = lvNota.Items(i).SubItems(1).Text
+                        unidades += 1
                         Dim precio As Double = lvNota.Items(i).SubItems(3).Text
-                        Dim total As Double = udades * precio
-                        lvNota.Items(i).SubItems(1).Text = FormatNumber(udades)
+                        Dim total As Double = unidades * precio
+                        lvNota.Items(i).SubItems(1).Text = FormatNumber(unidades)
                         lvNota.Items(i).SubItems(4).Text = FormatNumber(total)
                         ' Outside counter mode, the printed count follows the units; in counter
                         ' mode, new units start unprinted.
                         If RWCONTROL("pedidosMostrador") = False Then
-                            lvNota.Items(i).SubItems(5).Text = FormatNumber(udades)
+                            lvNota.Items(i).SubItems(5).Text = FormatNumber(unidades)
                         End If
 
                     End With
