@@ -1218,7 +1218,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
         If TypeOf sub8.Tag Is Double Then Return CInt(CDbl(sub8.Tag))
 
         'Si ya guardaste tiempo como Integer:
-        If TypeOf sub8.Tag Is Integer Then Return CInt(CInt(sub8.Tag))
+        If TypeOf sub8.Tag Is Integer Then Return CInt(sub8.Tag)
 
         'Si Tag está vacío, parsea el texto visible (tolerando decimales con coma o punto):
         Dim dTemp As Double
