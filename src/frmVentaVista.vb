@@ -133,9 +133,9 @@ Public Class frmVentaVista
 
         ' importe is the gross total with 10% VAT included, so the base is total / 1.1 and the VAT
         ' is the difference. Example: 11.00 gives a base of 10.00 and VAT of 1.00.
-        Dim iva As Double = rwFactura("importe")
-        Dim baseImp As Double = iva / 1.1
-        Dim cuotaIva As Double = iva - baseImp
+        Dim importe As Double = rwFactura("importe")
+        Dim baseImp As Double = importe / 1.1
+        Dim cuotaIva As Double = importe - baseImp
 
         lbNombreComercial.Text = nombreEmpresa
         lbNombreEmpresa.Text = nombre
@@ -148,7 +148,7 @@ Public Class frmVentaVista
         lbMesa.Text = salon_mesa
         lbBaseImponible.Text = FormatNumber(baseImp)
         lbCuotaIva.Text = FormatNumber(cuotaIva)
-        lbTotal.Text = FormatNumber(iva)
+        lbTotal.Text = FormatNumber(importe)
 
     End Sub
 
