@@ -30,24 +30,24 @@ Public Class frmDevolucion
     ''' Each click moves exactly one unit of the selected row into the return list.
     ''' </summary>
     Private Sub lvNota_Click(sender As Object, e As EventArgs) Handles lvNota.Click
-        Dim id As Integer = lvNota.SelectedIndices(0)
-        Dim idProducto As Integer = CInt(lvNota.Items(id).Text)
+        Dim fila As Integer = lvNota.SelectedIndices(0)
+        Dim idProducto As Integer = CInt(lvNota.Items(fila).Text)
         Dim cantidad As Integer = 1
-        Dim concepto As String = CStr(lvNota.Items(id).SubItems(2).Text)
-        Dim precio As Double = CDbl(lvNota.Items(id).SubItems(3).Text)
+        Dim concepto As String = CStr(lvNota.Items(fila).SubItems(2).Text)
+        Dim precio As Double = CDbl(lvNota.Items(fila).SubItems(3).Text)
 
-        Dim canOrigen As Integer = CInt(lvNota.Items(id).SubItems(1).Text)
+        Dim canOrigen As Integer = CInt(lvNota.Items(fila).SubItems(1).Text)
         Dim cantidadRestante = canOrigen - cantidad
 
         ' The row stays with its total recalculated from the remaining units; for example 3 at
         ' 12.50 leaves 2 with a total of 25.00. At zero the row is removed.
         If cantidadRestante > 0 Then
             Dim total As Double = cantidadRestante * precio
-            lvNota.Items(id).SubItems(1).Text = FormatNumber(cantidadRestante, -1)
-            lvNota.Items(id).SubItems(4).Text = FormatNumber(total, -1)
+            lvNota.Items(fila).SubItems(1).Text = FormatNumber(cantidadRestante, -1)
+            lvNota.Items(fila).SubItems(4).Text = FormatNumber(total, -1)
         Else
 
-            lvNota.Items.RemoveAt(id)
+            lvNota.Items.RemoveAt(fila)
             lvNota.Refresh()
         End If
         ' A product already in the return list is merged: one unit is added and the total is
@@ -77,22 +77,22 @@ Public Class frmDevolucion
     ''' Mirror of lvNota_Click: one unit goes back from the return list to the ticket.
     ''' </summary>
     Private Sub lvDevolucion_Click(sender As Object, e As EventArgs) Handles lvDevolucion.Click
-        Dim id As Integer = lvDevolucion.SelectedIndices(0)
-        Dim idProducto As Integer = CInt(lvDevolucion.Items(id).Text)
+        Dim fila As Integer = lvDevolucion.SelectedIndices(0)
+        Dim idProducto As Integer = CInt(lvDevolucion.Items(fila).Text)
         Dim cantidad As Integer = 1
-        Dim concepto As String = CStr(lvDevolucion.Items(id).SubItems(2).Text)
-        Dim precio As Double = CDbl(lvDevolucion.Items(id).SubItems(3).Text)
+        Dim concepto As String = CStr(lvDevolucion.Items(fila).SubItems(2).Text)
+        Dim precio As Double = CDbl(lvDevolucion.Items(fila).SubItems(3).Text)
 
-        Dim canOrigen As Integer = CInt(lvDevolucion.Items(id).SubItems(1).Text)
+        Dim canOrigen As Integer = CInt(lvDevolucion.Items(fila).SubItems(1).Text)
         Dim cantidadRestante = canOrigen - cantidad
 
         If cantidadRestante > 0 Then
             Dim total As Double = cantidadRestante * precio
-            lvDevolucion.Items(id).SubItems(1).Text = FormatNumber(cantidadRestante, -1)
-            lvDevolucion.Items(id).SubItems(4).Text = FormatNumber(total, -1)
+            lvDevolucion.Items(fila).SubItems(1).Text = FormatNumber(cantidadRestante, -1)
+            lvDevolucion.Items(fila).SubItems(4).Text = FormatNumber(total, -1)
         Else
 
-            lvDevolucion.Items.RemoveAt(id)
+            lvDevolucion.Items.RemoveAt(fila)
             lvDevolucion.Refresh()
         End If
         For i As Integer = 0 To lvNota.Items.Count - 1
