@@ -119,14 +119,13 @@ Public Class frmDevolucion
         ' An empty return list leaves the sale untouched.
         If lvDevolucion.Items.Count = 0 Then Return
         For i As Integer = 0 To lvDevolucion.Items.Count - 1
-            Dim index = CInt(i)
-            Dim idProducto As Integer = CInt(lvDevolucion.Items(index).Text)
+            Dim idProducto As Integer = CInt(lvDevolucion.Items(i).Text)
             ' Quantity and total are negated so the returned lines reduce the sale; 2 at 12.50
             ' becomes -2 and -25.00.
-            Dim cantidad = CInt(-lvDevolucion.Items(index).SubItems(1).Text)
-            Dim concepto As String = CStr(lvDevolucion.Items(index).SubItems(2).Text)
-            Dim precio As Double = CDbl(lvDevolucion.Items(index).SubItems(3).Text)
-            Dim Total As Double = CDbl(-lvDevolucion.Items(index).SubItems(4).Text)
+            Dim cantidad = CInt(-lvDevolucion.Items(i).SubItems(1).Text)
+            Dim concepto As String = CStr(lvDevolucion.Items(i).SubItems(2).Text)
+            Dim precio As Double = CDbl(lvDevolucion.Items(i).SubItems(3).Text)
+            Dim Total As Double = CDbl(-lvDevolucion.Items(i).SubItems(4).Text)
             Dim iva As Double = tbPartidas.Select("idProducto=" & idProducto)(0)("iva")
             ' Rows in frmPrincipal.lvNota carry five columns beyond these five, in its order: the
             ' negated quantity again as printed, none charged, no comment, no course and the IVA
