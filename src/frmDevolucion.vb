@@ -33,7 +33,7 @@ Public Class frmDevolucion
         Dim fila As Integer = lvNota.SelectedIndices(0)
         Dim idProducto As Integer = CInt(lvNota.Items(fila).Text)
         Dim cantidad As Integer = 1
-        Dim concepto As String = CStr(lvNota.Items(fila).SubItems(2).Text)
+        Dim concepto As String = lvNota.Items(fila).SubItems(2).Text
         Dim precio As Double = CDbl(lvNota.Items(fila).SubItems(3).Text)
 
         Dim canOrigen As Integer = CInt(lvNota.Items(fila).SubItems(1).Text)
@@ -80,7 +80,7 @@ Public Class frmDevolucion
         Dim fila As Integer = lvDevolucion.SelectedIndices(0)
         Dim idProducto As Integer = CInt(lvDevolucion.Items(fila).Text)
         Dim cantidad As Integer = 1
-        Dim concepto As String = CStr(lvDevolucion.Items(fila).SubItems(2).Text)
+        Dim concepto As String = lvDevolucion.Items(fila).SubItems(2).Text
         Dim precio As Double = CDbl(lvDevolucion.Items(fila).SubItems(3).Text)
 
         Dim canOrigen As Integer = CInt(lvDevolucion.Items(fila).SubItems(1).Text)
@@ -123,7 +123,7 @@ Public Class frmDevolucion
             ' Quantity and total are negated so the returned lines reduce the sale; 2 at 12.50
             ' becomes -2 and -25.00.
             Dim cantidad = CInt(-lvDevolucion.Items(i).SubItems(1).Text)
-            Dim concepto As String = CStr(lvDevolucion.Items(i).SubItems(2).Text)
+            Dim concepto As String = lvDevolucion.Items(i).SubItems(2).Text
             Dim precio As Double = CDbl(lvDevolucion.Items(i).SubItems(3).Text)
             Dim Total As Double = CDbl(-lvDevolucion.Items(i).SubItems(4).Text)
             Dim iva As Double = tbPartidas.Select("idProducto=" & idProducto)(0)("iva")
