@@ -10,33 +10,33 @@ FROM alm_grupos_combinaciones
 JOIN alm_productos ON alm_grupos_combinaciones.idCombinacion=alm_productos.idgrupo
 WHERE alm_grupos_combinaciones.idGrupo =" & rwProducto.Item("idgrupo") & "", modConexionServer.bdEmpresaServer)
 
-        Dim xrec As Double = 5
-        Dim yrec As Double = 5
-        Dim whcp As Double = 80
-        Dim hncp As Double = 50
+        Dim horizontal As Double = 5
+        Dim vertical As Double = 5
+        Dim ancho As Double = 80
+        Dim alto As Double = 50
         ' Eight buttons per row: each step adds 80 + 5 to x, so the eighth sits at x = 600. The
         ' next row starts at y = 5 + 50 + 5 = 60.
-        Dim fincp As Integer = 8
+        Dim columna As Integer = 8
         Dim Btn As System.Windows.Forms.Button
         For fi As Integer = 0 To tbCombinaciones.Rows.Count - 1
-            fincp -= 1
+            columna -= 1
             Btn = New System.Windows.Forms.Button
             With Btn
                 .Name = tbCombinaciones.Rows(fi).Item("id")
-                .Size = New Size(whcp, hncp)
-                .Location = New Point(xrec, yrec)
+                .Size = New Size(ancho, alto)
+                .Location = New Point(horizontal, vertical)
                 .BackColor = SystemColors.Control
                 .Text = tbCombinaciones.Rows(fi).Item("concepto")
                 .Font = New Font("Times New Roman", RWCONTROL.Item("tamañoLetra"), FontStyle.Bold)
                 AddHandler Btn.Click, AddressOf clicBtnCombinacion
             End With
             pnCombinacion.Controls.Add(Btn)
-            If fincp = 0 Then
-                yrec = yrec + hncp + 5
-                xrec = 5
-                fincp = 8
+            If columna = 0 Then
+                vertical = vertical + alto + 5
+                horizontal = 5
+                columna = 8
             Else
-                xrec = xrec + whcp + 5
+                horizontal = horizontal + ancho + 5
             End If
         Next
     End Sub
