@@ -25,13 +25,13 @@ Public Class frmSalon
     Private Sub cargarMesas(idSalon As Integer)
         Dim dtMesas As DataTable = consultar("SELECT * FROM lcl_mesas WHERE idsalon=" & idSalon & "", bdEmpresaServer)
         For i = 0 To dtMesas.Rows.Count - 1
-            Dim pathRotarImagen As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "mesas", dtMesas.Rows(i).Item("idmesa"))
+            Dim rutaImagenMesa As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "mesas", dtMesas.Rows(i).Item("idmesa"))
 
             ' Width is 50 px per unit of tamaño, and height keeps the image's aspect ratio. For
             ' example, tamaño 1.5 with a 100x200 image gives 75x150.
             Dim mesaTamaño As Double = 50 * dtMesas.Rows(i).Item("tamaño")
             Dim mesasTamañoHeight As Double
-            Using imgTamaño As Image = Image.FromFile(pathRotarImagen)
+            Using imgTamaño As Image = Image.FromFile(rutaImagenMesa)
                 mesasTamañoHeight = imgTamaño.Height / imgTamaño.Width * mesaTamaño
             End Using
 
@@ -65,7 +65,7 @@ Public Class frmSalon
                     Case Else
                         .BackColor = Color.Transparent
                 End Select
-                Using imgMesa As Image = Image.FromFile(pathRotarImagen)
+                Using imgMesa As Image = Image.FromFile(rutaImagenMesa)
                     .Image = New Bitmap(imgMesa)
                 End Using
                 AddHandler newPb.Click, AddressOf ClickPbMesa
