@@ -24,28 +24,28 @@ Public Class frmListaProductos
     End Sub
     Public Sub cargarGrupos()
 
-        Dim glupos = consultar("SELECT id, concepto, color, impresora, visible FROM alm_grupos WHERE papelera=False ORDER BY orden, concepto ASC", bdEmpresaServer)
+        Dim grupos = consultar("SELECT id, concepto, color, impresora, visible FROM alm_grupos WHERE papelera=False ORDER BY orden, concepto ASC", bdEmpresaServer)
 
         lvGrupos.Items.Clear()
 
-        For i As Integer = 0 To glupos.Rows.Count - 1
-            lvGrupos.Items.Add(glupos.Rows(i).Item("id"))
-            lvGrupos.Items(i).SubItems.Add(glupos.Rows(i).Item("concepto"))
-            If glupos.Rows(i).Item("visible") Then
+        For i As Integer = 0 To grupos.Rows.Count - 1
+            lvGrupos.Items.Add(grupos.Rows(i).Item("id"))
+            lvGrupos.Items(i).SubItems.Add(grupos.Rows(i).Item("concepto"))
+            If grupos.Rows(i).Item("visible") Then
                 lvGrupos.Items(i).SubItems.Add("X")
             Else
                 lvGrupos.Items(i).SubItems.Add("")
             End If
-            lvGrupos.Items(i).SubItems.Add(glupos.Rows(i).Item("impresora"))
+            lvGrupos.Items(i).SubItems.Add(grupos.Rows(i).Item("impresora"))
             ' The color column holds an ARGB integer.
-            lvGrupos.Items(i).BackColor = Color.FromArgb(CInt(glupos.Rows(i).Item("color")))
+            lvGrupos.Items(i).BackColor = Color.FromArgb(CInt(grupos.Rows(i).Item("color")))
         Next
 
         ' The first group is selected by default. With no groups, lbIdGrupo keeps its value and
         ' the product list is not reloaded here.
-        If glupos.Rows.Count > 0 Then
-            lbIdGrupo.Text = CStr(glupos.Rows(0).Item("id"))
-            btnAñadirProducto.Text = "Añadir a " & glupos.Rows(0).Item("concepto")
+        If grupos.Rows.Count > 0 Then
+            lbIdGrupo.Text = CStr(grupos.Rows(0).Item("id"))
+            btnAñadirProducto.Text = "Añadir a " & grupos.Rows(0).Item("concepto")
             cargarListado()
         End If
 
