@@ -247,7 +247,7 @@ Public Class frmListaProductos
 
         For i As Integer = 0 To total - 1
             Dim idP As Integer = CInt(lvProductos.Items(i).Text)
-            Dim orden As Integer = CInt(i + 1)
+            Dim orden As Integer = i + 1
 
             execSql("UPDATE alm_productos SET orden=" & orden & " WHERE id=" & idP & "", bdEmpresaServer)
 
@@ -268,7 +268,7 @@ Public Class frmListaProductos
 
         For i As Integer = 0 To lvGrupos.Items.Count - 1
             Dim idP As Integer = CInt(lvGrupos.Items(i).Text)
-            Dim orden As Integer = CInt(i + 1)
+            Dim orden As Integer = i + 1
 
             execSql("UPDATE alm_grupos SET orden=" & orden & " WHERE id=" & idP & "", bdEmpresaServer)
 
