@@ -5,8 +5,8 @@ Public Class frmBuscarFactura
     Friend Sub cargarPersonal()
 
 
-        Dim constulta As String = "SELECT * FROM ( SELECT id, nombre FROM rrhh_personal UNION ALL SELECT 0 AS id, 'Todos' AS nombre ) AS combinado ORDER BY CASE WHEN nombre = 'Todos' THEN 1 ELSE 0 END, nombre"
-        Dim dtdatos As DataTable = consultar(constulta, bdEmpresaServer)
+        Dim consulta As String = "SELECT * FROM ( SELECT id, nombre FROM rrhh_personal UNION ALL SELECT 0 AS id, 'Todos' AS nombre ) AS combinado ORDER BY CASE WHEN nombre = 'Todos' THEN 1 ELSE 0 END, nombre"
+        Dim dtdatos As DataTable = consultar(consulta, bdEmpresaServer)
         txtPersonal.DataSource = dtdatos
         txtPersonal.ValueMember = "id"
         txtPersonal.DisplayMember = "nombre"
@@ -46,9 +46,9 @@ Public Class frmBuscarFactura
     End Sub
 
     Private Sub cargarMesas(idSalon As Integer)
-        Dim constulta As String
-        constulta = "SELECT * FROM ( SELECT id, nombre FROM lcl_mesas WHERE idsalon=" & idSalon & " UNION ALL SELECT 0 AS id, 'Todos' AS nombre ) AS combinado ORDER BY CASE WHEN nombre = 'Todos' THEN 1 ELSE 0 END, nombre;"
-        Dim dtdatos As DataTable = consultar(constulta, bdEmpresaServer)
+        Dim consulta As String
+        consulta = "SELECT * FROM ( SELECT id, nombre FROM lcl_mesas WHERE idsalon=" & idSalon & " UNION ALL SELECT 0 AS id, 'Todos' AS nombre ) AS combinado ORDER BY CASE WHEN nombre = 'Todos' THEN 1 ELSE 0 END, nombre;"
+        Dim dtdatos As DataTable = consultar(consulta, bdEmpresaServer)
         txtMesa.DataSource = dtdatos
         txtMesa.ValueMember = "id"
         txtMesa.DisplayMember = "nombre"
