@@ -123,9 +123,9 @@ Public Class frmEnviarEmail
         End Select
 
 
-        Dim conError As Boolean = CBool(enviar(CStr(RWEMPRESA.Item("email")), asunto, email, mensaje, carpetaOrigen & archivo, CStr(RWEMPRESA.Item("emailservidor")), CStr(RWEMPRESA.Item("emailservidorImap")), CStr(RWEMPRESA.Item("emailclave")), CBool(RWEMPRESA.Item("emailSsl"))))
+        Dim enviado As Boolean = CBool(enviar(CStr(RWEMPRESA.Item("email")), asunto, email, mensaje, carpetaOrigen & archivo, CStr(RWEMPRESA.Item("emailservidor")), CStr(RWEMPRESA.Item("emailservidorImap")), CStr(RWEMPRESA.Item("emailclave")), CBool(RWEMPRESA.Item("emailSsl"))))
         ' A True result from enviar is treated as a successful send.
-        If conError = True Then
+        If enviado = True Then
             MsgBox("Email enviado correctamente", MsgBoxStyle.Information, "Aviso")
             ' The form is disposed only on success, so the user can retry after a failure.
             Dispose()
