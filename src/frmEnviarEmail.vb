@@ -123,7 +123,7 @@ Public Class frmEnviarEmail
         End Select
 
 
-        Dim enviado As Boolean = CBool(enviar(CStr(RWEMPRESA.Item("email")), asunto, email, mensaje, carpetaOrigen & archivo, CStr(RWEMPRESA.Item("emailservidor")), CStr(RWEMPRESA.Item("emailservidorImap")), CStr(RWEMPRESA.Item("emailclave")), CBool(RWEMPRESA.Item("emailSsl"))))
+        Dim enviado As Boolean = enviar(CStr(RWEMPRESA.Item("email")), asunto, email, mensaje, carpetaOrigen & archivo, CStr(RWEMPRESA.Item("emailservidor")), CStr(RWEMPRESA.Item("emailservidorImap")), CStr(RWEMPRESA.Item("emailclave")), CBool(RWEMPRESA.Item("emailSsl")))
         ' A True result from enviar is treated as a successful send.
         If enviado = True Then
             MsgBox("Email enviado correctamente", MsgBoxStyle.Information, "Aviso")
