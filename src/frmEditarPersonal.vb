@@ -20,7 +20,7 @@ Public Class frmEditarPersonal
         SendKeys.Send("{TAB}")
     End Sub
 
-    Private Sub txtNumero(sender As Object, e As EventArgs) Handles txtTelefono.Click
+    Private Sub txtTelefono_Click(sender As Object, e As EventArgs) Handles txtTelefono.Click
         If TECLADONUMERICO = False Then Return
         Dim txt As TextBox = sender
 
