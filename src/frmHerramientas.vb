@@ -277,12 +277,12 @@ Public Class frmHerramientas
     Private Sub frmHerramientas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         lbIp.Text = GetIPv4Address()
 
-        comprobraInciarWindows()
+        comprobarIniciarWindows()
 
     End Sub
 
 
-    Private Sub comprobraInciarWindows()
+    Private Sub comprobarIniciarWindows()
 
         Dim appKey = "MilaLia"
 
