@@ -14,7 +14,7 @@ Public Class frmHerramientas
         Dim pedidosMostrador As Boolean = chPedidosMostrador.Checked
 
         ' Booleans are concatenated as True/False, which MySQL reads as the TRUE/FALSE literals.
-        Dim idenficicacionInformes As Boolean = chIdentificacionInformes.Checked
+        Dim identificacionInformes As Boolean = chIdentificacionInformes.Checked
 
         'guardar datos de esta  base de datos
         modConexionApp.execSql("UPDATE control SET portamonedas='" &
@@ -56,7 +56,7 @@ Public Class frmHerramientas
                      "iddespacho=" & iddespacho &
                      ",idActividadDespacho=" & idActividad &
                      ", idUsuarioDespacho=" & idUsuario &
-                     ", idenficicacionInformes=" & idenficicacionInformes &
+                     ", idenficicacionInformes=" & identificacionInformes &
                      ", pedidos_llevar=" & chPedidosLlevar.Checked &
                      ", reciboEnFraccionado=" & chImprimirPagoFraccionado.Checked,
                      bdComunServer)
