@@ -401,7 +401,6 @@ Partial Public Class frmEditarEmpresa
 
         End If
 
-        Dim s As String = txtSerie.Text
 
         guardarDatos(txtNombre.Text, txtApellido1.Text, txtApellido2.Text, txtVia.Text, txtDireccion.Text, txtNumero.Text, txtEsc.Text, txtPiso.Text, txtPuerta.Text,
                      txtCp.Text, txtMunicipio.Text, txtProvincia.Text, txtPais.Text, txtCif.Text, txtTelefono.Text, txtTelefono2.Text, txtFax.Text, txtEmail.Text)
