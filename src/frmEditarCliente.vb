@@ -87,7 +87,7 @@ Public Class frmEditarCliente
         If lbid.Text = "" Then
 
             If consultar("SELECT * FROM ing_clientes WHERE cif='" & textoSql(txtCif.Text) & "'", bdEmpresaServer).Rows.Count Then
-                MsgBox("Ya existe un cliente con este mismo CIF", 48, "CIF duplicado")
+                MsgBox("Ya existe un cliente con este mismo CIF", vbExclamation, "CIF duplicado")
                 txtCif.Text = ""
                 txtCif.Focus()
             Else
@@ -186,25 +186,25 @@ Public Class frmEditarCliente
         Dim c01, c02, c03, c04, c05, c06, c07, c08, c09, c010, c011, c012, c013, c014, c015 As String
 
         If txtNombreComercial.Text = "" Then
-            MsgBox("Es necesario que ponga el nombre comerical", 64, "Aviso")
+            MsgBox("Es necesario que ponga el nombre comerical", vbInformation, "Aviso")
             Exit Sub
         End If
 
         If txtCif.Text = "" Then
-            MsgBox("Es necesario que ponga el C.I.F.", 64, "Aviso")
+            MsgBox("Es necesario que ponga el C.I.F.", vbInformation, "Aviso")
             txtCif.Focus()
             Exit Sub
         End If
 
         If txtNombre.Text = "" Then
-            MsgBox("Es necesario que ponga el Nombre", 64, "Aviso")
+            MsgBox("Es necesario que ponga el Nombre", vbInformation, "Aviso")
             txtNombre.Focus()
             Exit Sub
         End If
 
         If txtFormaPago.Text = "DOMICILIACION" Then
             If txtCcc1.Text = "" Or txtCcc2.Text = "" Or txtCcc3.Text = "" Or txtCcc4.Text = "" Or txtCcc5.Text = "" Or txtCcc6.Text = "" Then
-                MsgBox("Es necesario que ponga el Iban correctamente cuado la forma de pago es DOMICILIACION", 64, "Aviso")
+                MsgBox("Es necesario que ponga el Iban correctamente cuado la forma de pago es DOMICILIACION", vbInformation, "Aviso")
                 Exit Sub
             End If
         End If
