@@ -41,7 +41,7 @@ Public Class frmEditarProducto
 
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
         If txtNombre.Text = "" OrElse txtPrecio.Text = "" Then
-            MsgBox("Es necesario que ponga el nombre y el precio", 64, "Aviso")
+            MsgBox("Es necesario que ponga el nombre y el precio", vbInformation, "Aviso")
             Exit Sub
         End If
 
