@@ -379,7 +379,7 @@ ORDER BY ing_facturas.fecha, ing_facturas.numero", bdEmpresaServer)
 
     ''' <summary>
     ''' The table state is shown as a colour, and other methods later test that colour instead of
-    ''' the state: red PENDIENTE, yellow CUENTA, blue OCUPADO, green free. cargarPedidoLlvar uses
+    ''' the state: red PENDIENTE, yellow CUENTA, blue OCUPADO, green free. cargarPedidoLlevar uses
     ''' cyan for takeaway orders. Changing a colour here breaks those checks.
     ''' </summary>
     Friend Sub cargarMesaSalon(idMesa As Integer)
@@ -1153,16 +1153,16 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
             For i As Integer = 0 To lvNota.Items.Count - 1
                 If lvNota.Items(i).Text = idProducto AndAlso lvNota.Items(i).SubItems(7).Text = comentarios Then
                     With lvNota
-                        Dim udades As Double = lvNota.Items(i).SubItems(1).Text
-                        udades += 1
+                        Dim unidades As Double = lvNota.Items(i).SubItems(1).Text
+                        unidades += 1
                         Dim precio As Double = lvNota.Items(i).SubItems(3).Text
-                        Dim total As Double = udades * precio
-                        lvNota.Items(i).SubItems(1).Text = FormatNumber(udades)
+                        Dim total As Double = unidades * precio
+                        lvNota.Items(i).SubItems(1).Text = FormatNumber(unidades)
                         lvNota.Items(i).SubItems(4).Text = FormatNumber(total)
                         ' Outside counter mode, the printed count follows the units; in counter
                         ' mode, new units start unprinted.
                         If RWCONTROL("pedidosMostrador") = False Then
-                            lvNota.Items(i).SubItems(5).Text = FormatNumber(udades)
+                            lvNota.Items(i).SubItems(5).Text = FormatNumber(unidades)
                         End If
 
                     End With
@@ -1198,7 +1198,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
 
                 ' Keeps new lines sorted by course. Merging into an existing line does not change
                 ' the order, so that path needs no resort.
-                ReordenarTiempo2()
+                ReordenarTiempo()
             End With
             calcularTotal()
         End If
@@ -1218,7 +1218,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
         If TypeOf sub8.Tag Is Double Then Return CInt(CDbl(sub8.Tag))
 
         'Si ya guardaste tiempo como Integer:
-        If TypeOf sub8.Tag Is Integer Then Return CInt(CInt(sub8.Tag))
+        If TypeOf sub8.Tag Is Integer Then Return CInt(sub8.Tag)
 
         'Si Tag está vacío, parsea el texto visible (tolerando decimales con coma o punto):
         Dim dTemp As Double
@@ -1402,7 +1402,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
     End Sub
 
     ''' <summary>
-    ''' The row index is passed to the edit form. After the form closes, ReordenarTiempo2 rebuilds
+    ''' The row index is passed to the edit form. After the form closes, ReordenarTiempo rebuilds
     ''' the list, so that index is valid only while the dialog is open.
     ''' </summary>
     Private Sub lvNota_Click(sender As Object, e As EventArgs) Handles lvNota.Click
@@ -1434,7 +1434,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
             .ShowDialog()
         End With
 
-        ReordenarTiempo2()
+        ReordenarTiempo()
         calcularTotal()
     End Sub
 
@@ -1443,7 +1443,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
     ''' precio and total are reformatted with FormatNumber, colours are applied again, and any
     ''' selection is lost.
     ''' </summary>
-    Friend Sub ReordenarTiempo2()
+    Friend Sub ReordenarTiempo()
         ' Crear tabla temporal y añadir filas de forma estándar
         Dim dt As New DataTable("nota")
         dt.Columns.Add("id", GetType(Integer))
@@ -1555,7 +1555,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
     ''' <summary>
     ''' A login is only required when the company flag is set and some staff member has a password.
     ''' </summary>
-    Private Sub btnFacturasHoy_Click(sender As Object, e As EventArgs) Handles btnInformes.Click
+    Private Sub btnInformes_Click(sender As Object, e As EventArgs) Handles btnInformes.Click
         limpiarTodo()
         If RWEMPRESA("idenficicacionInformes") Then
 
@@ -1652,7 +1652,7 @@ WHERE alm_productos.id=" & idProducto & " LIMIT 1", bdEmpresaServer).Rows(0)
     ''' The cyan title marks a takeaway order, and clicBtnCobrar tests for it. The bill is looked up
     ''' by idpedido.
     ''' </summary>
-    Friend Sub cargarPedidoLlvar(id As Integer)
+    Friend Sub cargarPedidoLlevar(id As Integer)
         'cargar el titulo y la facctura
         Dim rwPedido As DataRow = consultar("SELECT * FROM ing_pedidos WHERE id=" & id & "", bdEmpresaServer).Rows(0)
         lbIdPedido.Text = id
