@@ -3,7 +3,7 @@
 ' RegFactuSistemaFacturacion que envía modClienteAeat, vuelve a calcular la huella de cada
 ' RegistroAlta con la regla de VERI*FACTU, comprueba que su RegistroAnterior es el último registro
 ' aceptado de ese NIF y contesta con la RespuestaRegFactuSistemaFacturacion que lee
-' modVerifactur1.procesarRespuestaAeat. Un cuerpo que no puede leer recibe un SOAP Fault.
+' modVerifactu.procesarRespuestaAeat. Un cuerpo que no puede leer recibe un SOAP Fault.
 ' Va en HTTP sin TLS: el certificado que adjunta el cliente no llega, y el presentador es el
 ' obligado de la cabecera. El último registro aceptado de cada NIF se guarda en <carpeta>/<NIF>.txt
 ' (número, fecha de expedición y huella); la carpeta es el primer argumento.

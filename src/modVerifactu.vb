@@ -3,7 +3,7 @@ Imports System.Text
 Imports System.Xml
 Imports MySql.Data.MySqlClient
 
-Module modVerifactur1
+Module modVerifactu
 
     ''' <summary>
     ''' Builds the registration XML for invoice idFactura into verifactu.xml beside the executable,
