@@ -63,7 +63,7 @@ Module modVerifactu
             .WriteEndElement()
             ' The fingerprint is computed while the record is written and returned, so it can be
             ' stored once the reply arrives.
-            huella = regitroFactura(documentoXml, version, iDEmisorFactura, rwFactura, nombreRazonEmisor, nombreRazonSistemasInformatico, nifSistemasInformatico, nombreSistemaInformatico, idSistemaInformatico, versionSistemaInformativo, numeroInstalacion)
+            huella = registroFactura(documentoXml, version, iDEmisorFactura, rwFactura, nombreRazonEmisor, nombreRazonSistemasInformatico, nifSistemasInformatico, nombreSistemaInformatico, idSistemaInformatico, versionSistemaInformativo, numeroInstalacion)
 
 
             .WriteEndElement() ' Cerramos RegFactuSistemaFacturacion
@@ -111,7 +111,7 @@ Module modVerifactu
     ''' Writes the RegistroAlta for one invoice into the open writer and returns the SHA-256
     ''' fingerprint written in Huella.
     ''' </summary>
-    Private Function regitroFactura(ByVal documentoXml As XmlTextWriter, ByVal versionEsquema As String, _
+    Private Function registroFactura(ByVal documentoXml As XmlTextWriter, ByVal versionEsquema As String, _
                                     iDEmisorFactura As String,
                                     rwFactura As DataRow,
                                         nombreRazonEmisor As String,
@@ -259,7 +259,7 @@ Module modVerifactu
             .WriteElementString("sum1:Huella", huella)
             ' Assigning to the function name sets the return value, since the function has no
             ' Return statement.
-            regitroFactura = huella
+            registroFactura = huella
             ' Fin del registro de alta
             .WriteEndElement() ' Cerramos 'RegistroAlta'
             .WriteEndElement() ' Cerramos 'RegistroFactura'
