@@ -28,7 +28,7 @@ Module modVerifactu
         Dim nifSistemasInformatico As String = "B00000000"
         Dim nombreSistemaInformatico As String = "MILALIA"
         Dim idSistemaInformatico As String = "02"
-        Dim versionSistemaInformativo As String = modEjecuciones.RWCONTROL("version")
+        Dim versionSistemaInformatico As String = modEjecuciones.RWCONTROL("version")
         ' Assigning 0 to a String stores "0" through implicit conversion.
         Dim numeroInstalacion As String = 0
 
@@ -63,7 +63,7 @@ Module modVerifactu
             .WriteEndElement()
             ' The fingerprint is computed while the record is written and returned, so it can be
             ' stored once the reply arrives.
-            huella = registroFactura(documentoXml, version, iDEmisorFactura, rwFactura, nombreRazonEmisor, nombreRazonSistemasInformatico, nifSistemasInformatico, nombreSistemaInformatico, idSistemaInformatico, versionSistemaInformativo, numeroInstalacion)
+            huella = registroFactura(documentoXml, version, iDEmisorFactura, rwFactura, nombreRazonEmisor, nombreRazonSistemasInformatico, nifSistemasInformatico, nombreSistemaInformatico, idSistemaInformatico, versionSistemaInformatico, numeroInstalacion)
 
 
             .WriteEndElement() ' Cerramos RegFactuSistemaFacturacion
@@ -119,7 +119,7 @@ Module modVerifactu
                                         nifSistemasInformatico As String, _
                                        nombreSistemaInformatico As String, _
                                         idSistemaInformatico As String, _
-                                        versionSistemaInformativo As String, _
+                                        versionSistemaInformatico As String, _
                                         numeroInstalacion As String) As String
         Dim huella As String = ""
         Dim numeroFactura As String = rwFactura("numero")
@@ -241,7 +241,7 @@ Module modVerifactu
             .WriteElementString("sum1:NIF", nifSistemasInformatico)
             .WriteElementString("sum1:NombreSistemaInformatico", nombreSistemaInformatico)
             .WriteElementString("sum1:IdSistemaInformatico", idSistemaInformatico)
-            .WriteElementString("sum1:Version", versionSistemaInformativo)
+            .WriteElementString("sum1:Version", versionSistemaInformatico)
             .WriteElementString("sum1:NumeroInstalacion", numeroInstalacion)
             .WriteElementString("sum1:TipoUsoPosibleSoloVerifactu", "N")
             .WriteElementString("sum1:TipoUsoPosibleMultiOT", "S")
