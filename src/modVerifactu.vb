@@ -147,19 +147,19 @@ Module modVerifactu
         Dim HuellaAnterior As String
 
         ' Hacemos consulta para ver si existe factura previa
-        Dim reCon As DataTable = modConexionServer.consultar("SELECT * FROM ing_facturas WHERE id<>@p0 ORDER BY fechaHoraGenRegistro DESC LIMIT 1", modConexionServer.bdEmpresaServer, rwFactura("id"))
+        Dim tbFacturaAnterior As DataTable = modConexionServer.consultar("SELECT * FROM ing_facturas WHERE id<>@p0 ORDER BY fechaHoraGenRegistro DESC LIMIT 1", modConexionServer.bdEmpresaServer, rwFactura("id"))
 
         Dim primerRegistro As String = ""
-        If reCon.Rows.Count <> 0 Then ' Ya existe factura previa, anterior
+        If tbFacturaAnterior.Rows.Count <> 0 Then ' Ya existe factura previa, anterior
             'Buscamos la ultima por la fecha de generación del registro
             IDEmisorFacturaAnterior = iDEmisorFactura
-            FechaExpedicionFacturaAnterior = Convert.ToDateTime(reCon.Rows(0)("fecha")).ToString("dd-MM-yyyy")
+            FechaExpedicionFacturaAnterior = Convert.ToDateTime(tbFacturaAnterior.Rows(0)("fecha")).ToString("dd-MM-yyyy")
             ' A NULL fingerprint leaves HuellaAnterior as Nothing, which generarHuella turns into
             ' an empty value.
-            If Not IsDBNull(reCon.Rows(0)("huellaVerifactu")) Then
-                HuellaAnterior = reCon.Rows(0)("huellaVerifactu")
+            If Not IsDBNull(tbFacturaAnterior.Rows(0)("huellaVerifactu")) Then
+                HuellaAnterior = tbFacturaAnterior.Rows(0)("huellaVerifactu")
             End If
-            NumSerieFacturaAnterior = reCon.Rows(0)("numero")
+            NumSerieFacturaAnterior = tbFacturaAnterior.Rows(0)("numero")
 
         End If
 
