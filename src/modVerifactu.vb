@@ -185,7 +185,7 @@ Module modVerifactu
             .WriteEndElement() ' Cierre de 'Destinatarios'
             ' Desglose
             .WriteStartElement("sum1:Desglose")
-            Dim CuotaTotal As Double
+            Dim baseTotal As Double
             Dim importeTotal As Double
             Dim claveRegimen As String = "01"
             Dim calificacionOperacion As String = "S1"
@@ -199,7 +199,7 @@ Module modVerifactu
             Dim cuotaRepercutida As Double = baseImponible * tipoIva / 100
 
             ' Suma total de impuestos y base imponible
-            CuotaTotal += baseImponible
+            baseTotal += baseImponible
             importeTotal += cuotaRepercutida
 
             .WriteStartElement("sum1:DetalleDesglose")
