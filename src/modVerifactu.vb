@@ -186,7 +186,7 @@ Module modVerifactu
             ' Desglose
             .WriteStartElement("sum1:Desglose")
             Dim baseTotal As Double
-            Dim importeTotal As Double
+            Dim cuotaTotal As Double
             Dim claveRegimen As String = "01"
             Dim calificacionOperacion As String = "S1"
 
@@ -200,7 +200,7 @@ Module modVerifactu
 
             ' Suma total de impuestos y base imponible
             baseTotal += baseImponible
-            importeTotal += cuotaRepercutida
+            cuotaTotal += cuotaRepercutida
 
             .WriteStartElement("sum1:DetalleDesglose")
             .WriteElementString("sum1:ClaveRegimen", claveRegimen)
@@ -214,7 +214,7 @@ Module modVerifactu
 
             ' Agregar totales de impuestos y base imponible
             .WriteEndElement() ' desglose
-            .WriteElementString("sum1:CuotaTotal", importeTotal.ToString("F2", System.Globalization.CultureInfo.InvariantCulture))
+            .WriteElementString("sum1:CuotaTotal", cuotaTotal.ToString("F2", System.Globalization.CultureInfo.InvariantCulture))
             .WriteElementString("sum1:ImporteTotal", totalFactura.ToString("F2", System.Globalization.CultureInfo.InvariantCulture))
             'Encadenamiento
 
@@ -254,8 +254,8 @@ Module modVerifactu
             'Generamos la huella del registro (SHA-256)
             .WriteElementString("sum1:TipoHuella", "01")
             ' The amounts are formatted exactly as written in CuotaTotal and ImporteTotal, so the
-            ' fingerprint matches the values sent. The CuotaTotal argument receives importeTotal.
-            huella = generarHuella(iDEmisorFactura, numeroFactura, FechaExpedicionFactura, tipoFactura, importeTotal.ToString("F2", System.Globalization.CultureInfo.InvariantCulture), totalFactura.ToString("F2", System.Globalization.CultureInfo.InvariantCulture), HuellaAnterior, fechaHoraHusoGenRegistro)
+            ' fingerprint matches the values sent. The CuotaTotal argument receives cuotaTotal.
+            huella = generarHuella(iDEmisorFactura, numeroFactura, FechaExpedicionFactura, tipoFactura, cuotaTotal.ToString("F2", System.Globalization.CultureInfo.InvariantCulture), totalFactura.ToString("F2", System.Globalization.CultureInfo.InvariantCulture), HuellaAnterior, fechaHoraHusoGenRegistro)
             .WriteElementString("sum1:Huella", huella)
             ' Assigning to the function name sets the return value, since the function has no
             ' Return statement.
