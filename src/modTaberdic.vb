@@ -296,8 +296,8 @@ Module modTaberdic
             ' central id.
             Dim idGrupoCentral As Integer = consultar("SELECT MAX(id) FROM alm_grupos WHERE modificacion='" & modificacion & "'", bdEmpresaServer).Rows(0)(0)
 
-            Dim datosProductod As DataTable = consultarTaberdic("SELECT * FROM productos WHERE idgrupo=" & idgrupo & "")
-            importarProductos(datosProductod, idGrupoCentral)
+            Dim datosProductos As DataTable = consultarTaberdic("SELECT * FROM productos WHERE idgrupo=" & idgrupo & "")
+            importarProductos(datosProductos, idGrupoCentral)
 
             frmProgreso.progreso(i)
         Next
