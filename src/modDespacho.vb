@@ -64,8 +64,8 @@ Module modDespacho
         conectarDespacho()
         conexionServidorDespacho.ChangeDatabase(baseDatos)
 
-        Dim dataAdapater As New MySqlCommand(sql, conexionServidorDespacho)
-        dataAdapater.ExecuteNonQuery()
+        Dim cmd As New MySqlCommand(sql, conexionServidorDespacho)
+        cmd.ExecuteNonQuery()
         conexionServidorDespacho.Close()
     End Sub
 
