@@ -3,7 +3,6 @@ Imports MailKit.Net.Smtp
 Imports MailKit
 Imports MimeKit
 Imports MySql.Data.MySqlClient
-Imports MySqlBackup
 Imports Renci.SshNet
 Imports Renci.SshNet.Sftp
 Imports MessagingToolkit.QRCode.Codec
