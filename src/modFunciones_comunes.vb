@@ -10,7 +10,7 @@ Module modFunciones_comunes
     Public Function letraCif(nif As String) As String
 
         'Cadena con las letras correspondientes con los resultados del módulo 23 del NIF
-        Const numArray0To22 As String = "TRWAGMYFPDXBNJZSQVHLCKE"
+        Const letrasNif As String = "TRWAGMYFPDXBNJZSQVHLCKE"
 
         'Pasamos el NIF recibido a mayúsculas
         Dim strNifAux As String = UCase(nif)
@@ -21,7 +21,7 @@ Module modFunciones_comunes
         ' other input comes back only uppercased.
         If IsNumeric(nif) Then
             'Extraemos la letra de control
-            strNifAux &= Mid(numArray0To22, CDbl(strNifAux) Mod 23 + 1, 1)
+            strNifAux &= Mid(letrasNif, CDbl(strNifAux) Mod 23 + 1, 1)
         End If
 
         Return strNifAux
