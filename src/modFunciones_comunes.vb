@@ -208,12 +208,12 @@ Module modFunciones_comunes
     End Function
 
     Friend Function nacionalidadCif(cif As String) As String
-        Dim reUnCargaracter As New Regex("[A-Z][A-Z]")
+        Dim reDosLetras As New Regex("[A-Z][A-Z]")
         Dim strPais As String = "ESPAÑA"
 
         ' cif needs at least two characters. Two leading capital letters are read as an ISO 3166-1
         ' alpha-2 country code. Otherwise, or if the code is not found, the result is "ESPAÑA".
-        If reUnCargaracter.IsMatch(cif.Substring(0, 2)) Then
+        If reDosLetras.IsMatch(cif.Substring(0, 2)) Then
             Dim dtPais As DataTable = consultar("SELECT * FROM codigopaises WHERE iso3166_2='" & cif.Substring(0, 2) & "'", bdComunServer)
             If dtPais.Rows.Count > 0 Then
                 strPais = dtPais.Rows(0)("pais")
@@ -260,11 +260,11 @@ Module modFunciones_comunes
             Return strTipoCif
         End If
 
-        Dim reUnCargaracter As New Regex("[A-Z][A-Z]")
+        Dim reDosLetras As New Regex("[A-Z][A-Z]")
 
         ' cif needs at least two characters here. Two leading letters mean a foreign company. A
         ' leading digit, or a letter not listed, stays "Persona fisica".
-        If Not reUnCargaracter.IsMatch(cif.Substring(0, 2)) Then
+        If Not reDosLetras.IsMatch(cif.Substring(0, 2)) Then
             If Not IsNumeric(Left(cif, 1)) Then
                 Select Case Left(cif, 1)
                     Case "A"
