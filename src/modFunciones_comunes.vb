@@ -357,15 +357,15 @@ Module modFunciones_comunes
 
     Friend Function cambiarPricioSinIva(importe As Double, iva As Double) As String
         Dim strImporte As Double = importe
-        Dim strTipoIva As Double = 1
+        Dim divisorIva As Double = 1
 
         ' A zero amount or a zero rate divides by 1. For example, 121 at 21 gives 121 / 1.21 =
         ' 100.
         If strImporte <> 0 And iva <> 0 Then
-            strTipoIva = 1 + (iva / 100)
+            divisorIva = 1 + (iva / 100)
         End If
 
-        Return strImporte / strTipoIva
+        Return strImporte / divisorIva
     End Function
 
     ''' <summary>
