@@ -202,7 +202,7 @@ Module modFunciones_comunes
             Return fecha
         Else
             ' An invalid date shows a message and returns "".
-            MsgBox("Fecha invalida, ponga una fecha valida", 64, "Aviso")
+            MsgBox("Fecha invalida, ponga una fecha valida", MsgBoxStyle.Information, "Aviso")
             Return ""
         End If
     End Function
@@ -246,7 +246,7 @@ Module modFunciones_comunes
         yyyy = yyyy.Replace("/", "")
 
         If Not IsDate(ddmm & "/" & yyyy) Then
-            MsgBox("La fecha introducida no es valida", 64, "Aviso")
+            MsgBox("La fecha introducida no es valida", MsgBoxStyle.Information, "Aviso")
             ddmm = ""
         End If
 
