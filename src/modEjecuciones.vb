@@ -182,22 +182,22 @@ Module modEjecuciones
     End Function
 
     Function GuardarQR(texto As String) As String
-        Dim carpetaTemporal As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\QRimg"
+        Dim rutaQr As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\QRimg"
         Dim encoder As New MessagingToolkit.QRCode.Codec.QRCodeEncoder()
         ' Each QR module is drawn 4 pixels wide.
         encoder.QRCodeScale = 4
         Dim qrImage As Bitmap = encoder.Encode(texto)
 
-        ' carpetaTemporal is the file path itself. Only Temp is created if missing, and the PNG is
+        ' rutaQr is the file path itself. Only Temp is created if missing, and the PNG is
         ' written to a file named QRimg with no extension. Each call overwrites that same file.
-        Dim directorio As String = IO.Path.GetDirectoryName(carpetaTemporal)
+        Dim directorio As String = IO.Path.GetDirectoryName(rutaQr)
         If Not IO.Directory.Exists(directorio) Then
             IO.Directory.CreateDirectory(directorio)
         End If
 
-        qrImage.Save(carpetaTemporal, System.Drawing.Imaging.ImageFormat.Png)
+        qrImage.Save(rutaQr, System.Drawing.Imaging.ImageFormat.Png)
         qrImage.Dispose()
-        Return carpetaTemporal
+        Return rutaQr
 
     End Function
 
