@@ -22,7 +22,7 @@ Module modBaseServerEmpresa
         ' valor goes up by 1 once per table block, 22 times in all, so the bar ends full. A new
         ' block raises this maximum by one.
         frmProgreso.pbProceso.Maximum = 22
-        Dim tt As Integer = 2
+        Dim tiempoEspera As Integer = 2
         Dim valor As Integer = 0
 
         'actualizamos el nombre de la base de dato (servidor)
@@ -37,8 +37,8 @@ Module modBaseServerEmpresa
         conexion.ChangeDatabase(bdEmpresa)
         valor += 1
         frmProgreso.progreso(valor)
-        ' tt is 2 ms, so the pauses across all 22 steps add about 44 ms.
-        Threading.Thread.Sleep(tt)
+        ' tiempoEspera is 2 ms, so the pauses across all 22 steps add about 44 ms.
+        Threading.Thread.Sleep(tiempoEspera)
 
         'Verificamo que el servidor tiene la informacion ncesaria para trabajar
         configurarServidor()
@@ -113,7 +113,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "ing_clientes_locales"
         actualizartablas(tabla)
@@ -145,7 +145,7 @@ Module modBaseServerEmpresa
         actualizarCampos("ALTER TABLE " & tabla & " ADD CONSTRAINT ing_clientes_" & tabla & " FOREIGN KEY (idcliente) REFERENCES ing_clientes(id) On DELETE CASCADE On UPDATE CASCADE")
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
         ' The default client is detected by nombre, not by id. Renaming that row makes the next
         ' run insert another 'CLIENTES' client and its local.
         Dim dtAux2 = consultarRegistros("SELECT * FROM ing_clientes WHERE nombre='CLIENTES'")
@@ -171,7 +171,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "ing_facturas"
         actualizartablas(tabla)
@@ -198,7 +198,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "ing_facturaspartidas"
         actualizartablas(tabla)
@@ -223,7 +223,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "ing_facturascobros"
         actualizartablas(tabla)
@@ -239,7 +239,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "ing_remesas"
         actualizartablas(tabla)
@@ -255,7 +255,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
         tabla = "ing_pedidos"
         actualizartablas(tabla)
         'actualizamos los campos(servidor)
@@ -312,7 +312,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "gast_proveedores_locales"
         actualizartablas(tabla)
@@ -342,7 +342,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         ' dtAux is reused by later blocks; it only holds the result of the last query assigned to
         ' it.
@@ -382,7 +382,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "gast_facturaspartidas"
         actualizartablas(tabla)
@@ -402,7 +402,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "alm_tiempos"
         actualizartablas(tabla)
@@ -426,7 +426,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
 
         tabla = "alm_grupos"
@@ -444,7 +444,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "alm_grupos_combinaciones"
         actualizartablas(tabla)
@@ -460,7 +460,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "alm_ingredientes"
         actualizartablas(tabla)
@@ -475,7 +475,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "alm_productos"
         actualizartablas(tabla)
@@ -507,7 +507,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "alm_productos_ingredientes"
         actualizartablas(tabla)
@@ -525,7 +525,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "alm_mesas"
         actualizartablas(tabla)
@@ -542,7 +542,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "rrhh_personal"
         actualizartablas(tabla)
@@ -558,7 +558,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "lcl_salones"
         actualizartablas(tabla)
@@ -572,7 +572,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
 
         tabla = "lcl_mesas"
         actualizartablas(tabla)
@@ -591,7 +591,7 @@ Module modBaseServerEmpresa
 
         valor += 1
         frmProgreso.progreso(valor)
-        Threading.Thread.Sleep(tt)
+        Threading.Thread.Sleep(tiempoEspera)
         frmProgreso.Close()
     End Sub
     Private Sub configurarServidor()
