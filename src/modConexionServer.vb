@@ -49,16 +49,16 @@ Module modConexionServer
     ''' </summary>
     Public Function consultar(sql As String, baseDatos As String, ParamArray parametros() As Object) As DataTable
         Dim dt As New DataTable
-        Dim c As String
+        Dim cadenaConexion As String
 
-        c = "Server=" & SERVIDORSERVIDOR & _
+        cadenaConexion = "Server=" & SERVIDORSERVIDOR & _
             ";Uid=" & USUARIOSERVIDOR & _
             ";Pwd=" & CONTRASEÑASERVIDOR & _
             ";Port=" & PUERTODB & _
             ";Database=" & baseDatos & _
             ";OldGuids=true"
 
-        Using conn As New MySqlConnection(c)
+        Using conn As New MySqlConnection(cadenaConexion)
             Try
                 conn.Open()
                 Dim adapt As New MySqlDataAdapter(sql, conn)
