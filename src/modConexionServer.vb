@@ -142,9 +142,7 @@ Module modConexionServer
             ' The image keeps the format it was loaded in.
             imagen.Save(ms, imagen.RawFormat)
 
-            Dim imageBinary As Byte() = Nothing
-
-            imageBinary = ms.ToArray()
+            Dim imageBinary As Byte() = ms.ToArray()
 
             Dim sql As New MySqlCommand("UPDATE " & tabla & " SET " & columna & "=@imagen WHERE id=" & id & "", conexionServidor)
 
