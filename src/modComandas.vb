@@ -513,7 +513,7 @@ ORDER BY id, orden", conn)
                     End Using
                 Next
 
-                Dim imprimir = imprimirComanda2(rwFactura, tbPartidasFiltradas, impresora)
+                Dim imprimir = imprimirComandaTiempos(rwFactura, tbPartidasFiltradas, impresora)
                 If imprimir Then
                     For j As Integer = 0 To tbPartidasFiltradas.Rows.Count - 1
                         Dim id As Object = tbPartidasFiltradas.Rows(j)("id")
@@ -620,7 +620,7 @@ ORDER BY id, orden", conn)
         Return resultado
     End Function
     '
-    Private Function imprimirComanda2(rwFactura As DataRow, tbPartidas As DataTable, impresora As String) As Boolean
+    Private Function imprimirComandaTiempos(rwFactura As DataRow, tbPartidas As DataTable, impresora As String) As Boolean
         Dim resultado As Boolean = False
         '
         Dim impresoraPredeterminada As String = (New System.Drawing.Printing.PrinterSettings()).PrinterName
