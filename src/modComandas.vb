@@ -109,7 +109,7 @@ Module modComandas
                 dv.RowFilter = $"impresora = '{impresora.Replace("'", "''")}'"
                 Dim tbPartidasFiltradas As DataTable = dv.ToTable()
 
-                Dim imprimir = imprimirPedido2(rwFactura, tbPartidasFiltradas, impresora)
+                Dim imprimir = imprimirPedidoTiempos(rwFactura, tbPartidasFiltradas, impresora)
                 If imprimir Then
                     For j As Integer = 0 To tbPartidasFiltradas.Rows.Count - 1
                         Using cmd As New MySql.Data.MySqlClient.MySqlCommand("UPDATE ing_facturaspartidas SET impresos = @cantidadOriginal WHERE id = @id", conn)
@@ -663,7 +663,7 @@ ORDER BY id, orden", conn)
         Return resultado
     End Function
 
-    Private Function imprimirPedido2(rwFactura As DataRow, tbPartidas As DataTable, impresora As String) As Boolean
+    Private Function imprimirPedidoTiempos(rwFactura As DataRow, tbPartidas As DataTable, impresora As String) As Boolean
         Dim resultado As Boolean = False
         '
         Dim impresoraPredeterminada As String = (New System.Drawing.Printing.PrinterSettings()).PrinterName
