@@ -239,17 +239,17 @@ GROUP BY iva ORDER BY ing_facturaspartidas.iva ASC", bdEmpresaServer)
             Rpt.SetParameterValue("prmDireccionCliente", Direccioncliente)
             ' Gives "codigopostal poblacion (provincia)". A missing postal code leaves a leading
             ' space before poblacion.
-            Dim datosCliente = ""
+            Dim poblacionCliente = ""
             If Not IsDBNull(rwCliente("codigopostal")) Then
-                If rwCliente("codigopostal") <> "" Then datosCliente = rwCliente("codigopostal")
+                If rwCliente("codigopostal") <> "" Then poblacionCliente = rwCliente("codigopostal")
             End If
             If Not IsDBNull(rwCliente("poblacion")) Then
-                If rwCliente("poblacion") <> "" Then datosCliente = datosCliente & " " & rwCliente("poblacion")
+                If rwCliente("poblacion") <> "" Then poblacionCliente = poblacionCliente & " " & rwCliente("poblacion")
             End If
             If Not IsDBNull(rwCliente("provincia")) Then
-                If rwCliente("provincia") <> "" Then datosCliente = datosCliente & " (" & rwCliente("provincia") & ")"
+                If rwCliente("provincia") <> "" Then poblacionCliente = poblacionCliente & " (" & rwCliente("provincia") & ")"
             End If
-            Rpt.SetParameterValue("prmPoblacionCliente", datosCliente)
+            Rpt.SetParameterValue("prmPoblacionCliente", poblacionCliente)
             Rpt.SetParameterValue("prmCifCliente", "CIF: " & rwCliente("cif"))
         End If
 
