@@ -137,8 +137,7 @@ Module modventas
         ' no alm_productos row drop out of the inner join.
         Dim tbPartidas As DataTable = consultar("SELECT ing_facturaspartidas.id, ing_facturaspartidas.cantidad, alm_productos.concepto, ing_facturaspartidas.precio, (ing_facturaspartidas.cantidad*ing_facturaspartidas.precio) total FROM ing_facturaspartidas JOIN alm_productos ON ing_facturaspartidas.idProducto=alm_productos.id WHERE ing_facturaspartidas.idfactura=" & rwFactura("id") & "", bdEmpresaServer)
         Dim rwMesa As DataRow
-        Dim tbMesa As DataTable = Nothing
-        tbMesa = consultar("SELECT lcl_mesas.id, lcl_salones.nombre salon, lcl_mesas.nombre mesa
+        Dim tbMesa As DataTable = consultar("SELECT lcl_mesas.id, lcl_salones.nombre salon, lcl_mesas.nombre mesa
 FROM lcl_mesas JOIN lcl_salones ON lcl_mesas.idsalon=lcl_salones.id WHERE lcl_mesas.id=" & rwFactura("idmesa") & "", bdEmpresaServer)
         ' Prices are stored VAT-inclusive, so the base is taken back out of the total, one row per
         ' VAT rate, lowest rate first. Example: lines totalling 121 at iva 21 give base 121/1.21 =
