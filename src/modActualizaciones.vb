@@ -51,8 +51,7 @@ Module modActualizaciones
             cliente.Connect()
 
             ' Open a file to save the downloaded data
-            Using fs As FileStream = New FileStream(My.Computer.FileSystem.SpecialDirectories.Temp +
-                                                  "\actualizacion_MilaLia.msi", FileMode.Create)
+            Using fs As FileStream = New FileStream(rutaFichero, FileMode.Create)
                 cliente.DownloadFile(directorio & "/" & archivoActualizacion, fs)
             End Using
             cliente.Disconnect()
