@@ -49,16 +49,16 @@ Module modConexionServer
     ''' </summary>
     Public Function consultar(sql As String, baseDatos As String, ParamArray parametros() As Object) As DataTable
         Dim dt As New DataTable
-        Dim c As String
+        Dim cadenaConexion As String
 
-        c = "Server=" & SERVIDORSERVIDOR & _
+        cadenaConexion = "Server=" & SERVIDORSERVIDOR & _
             ";Uid=" & USUARIOSERVIDOR & _
             ";Pwd=" & CONTRASEÑASERVIDOR & _
             ";Port=" & PUERTODB & _
             ";Database=" & baseDatos & _
             ";OldGuids=true"
 
-        Using conn As New MySqlConnection(c)
+        Using conn As New MySqlConnection(cadenaConexion)
             Try
                 conn.Open()
                 Dim adapt As New MySqlDataAdapter(sql, conn)
@@ -142,9 +142,7 @@ Module modConexionServer
             ' The image keeps the format it was loaded in.
             imagen.Save(ms, imagen.RawFormat)
 
-            Dim imageBinary As Byte() = Nothing
-
-            imageBinary = ms.ToArray()
+            Dim imageBinary As Byte() = ms.ToArray()
 
             Dim sql As New MySqlCommand("UPDATE " & tabla & " SET " & columna & "=@imagen WHERE id=" & id & "", conexionServidor)
 

@@ -3,7 +3,6 @@ Imports MailKit.Net.Smtp
 Imports MailKit
 Imports MimeKit
 Imports MySql.Data.MySqlClient
-Imports MySqlBackup
 Imports Renci.SshNet
 Imports Renci.SshNet.Sftp
 Imports MessagingToolkit.QRCode.Codec
@@ -64,8 +63,8 @@ Module modDespacho
         conectarDespacho()
         conexionServidorDespacho.ChangeDatabase(baseDatos)
 
-        Dim dataAdapater As New MySqlCommand(sql, conexionServidorDespacho)
-        dataAdapater.ExecuteNonQuery()
+        Dim cmd As New MySqlCommand(sql, conexionServidorDespacho)
+        cmd.ExecuteNonQuery()
         conexionServidorDespacho.Close()
     End Sub
 

@@ -10,7 +10,7 @@ Module modFunciones_comunes
     Public Function letraCif(nif As String) As String
 
         'Cadena con las letras correspondientes con los resultados del módulo 23 del NIF
-        Const numArray0To22 As String = "TRWAGMYFPDXBNJZSQVHLCKE"
+        Const letrasNif As String = "TRWAGMYFPDXBNJZSQVHLCKE"
 
         'Pasamos el NIF recibido a mayúsculas
         Dim strNifAux As String = UCase(nif)
@@ -21,7 +21,7 @@ Module modFunciones_comunes
         ' other input comes back only uppercased.
         If IsNumeric(nif) Then
             'Extraemos la letra de control
-            strNifAux &= Mid(numArray0To22, CDbl(strNifAux) Mod 23 + 1, 1)
+            strNifAux &= Mid(letrasNif, CDbl(strNifAux) Mod 23 + 1, 1)
         End If
 
         Return strNifAux
@@ -202,18 +202,18 @@ Module modFunciones_comunes
             Return fecha
         Else
             ' An invalid date shows a message and returns "".
-            MsgBox("Fecha invalida, ponga una fecha valida", 64, "Aviso")
+            MsgBox("Fecha invalida, ponga una fecha valida", MsgBoxStyle.Information, "Aviso")
             Return ""
         End If
     End Function
 
     Friend Function nacionalidadCif(cif As String) As String
-        Dim reUnCargaracter As New Regex("[A-Z][A-Z]")
+        Dim reDosLetras As New Regex("[A-Z][A-Z]")
         Dim strPais As String = "ESPAÑA"
 
         ' cif needs at least two characters. Two leading capital letters are read as an ISO 3166-1
         ' alpha-2 country code. Otherwise, or if the code is not found, the result is "ESPAÑA".
-        If reUnCargaracter.IsMatch(cif.Substring(0, 2)) Then
+        If reDosLetras.IsMatch(cif.Substring(0, 2)) Then
             Dim dtPais As DataTable = consultar("SELECT * FROM codigopaises WHERE iso3166_2='" & cif.Substring(0, 2) & "'", bdComunServer)
             If dtPais.Rows.Count > 0 Then
                 strPais = dtPais.Rows(0)("pais")
@@ -246,7 +246,7 @@ Module modFunciones_comunes
         yyyy = yyyy.Replace("/", "")
 
         If Not IsDate(ddmm & "/" & yyyy) Then
-            MsgBox("La fecha introducida no es valida", 64, "Aviso")
+            MsgBox("La fecha introducida no es valida", MsgBoxStyle.Information, "Aviso")
             ddmm = ""
         End If
 
@@ -260,11 +260,11 @@ Module modFunciones_comunes
             Return strTipoCif
         End If
 
-        Dim reUnCargaracter As New Regex("[A-Z][A-Z]")
+        Dim reDosLetras As New Regex("[A-Z][A-Z]")
 
         ' cif needs at least two characters here. Two leading letters mean a foreign company. A
         ' leading digit, or a letter not listed, stays "Persona fisica".
-        If Not reUnCargaracter.IsMatch(cif.Substring(0, 2)) Then
+        If Not reDosLetras.IsMatch(cif.Substring(0, 2)) Then
             If Not IsNumeric(Left(cif, 1)) Then
                 Select Case Left(cif, 1)
                     Case "A"
@@ -357,15 +357,15 @@ Module modFunciones_comunes
 
     Friend Function cambiarPricioSinIva(importe As Double, iva As Double) As String
         Dim strImporte As Double = importe
-        Dim strTipoIva As Double = 1
+        Dim divisorIva As Double = 1
 
         ' A zero amount or a zero rate divides by 1. For example, 121 at 21 gives 121 / 1.21 =
         ' 100.
         If strImporte <> 0 And iva <> 0 Then
-            strTipoIva = 1 + (iva / 100)
+            divisorIva = 1 + (iva / 100)
         End If
 
-        Return strImporte / strTipoIva
+        Return strImporte / divisorIva
     End Function
 
     ''' <summary>

@@ -3,7 +3,7 @@ Imports System.Text
 Imports System.Xml
 Imports MySql.Data.MySqlClient
 
-Module modVerifactur1
+Module modVerifactu
 
     ''' <summary>
     ''' Builds the registration XML for invoice idFactura into verifactu.xml beside the executable,
@@ -28,7 +28,7 @@ Module modVerifactur1
         Dim nifSistemasInformatico As String = "B00000000"
         Dim nombreSistemaInformatico As String = "MILALIA"
         Dim idSistemaInformatico As String = "02"
-        Dim versionSistemaInformativo As String = modEjecuciones.RWCONTROL("version")
+        Dim versionSistemaInformatico As String = modEjecuciones.RWCONTROL("version")
         ' Assigning 0 to a String stores "0" through implicit conversion.
         Dim numeroInstalacion As String = 0
 
@@ -63,7 +63,7 @@ Module modVerifactur1
             .WriteEndElement()
             ' The fingerprint is computed while the record is written and returned, so it can be
             ' stored once the reply arrives.
-            huella = regitroFactura(documentoXml, version, iDEmisorFactura, rwFactura, nombreRazonEmisor, nombreRazonSistemasInformatico, nifSistemasInformatico, nombreSistemaInformatico, idSistemaInformatico, versionSistemaInformativo, numeroInstalacion)
+            huella = registroFactura(documentoXml, version, iDEmisorFactura, rwFactura, nombreRazonEmisor, nombreRazonSistemasInformatico, nifSistemasInformatico, nombreSistemaInformatico, idSistemaInformatico, versionSistemaInformatico, numeroInstalacion)
 
 
             .WriteEndElement() ' Cerramos RegFactuSistemaFacturacion
@@ -111,7 +111,7 @@ Module modVerifactur1
     ''' Writes the RegistroAlta for one invoice into the open writer and returns the SHA-256
     ''' fingerprint written in Huella.
     ''' </summary>
-    Private Function regitroFactura(ByVal documentoXml As XmlTextWriter, ByVal versionEsquema As String, _
+    Private Function registroFactura(ByVal documentoXml As XmlTextWriter, ByVal versionEsquema As String, _
                                     iDEmisorFactura As String,
                                     rwFactura As DataRow,
                                         nombreRazonEmisor As String,
@@ -119,7 +119,7 @@ Module modVerifactur1
                                         nifSistemasInformatico As String, _
                                        nombreSistemaInformatico As String, _
                                         idSistemaInformatico As String, _
-                                        versionSistemaInformativo As String, _
+                                        versionSistemaInformatico As String, _
                                         numeroInstalacion As String) As String
         Dim huella As String = ""
         Dim numeroFactura As String = rwFactura("numero")
@@ -147,19 +147,19 @@ Module modVerifactur1
         Dim HuellaAnterior As String
 
         ' Hacemos consulta para ver si existe factura previa
-        Dim reCon As DataTable = modConexionServer.consultar("SELECT * FROM ing_facturas WHERE id<>@p0 ORDER BY fechaHoraGenRegistro DESC LIMIT 1", modConexionServer.bdEmpresaServer, rwFactura("id"))
+        Dim tbFacturaAnterior As DataTable = modConexionServer.consultar("SELECT * FROM ing_facturas WHERE id<>@p0 ORDER BY fechaHoraGenRegistro DESC LIMIT 1", modConexionServer.bdEmpresaServer, rwFactura("id"))
 
         Dim primerRegistro As String = ""
-        If reCon.Rows.Count <> 0 Then ' Ya existe factura previa, anterior
+        If tbFacturaAnterior.Rows.Count <> 0 Then ' Ya existe factura previa, anterior
             'Buscamos la ultima por la fecha de generación del registro
             IDEmisorFacturaAnterior = iDEmisorFactura
-            FechaExpedicionFacturaAnterior = Convert.ToDateTime(reCon.Rows(0)("fecha")).ToString("dd-MM-yyyy")
+            FechaExpedicionFacturaAnterior = Convert.ToDateTime(tbFacturaAnterior.Rows(0)("fecha")).ToString("dd-MM-yyyy")
             ' A NULL fingerprint leaves HuellaAnterior as Nothing, which generarHuella turns into
             ' an empty value.
-            If Not IsDBNull(reCon.Rows(0)("huellaVerifactu")) Then
-                HuellaAnterior = reCon.Rows(0)("huellaVerifactu")
+            If Not IsDBNull(tbFacturaAnterior.Rows(0)("huellaVerifactu")) Then
+                HuellaAnterior = tbFacturaAnterior.Rows(0)("huellaVerifactu")
             End If
-            NumSerieFacturaAnterior = reCon.Rows(0)("numero")
+            NumSerieFacturaAnterior = tbFacturaAnterior.Rows(0)("numero")
 
         End If
 
@@ -185,8 +185,8 @@ Module modVerifactur1
             .WriteEndElement() ' Cierre de 'Destinatarios'
             ' Desglose
             .WriteStartElement("sum1:Desglose")
-            Dim CuotaTotal As Double
-            Dim importeTotal As Double
+            Dim baseTotal As Double
+            Dim cuotaTotal As Double
             Dim claveRegimen As String = "01"
             Dim calificacionOperacion As String = "S1"
 
@@ -199,8 +199,8 @@ Module modVerifactur1
             Dim cuotaRepercutida As Double = baseImponible * tipoIva / 100
 
             ' Suma total de impuestos y base imponible
-            CuotaTotal += baseImponible
-            importeTotal += cuotaRepercutida
+            baseTotal += baseImponible
+            cuotaTotal += cuotaRepercutida
 
             .WriteStartElement("sum1:DetalleDesglose")
             .WriteElementString("sum1:ClaveRegimen", claveRegimen)
@@ -214,7 +214,7 @@ Module modVerifactur1
 
             ' Agregar totales de impuestos y base imponible
             .WriteEndElement() ' desglose
-            .WriteElementString("sum1:CuotaTotal", importeTotal.ToString("F2", System.Globalization.CultureInfo.InvariantCulture))
+            .WriteElementString("sum1:CuotaTotal", cuotaTotal.ToString("F2", System.Globalization.CultureInfo.InvariantCulture))
             .WriteElementString("sum1:ImporteTotal", totalFactura.ToString("F2", System.Globalization.CultureInfo.InvariantCulture))
             'Encadenamiento
 
@@ -241,7 +241,7 @@ Module modVerifactur1
             .WriteElementString("sum1:NIF", nifSistemasInformatico)
             .WriteElementString("sum1:NombreSistemaInformatico", nombreSistemaInformatico)
             .WriteElementString("sum1:IdSistemaInformatico", idSistemaInformatico)
-            .WriteElementString("sum1:Version", versionSistemaInformativo)
+            .WriteElementString("sum1:Version", versionSistemaInformatico)
             .WriteElementString("sum1:NumeroInstalacion", numeroInstalacion)
             .WriteElementString("sum1:TipoUsoPosibleSoloVerifactu", "N")
             .WriteElementString("sum1:TipoUsoPosibleMultiOT", "S")
@@ -254,12 +254,12 @@ Module modVerifactur1
             'Generamos la huella del registro (SHA-256)
             .WriteElementString("sum1:TipoHuella", "01")
             ' The amounts are formatted exactly as written in CuotaTotal and ImporteTotal, so the
-            ' fingerprint matches the values sent. The CuotaTotal argument receives importeTotal.
-            huella = generarHuella(iDEmisorFactura, numeroFactura, FechaExpedicionFactura, tipoFactura, importeTotal.ToString("F2", System.Globalization.CultureInfo.InvariantCulture), totalFactura.ToString("F2", System.Globalization.CultureInfo.InvariantCulture), HuellaAnterior, fechaHoraHusoGenRegistro)
+            ' fingerprint matches the values sent. The CuotaTotal argument receives cuotaTotal.
+            huella = generarHuella(iDEmisorFactura, numeroFactura, FechaExpedicionFactura, tipoFactura, cuotaTotal.ToString("F2", System.Globalization.CultureInfo.InvariantCulture), totalFactura.ToString("F2", System.Globalization.CultureInfo.InvariantCulture), HuellaAnterior, fechaHoraHusoGenRegistro)
             .WriteElementString("sum1:Huella", huella)
             ' Assigning to the function name sets the return value, since the function has no
             ' Return statement.
-            regitroFactura = huella
+            registroFactura = huella
             ' Fin del registro de alta
             .WriteEndElement() ' Cerramos 'RegistroAlta'
             .WriteEndElement() ' Cerramos 'RegistroFactura'
