@@ -1,35 +1,35 @@
 Public Class frmEditarConexion
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
-        gravarConexion()
-        If txtServidor.Text = "" OrElse txtPuerto.Text = "" OrElse txtUsuario.Text = "" Then Exit Sub
+        If Not gravarConexion() Then Exit Sub
 
         Me.Dispose()
     End Sub
 
-    Private Sub gravarConexion()
+    Private Function gravarConexion() As Boolean
 
         If txtServidor.Text = "" Then
             MsgBox("Debe poner el servidor", vbInformation, "Aviso")
             txtServidor.Focus()
-            Exit Sub
+            Return False
         End If
 
         If txtPuerto.Text = "" Then
             MsgBox("Debe poner el puerto", vbInformation, "Aviso")
             txtPuerto.Focus()
-            Exit Sub
+            Return False
         End If
 
         If txtUsuario.Text = "" Then
             MsgBox("Debe poner el usuario", vbInformation, "Aviso")
             txtUsuario.Focus()
-            Exit Sub
+            Return False
         End If
 
         ' OLE DB binds "?" by position, so the values must follow the column order of the SET
         ' list. With no WHERE clause, every row of control gets these values.
         modConexionApp.execSql("UPDATE control SET servidor=?, usuarioservidor=?, contrasenaservidor=?, puertoservidor=?, webservice=?", Me.txtServidor.Text, Me.txtUsuario.Text, Me.txtContraseña.Text, Me.txtPuerto.Text, Me.txtWebService.Text)
-    End Sub
+        Return True
+    End Function
 
     Private Sub frmEditarConexion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Only the first row of control is read; with no rows the designer defaults stay.
