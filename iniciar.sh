@@ -15,6 +15,7 @@ sed -i "/name=\"puertoActualizaciones\"/{n;s|<value>.*</value>|<value>${MILALIA_
 sed -i '/name="usuarioActualizaciones"/{n;s|<value>.*</value>|<value>milalia</value>|}' MilaLia.exe.config
 sed -i '/name="contraseñaActualizaciones"/{n;s|<value>.*</value>|<value>milalia</value>|}' MilaLia.exe.config
 sed -i '/name="directorioActualizaciones"/{n;s|<value>.*</value>|<value>actualizaciones</value>|}' MilaLia.exe.config
+sed -i "/name=\"huellaServidorActualizaciones\"/{n;s|<value>.*</value>|<value>$(ssh-keygen -lf "${MILALIA_DATOS:-/tmp/milalia}/sftp/clave.pub" | cut -d' ' -f2)</value>|}" MilaLia.exe.config
 sed -i '/name="servidorDespacho"/{n;s|<value>.*</value>|<value>127.0.0.1</value>|}' MilaLia.exe.config
 sed -i "/name=\"puertoDespacho\"/{n;s|<value>.*</value>|<value>${MILALIA_PUERTO_DB:-3306}</value>|}" MilaLia.exe.config
 sed -i '/name="usuarioDespacho"/{n;s|<value>.*</value>|<value>milalia</value>|}' MilaLia.exe.config

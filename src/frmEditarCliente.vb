@@ -211,7 +211,7 @@ Public Class frmEditarCliente
 
         If lbid.Text = "" Then
             execSql("INSERT INTO ing_clientes (nombrecomercial, nombre, apellido1, apellido2, via, direccion, numero, escalera, piso, puerta, codigopostal, poblacion, Provincia, Pais, cif, telefono, telefono2, fax, email, formapago, numpagos, pago1, pago2, pago3, pago4, iban, imprimircuentaempresa)VALUES ('" & textoSql(txtNombreComercial.Text) & "', '" & textoSql(txtNombre.Text) & "', '" & textoSql(txtApellido1.Text) & "',  '" & textoSql(txtApellido2.Text) & "', '" & textoSql(txtVia.Text) & "', '" & textoSql(txtDireccion.Text) & "', '" & textoSql(txtNumero.Text) & "', '" & textoSql(txtEsc.Text) & "', '" & textoSql(txtPiso.Text) & "', '" & textoSql(txtPuerta.Text) & "', '" & textoSql(txtCp.Text) & "', '" & textoSql(txtMunicipio.Text) & "', '" & textoSql(txtProvincia.Text) & "', '" & textoSql(txtPais.Text) & "', '" & textoSql(txtCif.Text) & "', '" & textoSql(txtTelefono.Text) & "', '" & textoSql(txtTelefono2.Text) & "', '" & textoSql(txtFax.Text) & "','" & textoSql(txtEmail.Text) & "', '" & textoSql(txtFormaPago.Text) & "','" & txtPlazos.Value & "', '" & textoSql(txtPlazo1.Text) & "', '" & textoSql(txtPlazo2.Text) & "', '" & textoSql(txtPlazo3.Text) & "', '" & textoSql(txtPlazo4.Text) & "', '" & textoSql(txtCcc1.Text & txtCcc2.Text & txtCcc3.Text & txtCcc4.Text & txtCcc5.Text & txtCcc6.Text) & "', " & chImprIbam.Checked & ")", bdEmpresaServer)
-            lbid.Text = consultar("SELECT Max(ing_clientes.id) AS MaxDeid FROM ing_clientes", bdEmpresaServer).Rows(0).Item("MaxDeid")
+            lbid.Text = consultar("SELECT Max(ing_clientes.id) AS MaxDeid FROM ing_clientes WHERE cif=@p0", bdEmpresaServer, txtCif.Text).Rows(0).Item("MaxDeid")
 
             '// alhmacenamos los datos introducidos
             With lvReparto
@@ -294,13 +294,13 @@ Public Class frmEditarCliente
                     c015 = textoSql(.Items(i).SubItems(16).Text)
 
                     'Se ha anadido y llenado una fila del listView
-                    If .Items(i).SubItems(0).Text = "" And .Items(i).SubItems(1).Text <> "" Then
+                    If .Items(i).SubItems(0).Text = "" And (.Items(i).SubItems(1).Text <> "" Or .Items(i).SubItems(2).Text <> "") Then
                         execSql("INSERT INTO ing_clientes_locales (idcliente, nombrecomercial, via, direccion, numero, escalera, piso, puerta, codigopostal, poblacion, Provincia, Pais, telefono, telefono2, fax, email) VALUES (" & lbid.Text & ", '" & c01 & "', '" & c02 & "', '" & c03 & "', '" & c04 & "', '" & c05 & "','" & c06 & "', '" & c07 & "', '" & c08 & "', '" & c09 & "', '" & c010 & "','" & c011 & "', '" & c012 & "', '" & c013 & "', '" & c014 & "', '" & c015 & "')", bdEmpresaServer)
                     End If
 
                     'ha modificado alguna fila
                     If .Items(i).SubItems(0).Text <> "" Then
-                        If .Items(i).SubItems(1).Text <> "" Then '//hay registro en la tabla que se miodifican
+                        If .Items(i).SubItems(1).Text <> "" Or .Items(i).SubItems(2).Text <> "" Then '//hay registro en la tabla que se miodifican (eliminar la deja sin nombre ni dirección)
                             execSql("UPDATE ing_clientes_locales SET nombrecomercial='" & c01 & "',  via='" & c02 & "', direccion='" & c03 & "', numero='" & c04 & "', escalera='" & c05 & "', piso='" & c06 & "', puerta= '" & c07 & "', codigopostal='" & c08 & "', poblacion='" & c09 & "', Provincia ='" & c010 & "', Pais='" & c011 & "', telefono= '" & c012 & "', telefono2= '" & c013 & "', fax= '" & c014 & "', email='" & c015 & "' WHERE  id=" & .Items(i).SubItems(0).Text & "", bdEmpresaServer)
                         Else
                             execSql("DELETE FROM ing_clientes_locales WHERE  id=" & .Items(i).SubItems(0).Text & "", bdEmpresaServer)

@@ -10,10 +10,12 @@ Module modActualizaciones
     Dim usuario As String = My.Settings.usuarioActualizaciones
     Dim contraseña As String = My.Settings.contraseñaActualizaciones
     Dim directorio As String = My.Settings.directorioActualizaciones
+    Dim huellaServidor As String = My.Settings.huellaServidorActualizaciones
 
     Function BuscarNuevaActualizacion(versionActual As String, fichero As String) As String
         Dim archivoActualiza As String = ""
         Dim cliente As New SftpClient(servidor, puerto, usuario, contraseña)
+        AddHandler cliente.HostKeyReceived, AddressOf comprobarServidor
         Try
             cliente.Connect()
             Dim versionMayor As Double = Double.Parse(versionActual.Replace("Version: ", ""), CultureInfo.InvariantCulture)
@@ -47,6 +49,7 @@ Module modActualizaciones
         End If
 
         Dim cliente As New SftpClient(servidor, puerto, usuario, contraseña)
+        AddHandler cliente.HostKeyReceived, AddressOf comprobarServidor
         Try
             cliente.Connect()
 
@@ -64,6 +67,16 @@ Module modActualizaciones
         Finally
             cliente.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Only a server whose host key has the SHA256 fingerprint of the settings (as ssh-keygen -l
+    ''' shows it) is trusted; with any other the connection ends before the login is sent.
+    ''' </summary>
+    Private Sub comprobarServidor(sender As Object, e As Renci.SshNet.Common.HostKeyEventArgs)
+        Using sha256 = System.Security.Cryptography.SHA256.Create()
+            e.CanTrust = ("SHA256:" & Convert.ToBase64String(sha256.ComputeHash(e.HostKey)).TrimEnd("="c) = huellaServidor)
+        End Using
     End Sub
 
     Sub FileDownloadComplete(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs)

@@ -221,8 +221,9 @@ Module modVerifactu
             .WriteStartElement("sum1:Encadenamiento")
 
             'Se informará el campo PrimerRegistro (sin anterior)
-            Dim primer As Boolean = False
-            ' With primer set to False, the RegistroAnterior branch is the one taken.
+            ' With no earlier record sent (no previous invoice, or one without a fingerprint), the
+            ' chain starts here.
+            Dim primer As Boolean = String.IsNullOrEmpty(HuellaAnterior)
             If primer Then
                 .WriteElementString("sum1:PrimerRegistro", "S")
             Else
@@ -324,14 +325,14 @@ Module modVerifactu
 
             ' Verificamos si hay un Fault en la respuesta SOAP
             Dim faultNode As XmlNode = xmlDoc.SelectSingleNode("//env:Fault", nsManager)
-            ' A fault yields a single line with no Factura or Estado label, so the invoice is
-            ' stored with an empty status.
+            ' A fault is reported as Estado and Error lines, so the invoice is stored as rejected
+            ' with the fault's reason.
             If faultNode IsNot Nothing Then
                 ' faultcode and faultstring are unqualified children in SOAP 1.1. The ?. operator
                 ' returns Nothing when either is absent.
                 Dim faultCode As String = faultNode.SelectSingleNode("faultcode")?.InnerText
                 Dim faultString As String = faultNode.SelectSingleNode("faultstring")?.InnerText
-                Return String.Format("SOAP Fault: {0} - {1}", faultCode, faultString).Trim()
+                Return "Estado: Incorrecto" & vbCrLf & String.Format("Error: SOAP Fault: {0} - {1}", faultCode, faultString).Trim()
             End If
 
             ' Extraemos el estado del envío

@@ -100,6 +100,15 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("<SHA256:huella>")>  _
+        Public ReadOnly Property huellaServidorActualizaciones() As String
+            Get
+                Return CType(Me("huellaServidorActualizaciones"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("203.0.113.10")>  _
         Public ReadOnly Property servidorDespacho() As String
             Get

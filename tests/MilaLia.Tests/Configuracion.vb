@@ -262,6 +262,13 @@ Public Class Configuracion
                                                                                        r.btnAceptar.PerformClick()
                                                                                    End Sub)
                                                  Pulsar(c.btnAñadirReparto)
+                                                 ' Una dirección sin nombre comercial se guarda y sigue ahí al modificar el cliente.
+                                                 AlAbrir(Of frmEditarLocalCliente)(Sub(r)
+                                                                                       r.txtDireccion.Text = "Luna"
+                                                                                       r.txtNumero.Text = "1"
+                                                                                       r.btnAceptar.PerformClick()
+                                                                                   End Sub)
+                                                 Pulsar(c.btnAñadirReparto)
                                                  Pulsar(c.btnAceptar)
                                              End Sub)
                 Pulsar(l.btnAñadir)
@@ -293,8 +300,8 @@ Public Class Configuracion
         Assert.AreEqual("912345678", cliente("telefono"))
         Assert.AreEqual("sol@example.com", cliente("email"))
         Dim locales = Consulta("SELECT nombrecomercial, direccion, numero, email FROM ing_clientes_locales WHERE idcliente=" & cliente("id") & " ORDER BY id", bd)
-        Assert.AreEqual({"Hostal Sol Mayor 3 sol@example.com", "Almacén Sol 9 almacen@example.com"}, locales.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2) & " " & r(3)).ToArray())
-        Assert.AreEqual(2, repartos)
+        Assert.AreEqual({"Hostal Sol Mayor 3 sol@example.com", "Almacén Sol 9 almacen@example.com", " Luna 1 "}, locales.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2) & " " & r(3)).ToArray())
+        Assert.AreEqual(3, repartos)
         Assert.AreEqual("CLIENTES 1", porDefecto)
     End Sub
 

@@ -10,6 +10,9 @@ Public Class Entorno
         ajustes("usuarioActualizaciones") = "milalia"
         ajustes("contraseñaActualizaciones") = "milalia"
         ajustes("directorioActualizaciones") = "actualizaciones"
+        Using claveSftp = Process.Start(New ProcessStartInfo("ssh-keygen", "-lf " & Path.Combine(Datos, "sftp", "clave.pub")) With {.RedirectStandardOutput = True, .UseShellExecute = False})
+            ajustes("huellaServidorActualizaciones") = claveSftp.StandardOutput.ReadToEnd().Split(" "c)(1)
+        End Using
         ajustes("servidorDespacho") = "127.0.0.1"
         ajustes("puertoDespacho") = CInt(PuertoDb)
         ajustes("usuarioDespacho") = UsuarioDb

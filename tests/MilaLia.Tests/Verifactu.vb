@@ -42,7 +42,11 @@ Public Class Verifactu
 
     <Test>
     Public Sub DosCuentasSeguidasQuedanRegistradasYEncadenadas()
+        ' Sin ningún registro enviado antes, el de la primera empieza la cadena.
+        Consulta("UPDATE ing_facturas SET huellaVerifactu=NULL, fechaHoraGenRegistro=DEFAULT", bd)
         Dim primera = Cuenta()
+        Dim encadenamiento = XDocument.Load(Path.Combine(Carpeta, "verifactu.xml")).Descendants().First(Function(e) e.Name.LocalName = "Encadenamiento")
+        Assert.AreEqual("PrimerRegistro S", String.Join(" | ", encadenamiento.Elements().Select(Function(e) e.Name.LocalName & " " & e.Value)))
         Dim segunda = Cuenta()
 
         For Each factura In {primera, segunda}
